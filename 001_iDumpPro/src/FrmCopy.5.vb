@@ -1,0 +1,1799 @@
+Imports System.IO
+Imports AudioSoundRecorder
+
+Partial Public Class FrmCopy
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Runs the whole export inside one timer tick. It reads the settings from frmStart, then
+    ''' copies or re-encodes every track in _CopyTracks2, writes tags and cover art, and resets the
+    ''' progress UI at the end. The numeric labels are what Erl() reports in the final Catch, so
+    ''' removing or renumbering them changes which step the crash log points to.
+    ''' </summary>
+    Private Sub tmrCopyFiles_Tick(sender As System.Object, e As System.EventArgs) Handles tmrCopyFiles.Tick
+
+        Dim CurrentCount As Long
+
+        Dim I As Long
+
+        Dim oPos As Long
+        Dim dirName As Long
+        Dim CFile As String
+
+        Dim CCopy As String
+        Dim OFile As String
+
+        Dim bExists As Boolean
+        Dim fName As String
+        Dim pName As String
+        Dim dpl As String
+        Dim oTmp As String
+        Dim iNow As Object
+
+        Dim PerformCopy As Boolean
+
+        Dim sEncodeError As String
+        Dim sFile As String
+        Dim sAlbum As String
+        Dim tTitle As String
+        Dim sGenre As String
+        Dim sTrackNum As String
+        Dim sYear As String
+
+10:
+        ' The timer is switched off first because the loop below calls Application.DoEvents many
+        ' times. While it is enabled, another Tick could start a second export on top of this one.
+        tmrCopyFiles.Enabled = False
+
+        If _DebugMode Then DebugLog("tmrCopyFiles_Tick")
+        If _DebugMode Then DebugLog("1")
+        If _DebugMode Then DebugLog("tmrCopyFiles_Tick")
+
+20:
+        If _DebugMode Then DebugLog("CdRequestFlag")
+
+30:
+40:
+50:
+60:
+70:
+80:
+90:
+100:
+
+110:
+
+        bExists = False
+120:
+        fName = ""
+130:
+        pName = ""
+
+140:
+        sErrorList.Clear()
+
+150:
+        dpl = ""
+160:
+        CCopy = ""
+170:
+        tmrTimer1.Enabled = True
+
+180:
+        frmCopyActive = True
+190:
+
+        ExistOpts = 0
+200:
+        errCount = 0
+
+210:
+        ' An empty or all-space target folder stops the export before any file is touched.
+        If Trim(My.Forms.frmStart.txtBrowsePath.Text) = "" Then
+220:
+            MsgBox("A Directory must be chosen before beginning export.")
+230:
+            Exit Sub
+        End If
+
+310:
+        Try 'copy ioPods
+
+320:
+            _bInCopyFunction = True
+
+330:
+            Dim sCopyFormat As String = ""
+
+340:
+            Dim bNoAudioEncode As Boolean = True
+
+350:
+            Dim sExtension As String = ""
+360:
+            If _DebugMode Then DebugLog(".011")
+
+
+370:
+
+380:
+            With My.Forms.frmStart
+390:
+                sCopyFormat = .cboEncodeMode.Text
+
+400:
+                Dim audioTypeFormat As String = .cboAudioFormat.Text
+
+                ' Each Case text must match the combo text exactly. Any unlisted text leaves
+                ' sExtension empty and the recorder settings unchanged.
+                Select Case audioTypeFormat
+
+                    ' An empty sExtension is the marker for "no re-encode". It is used further
+                    ' down to keep the copied file's name.
+                    Case "Unaltered Audio (MP3 if streamed from Store)" 'Unaltered Audio (MP3 if streamed from Store)
+410:
+                        bNoAudioEncode = False
+420:
+                        sExtension = ""
+430:
+                        If _DebugMode Then DebugLog(".MP3")
+440:
+
+                    Case "WAV Encoding" 'WAV Encoding
+450:
+                        sExtension = ".wav"
+460:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncWAV
+470:
+                        ' sCopyFormat is compared exactly. A value not listed keeps whatever
+                        ' EncodeMode the recorder already had.
+                        If sCopyFormat = "16bit" Then
+480:
+                            audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAV16bit
+490:
+                        ElseIf sCopyFormat = "32bit" Then
+500:
+                            audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAV32bit
+510:
+                        ElseIf sCopyFormat = "ADPCM" Then
+520:
+                            audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAVADPCM
+530:
+                        ElseIf sCopyFormat = "MU-LAW" Then
+540:
+                            audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAVMULAW
+550:
+                        End If
+560:
+                        If _DebugMode Then DebugLog(".012W")
+570:
+
+                    Case "MP3 Encoding" 'MP3 encoding
+
+580:
+                        sExtension = ".mp3"
+590:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncMP3
+600:
+                        audioSoundRecorder1.EncodeFormats.MP3.EncodeMode = enumMp3EncodeModes.MP3Presets
+610:
+                        ' The same three quality choices map onto each encoder's own scale. MP3
+                        ' uses presets, WMA uses 100/60/30, OGG uses 10/6/4 and AAC uses
+                        ' 200/300/500. Any other text keeps the previous setting.
+                        If My.Forms.frmStart.cboQuality.Text = "320K" Then
+620:
+                            audioSoundRecorder1.EncodeFormats.MP3.Preset = enumMp3EncodePresets.Preset320k
+630:
+                        ElseIf My.Forms.frmStart.cboQuality.Text = "192K" Then
+640:
+                            audioSoundRecorder1.EncodeFormats.MP3.Preset = enumMp3EncodePresets.Preset192k
+
+650:
+                        ElseIf My.Forms.frmStart.cboQuality.Text = "128K" Then
+660:
+                            audioSoundRecorder1.EncodeFormats.MP3.Preset = enumMp3EncodePresets.Preset128k
+670:
+                        End If
+680:
+                        If _DebugMode Then DebugLog(".012M")
+690:
+
+                    Case "WMA Encoding" 'WMA Encoding
+700:
+                        sExtension = ".wma"
+710:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncWMA
+720:
+                        audioSoundRecorder1.EncodeFormats.WMA.EncodeMode = enumWmaEncodeModes.WMA2Pass
+730:
+                        If My.Forms.frmStart.cboQuality.Text = "320K" Then
+740:
+                            audioSoundRecorder1.EncodeFormats.WMA.Quality = 100
+750:
+                        ElseIf My.Forms.frmStart.cboQuality.Text = "192K" Then
+760:
+                            audioSoundRecorder1.EncodeFormats.WMA.Quality = 60
+770:
+                        ElseIf My.Forms.frmStart.cboQuality.Text = "128K" Then
+780:
+                            audioSoundRecorder1.EncodeFormats.WMA.Quality = 30
+790:
+                        End If
+800:
+
+                    Case "OGG Vorbis Encoding" 'Ogg Vorbis Encoding
+810:
+                        sExtension = ".ogg"
+820:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncOGG
+830:
+                        audioSoundRecorder1.EncodeFormats.OGG.EncodeMode = enumOggEncodeModes.OGGvbr
+840:
+                        If My.Forms.frmStart.cboQuality.Text = "320K" Then
+850:
+                            audioSoundRecorder1.EncodeFormats.OGG.Quality = 10
+860:
+                        ElseIf My.Forms.frmStart.cboQuality.Text = "192K" Then
+870:
+                            audioSoundRecorder1.EncodeFormats.OGG.Quality = 6
+880:
+                        ElseIf My.Forms.frmStart.cboQuality.Text = "128K" Then
+890:
+                            audioSoundRecorder1.EncodeFormats.OGG.Quality = 4
+
+900:
+                        End If
+910:
+                        If _DebugMode Then DebugLog(".012OGG")
+920:
+
+                    Case "AAC Encoding" 'AAC Encoding
+930:
+                        sExtension = ".aac"
+940:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncAAC
+950:
+                        audioSoundRecorder1.EncodeFormats.AAC.EncodeMode = enumAacEncodeModes.AACDefault
+960:
+                        audioSoundRecorder1.EncodeFormats.AAC.WrapInMP4 = True
+970:
+                        If My.Forms.frmStart.cboQuality.Text = "320K" Then
+980:
+                            audioSoundRecorder1.EncodeFormats.AAC.Quality = 500
+990:
+                        ElseIf My.Forms.frmStart.cboQuality.Text = "192K" Then
+1000:
+                            audioSoundRecorder1.EncodeFormats.AAC.Quality = 300
+1010:
+                        ElseIf My.Forms.frmStart.cboQuality.Text = "128K" Then
+1020:
+                            audioSoundRecorder1.EncodeFormats.AAC.Quality = 200
+1030:
+                        End If
+1040:
+                        If _DebugMode Then DebugLog(".012AAC")
+1050:
+
+                    Case "AIFF Encoding" 'AIFF Encoding
+1060:
+                        sExtension = ".aiff"
+1070:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncAIFF
+1080:
+                        If sCopyFormat = "16bit" Then
+1090:
+                            audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFFPCM16
+1100:
+                        ElseIf sCopyFormat = "32bit" Then
+1110:
+                            audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFFPCM32
+1120:
+                        ElseIf sCopyFormat = "ADPCM" Then
+1130:
+                            audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFFADPCM
+1140:
+                        ElseIf sCopyFormat = "MU-LAW" Then
+1150:
+                            audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFFULAW
+1160:
+                        End If
+1170:
+                        If _DebugMode Then DebugLog(".012AI")
+1180:
+
+                    Case "AU Encoding" 'AU Encoding
+1190:
+                        sExtension = ".au"
+1200:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncAU
+1210:
+                        If sCopyFormat = "16bit" Then
+1220:
+                            audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AUPCM16
+1230:
+                        ElseIf sCopyFormat = "32bit" Then
+1240:
+                            audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AUPCM32
+1250:
+                        ElseIf sCopyFormat = "ADPCM" Then
+1260:
+                            audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AUADPCM
+1270:
+                        ElseIf sCopyFormat = "MU-LAW" Then
+1280:
+                            audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AUULAW
+1290:
+                        End If
+1300:
+                        If _DebugMode Then DebugLog(".012AU")
+1310:
+
+                    Case "PAF Encoding" 'PAF Encoding
+1320:
+                        sExtension = ".paf"
+1330:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncPAF
+1340:
+                        If sCopyFormat = "16bit" Then
+1350:
+                            audioSoundRecorder1.EncodeFormats.PAF.EncodeMode = enumPAFEncodeModes.PAFPCM16Int
+1360:
+                        ElseIf sCopyFormat = "32bit" Then
+1370:
+                            audioSoundRecorder1.EncodeFormats.PAF.EncodeMode = enumPAFEncodeModes.PAFPCM24Int
+1380:
+                        ElseIf sCopyFormat = "ADPCM" Then
+1390:
+                            audioSoundRecorder1.EncodeFormats.PAF.EncodeMode = enumPAFEncodeModes.PAFPCM32Int
+
+1400:
+                        ElseIf sCopyFormat = "MU-LAW" Then
+1410:
+
+                        End If
+1420:
+                        If _DebugMode Then DebugLog(".012PAF")
+1430:
+
+                    Case "NIST Encoding" 'Nist Encoding
+1440:
+                        sExtension = ".nist"
+1450:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncSVX
+1460:
+                        If sCopyFormat = "16bit" Then
+1470:
+                            audioSoundRecorder1.EncodeFormats.SVX.EncodeMode = enumSVXEncodeModes.VX8Bit
+1480:
+                        ElseIf sCopyFormat = "32bit" Then
+1490:
+                            audioSoundRecorder1.EncodeFormats.SVX.EncodeMode = enumSVXEncodeModes.VX8BitFibonacci
+
+1500:
+                        ElseIf sCopyFormat = "ADPCM" Then
+1510:
+
+                        ElseIf sCopyFormat = "MU-LAW" Then
+1520:
+
+                        End If
+1530:
+                        If _DebugMode Then DebugLog(".012NI")
+1540:
+
+                    Case "NIST Encoding" 'Nist Encoding
+1550:
+                        sExtension = ".nist"
+1560:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncNIST
+1570:
+                        If sCopyFormat = "16bit" Then
+1580:
+                            audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST16Bit
+1590:
+                        ElseIf sCopyFormat = "32bit" Then
+1600:
+                            audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST24Bit
+1610:
+                        ElseIf sCopyFormat = "ADPCM" Then
+1620:
+                            audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST32Bit
+1630:
+                        ElseIf sCopyFormat = "MU-LAW" Then
+1640:
+                            audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NISTULaw
+1650:
+                        End If
+1660:
+                        If _DebugMode Then DebugLog(".012NI")
+1670:
+
+                    Case "IRCAM Encoding" 'Ircam Encoding
+1680:
+                        sExtension = ".ircam"
+1690:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncIRCAM
+1700:
+                        If sCopyFormat = "16bit" Then
+1710:
+
+                        ElseIf sCopyFormat = "32bit" Then
+1720:
+                            audioSoundRecorder1.EncodeFormats.IRCAM.EncodeMode = enumIRCAMEncodeModes.IRCAMVAXInt16
+1730:
+                        ElseIf sCopyFormat = "ADPCM" Then
+1740:
+                            audioSoundRecorder1.EncodeFormats.IRCAM.EncodeMode = enumIRCAMEncodeModes.IRCAMVAXFloat32
+1750:
+                        ElseIf sCopyFormat = "MU-LAW" Then
+1760:
+                            audioSoundRecorder1.EncodeFormats.IRCAM.EncodeMode = enumIRCAMEncodeModes.IRCAMSunInt16
+1770:
+                        End If
+1780:
+                        If _DebugMode Then DebugLog(".012IR")
+1790:
+
+                    Case "VOC Encoding" 'Voc Encoding
+1800:
+                        sExtension = ".voc"
+1810:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncVOC
+1820:
+                        If sCopyFormat = "16bit" Then
+1830:
+                            audioSoundRecorder1.EncodeFormats.VOC.EncodeMode = enumVOCEncodeModes.VOC16Bit
+1840:
+                        ElseIf sCopyFormat = "32bit" Then
+1850:
+                            audioSoundRecorder1.EncodeFormats.VOC.EncodeMode = enumVOCEncodeModes.VOC8Bit
+
+1860:
+                        ElseIf sCopyFormat = "ADPCM" Then
+1870:
+
+                        ElseIf sCopyFormat = "MU-LAW" Then
+1880:
+
+                        End If
+1890:
+                        If _DebugMode Then DebugLog(".012VO")
+1900:
+
+                    Case "PVF Encoding" 'PVF Encoding
+1910:
+                        sExtension = ".pvf"
+1920:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncPVF
+1930:
+                        If sCopyFormat = "16bit" Then
+1940:
+                            audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVFPCM16
+1950:
+                        ElseIf sCopyFormat = "32bit" Then
+1960:
+                            audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVFPCM8
+
+1970:
+                        ElseIf sCopyFormat = "ADPCM" Then
+1980:
+
+                        ElseIf sCopyFormat = "MU-LAW" Then
+1990:
+                            audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVFPCM32
+2000:
+                        End If
+2010:
+                        If _DebugMode Then DebugLog(".012PV")
+2020:
+
+                    Case "CAF Encoding" 'CAF Encoding
+2030:
+                        sExtension = ".caf"
+2040:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncCAF
+2050:
+                        If sCopyFormat = "16bit" Then
+2060:
+                            audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAFPCM16
+2070:
+                        ElseIf sCopyFormat = "32bit" Then
+2080:
+                            audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAFPCM24
+2090:
+                        ElseIf sCopyFormat = "ADPCM" Then
+2100:
+                            audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAFPCM32
+2110:
+                        ElseIf sCopyFormat = "MU-LAW" Then
+2120:
+                            audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAFFLOAT
+2130:
+                        End If
+2140:
+                        If _DebugMode Then DebugLog(".012PV")
+2150:
+
+                    Case "RAW Encoding" 'Raw Encoding
+2160:
+                        sExtension = ".raw"
+2170:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncRAW
+2180:
+                        If sCopyFormat = "16bit" Then
+2190:
+                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM16
+2200:
+                        ElseIf sCopyFormat = "32bit" Then
+2210:
+                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM8
+2220:
+                        ElseIf sCopyFormat = "ADPCM" Then
+2230:
+                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM24
+2240:
+                        ElseIf sCopyFormat = "MU-LAW" Then
+2250:
+                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM32
+2260:
+                        End If
+2270:
+                        If _DebugMode Then DebugLog(".012RA")
+2280:
+
+                    Case "FLAC Encoding" 'Flac Encoding
+2290:
+                        sExtension = ".flac"
+2300:
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncFLAC
+2310:
+                        If sCopyFormat = "16bit" Then
+2320:
+                            audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLACInt8
+2330:
+                        ElseIf sCopyFormat = "32bit" Then
+2340:
+                            audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLACInt16
+2350:
+                        ElseIf sCopyFormat = "ADPCM" Then
+2360:
+                            audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLACInt24
+2370:
+                        ElseIf sCopyFormat = "MU-LAW" Then
+2380:
+
+                        End If
+2390:
+                        If _DebugMode Then DebugLog(".012FL")
+2400:
+
+                End Select
+2410:
+            End With
+
+2420:
+            If _DebugMode Then DebugLog(".015" & sCopyFormat)
+
+2430:
+            Dim sOPath As String = ""
+
+2440:
+            sOPath = Trim(My.Forms.frmStart.txtBrowsePath.Text)
+2450:
+            ' Adds the trailing backslash that the later "sOPath & CCopy" concatenation relies on.
+            ' "E:\Out" becomes "E:\Out\".
+            If Strings.Right(sOPath, 1) <> "\" Then sOPath = sOPath & "\"
+2470:
+            ensureValidFileString(sOPath, True)
+2480:
+            If _DebugMode Then DebugLog(".017")
+2490:
+            iNow = GetTime()
+2500:
+            DebugLog("")
+2510:
+            DebugLog("*******************************************")
+
+2520:
+            If _DebugMode Then DebugLog("-----------------------Begin Export-----------------------")
+2610:
+            PerformCopy = False
+
+2620:
+            Dim PerformCopy2 As Boolean = False
+2630:
+
+2640:
+            Dim perFileCopy As Boolean = False
+
+2650:
+            ' Only the seconds field (0–59) of the start time is kept. It is used as a two-digit
+            ' suffix for fallback titles.
+            Dim _SendSeconds As Long = DateAndTime.Second(Date.Now())
+
+2720:
+            If _DebugMode Then DebugLog("About to iterate through _CopyTracks2")
+
+2730:
+            For Each arrTracks As PodLib.NewTrack In _CopyTracks2
+
+2740:
+                If _DebugMode Then DebugLog("Export track: " & arrTracks.Title)
+
+2750:
+                perFileCopy = False
+2760:
+                CFile = ""
+2770:
+                OFile = ""
+2780:
+                CurrentCount = CurrentCount + 1
+2790:
+                oPos = 0
+2800:
+                lblCopying.Text = "Copying file " & CurrentCount & " of " & _CopyTracks2.Count()
+2810:
+                lblCurrentFile.Text = arrTracks.Artist & " - " & arrTracks.Title
+2820:
+                XPBar0.Value = 0
+2830:
+                ' Lets the Cancel button and the labels update between tracks.
+                Application.DoEvents()
+2840:
+                dirName = Len(arrTracks.FilePath)
+2850:
+                If _DebugMode Then DebugLog(".02")
+2860:
+                ' A track with no file path is logged twice and skipped.
+                If Trim(arrTracks.FilePath) = "" Then
+2870:
+                    lstErrors.Items.Add(GetTime() & " Error location 1 of 20.  This could mean that we expected this file to be found in the iTunes library, but it was not.")
+2880:
+                    lstErrors.Items.Add(GetTime() & " REM:Error location 2 of 20.  This could mean that we expected this file to be found in the iTunes library, but it was not." & arrTracks.Title & " " & arrTracks.Artist)
+2890:
+                Else
+2910:
+                    ' Only tracks whose FilePath contains "D:" in any case go through the export.
+                    ' Other tracks get no output and no entry in lstErrors.
+                    If InStr(arrTracks.FilePath, "D:") = 0 Then
+2920:
+                    Else
+2940:
+' Walks the start position backwards from the end of FilePath until InStr finds "D:". The result
+' is the last occurrence, matched case-insensitively. The outer InStr test already proved a match
+' exists, so the loop always ends. For "X\D:\Y" (length 6), starts 6, 5 and 4 fail, start 3
+' matches, and dpl becomes "D:\Y".
+Loop45:
+2950:
+                        oPos = InStr(CInt(dirName), arrTracks.FilePath, "D:", CompareMethod.Text)
+2960:
+                        If oPos > 0 Then
+2970:
+                            ' Takes at most 10 characters from the match. A shorter tail is
+                            ' returned whole.
+                            dpl = Mid(arrTracks.FilePath, CInt(oPos), 10)
+2980:
+                            GoTo SkipEmptySpot2
+                        End If
+3000:
+                        dirName = dirName - 1
+3010:
+                        GoTo Loop45
+SkipEmptySpot2:
+3020:
+                        ' Cancel only takes effect here, between tracks. An encode that is already
+                        ' running finishes first.
+                        If userStop Then
+3030:
+                            cmdCancel.Enabled = False
+3040:
+                            lstErrors.Items.Add(GetTime() & " Cancelling at user request..")
+3050:
+                            DebugLog(" Cancelling at user request..")
+3060:
+                            ' Jumps past the remaining tracks but still runs the end-of-export UI
+                            ' reset below.
+                            GoTo cxl
+                        End If
+3080:
+                        Try 'copy
+3090:
+                            ' Album is set to "Unknown Artist" as well. The cover lookup compares
+                            ' both fields against that exact text.
+                            If arrTracks.Artist = "" And arrTracks.Album = "" Then
+                                arrTracks.Artist = "Unknown Artist"
+                                arrTracks.Album = "Unknown Artist"
+3100:
+3110:
+3120:
+                            End If
+3130:
+                            ' A pattern without Title, matched in any case, gets a trailing
+                            ' backslash, so its last part is read as a folder. The change is
+                            ' written back to the text box and stays for later tracks.
+                            If InStr(My.Forms.frmStart.txtOutPutFormat.Text, "Title", CompareMethod.Text) = 0 Then
+3140:
+                                My.Forms.frmStart.txtOutPutFormat.Text = Trim(My.Forms.frmStart.txtOutPutFormat.Text) & "\"
+3150:
+                            End If
+3160:
+                            If _DebugMode Then DebugLog("output mask")
+3170:
+                            oTmp = arrTracks.Title
+3180:
+                            ensureValidFileString(oTmp, False)
+3190:
+                            Try
+3200:
+                                sFile = GetCleanFile(Trim(arrTracks.Artist), False, True)
+3210:
+                                sAlbum = GetCleanFile(Trim(arrTracks.Album), False, True)
+3220:
+                                tTitle = GetCleanFile(Trim(arrTracks.Title), False, True)
+3230:
+                                sGenre = GetCleanFile(Trim(arrTracks.Genre), False, True)
+3240:
+                                sTrackNum = GetCleanFile(Trim(CStr(arrTracks.TrackNumber)), False, True)
+3250:
+                                sYear = GetCleanFile(Trim(CStr(arrTracks.Year)), False, True)
+3260:
+                            Catch ex As Exception
+3270:
+                            End Try 'get clean strings
+                            ' Upper-cases the pattern in the text box itself, so every later track
+                            ' sees the upper-case form.
+                            My.Forms.frmStart.txtOutPutFormat.Text = My.Forms.frmStart.txtOutPutFormat.Text.ToUpper
+3280:
+                            Try
+3290:
+                                CCopy = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "Artist", sFile, 1, -1)
+3300:
+                                CCopy = Replace(CCopy, "Album", sAlbum, 1, -1)
+3310:
+                                CCopy = Replace(CCopy, "Title", tTitle, 1, -1)
+3320:
+                                CCopy = Replace(CCopy, "Genre", sGenre, 1, -1)
+3330:
+                                CCopy = Replace(CCopy, "TrackNumber", sTrackNum, 1, -1)
+3340:
+                                CCopy = Replace(CCopy, "Year", sYear, 1, -1)
+3350:
+                                CCopy = GetCleanFile(CCopy, False, False)
+3360:
+                            Catch ex As Exception
+3370:
+                            End Try
+3380:
+                            Try
+3390:
+                                OFile = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "Artist", sFile, 1, -1)
+3400:
+                                OFile = Replace(OFile, "Title", "")
+3410:
+                                OFile = Replace(OFile, "Album", sAlbum, 1, -1)
+3420:
+                                OFile = Replace(OFile, "Genre", sGenre, 1, -1)
+3430:
+                                OFile = Replace(OFile, "TrackNumber", sTrackNum, 1, -1)
+3440:
+                                OFile = Replace(OFile, "Year", sYear, 1, -1)
+3450:
+                            Catch ex As Exception
+3460:
+                            End Try 'build dest file
+3470:
+                            Try
+
+3480:
+                                OFile = sOPath & OFile
+3490:
+                                CCopy = sOPath & CCopy
+3500:
+                                ' dpl is appended to the end of the built path, so it becomes part
+                                ' of the file name. When re-encoding, only its last extension is
+                                ' replaced further down.
+                                CCopy = CCopy & dpl
+3510:
+                                CCopy = _
+                                  GetDosPath(CCopy)
+3520:
+                            Catch ex As Exception
+3530:
+                            End Try 'build dest file
+3540:
+                            Try
+3550:
+                                sFile = GetCleanFile(Trim(arrTracks.Artist), False, True)
+3560:
+                                sAlbum = GetCleanFile(Trim(arrTracks.Album), False, True)
+3570:
+                                tTitle = GetCleanFile(Trim(arrTracks.Title), False, True)
+3580:
+                            Catch ex As Exception
+3590:
+                                If sFile Is Nothing Then sFile = "Unknown Artist"
+3600:
+                                If sAlbum Is Nothing Then sAlbum = "Unknown Artist"
+3610:
+                                ' With _SendSeconds = 7, the fallback title is "Unknown Artist07".
+                                If tTitle Is Nothing Then tTitle = "Unknown Artist" & Format(_SendSeconds, "00")
+3620:
+                            End Try 'get clean strings
+3630:
+                        Catch ex As Exception
+3640:
+                            If _DebugMode Then DebugLog(" ")
+3650:
+                        End Try
+
+3660:
+                        Try 'get clean strings
+3670:
+                            ' Trim on a Nothing string throws. The Catch below then fills in the
+                            ' same fallbacks for the Nothing values.
+                            If sFile.Trim = "" Then sFile = "Unknown Artist"
+3680:
+                            If sAlbum.Trim = "" Then sAlbum = "Unknown Artist"
+3690:
+                            If tTitle.Trim = "" Then tTitle = "Unknown Artist" & Format(_SendSeconds, "00")
+3700:
+                        Catch ex As Exception
+3710:
+                            If sFile Is Nothing Then sFile = "Unknown Artist"
+3720:
+                            If sAlbum Is Nothing Then sAlbum = "Unknown Artist"
+3730:
+                            If tTitle Is Nothing Then tTitle = "Unknown Artist" & Format(_SendSeconds, "00")
+3740:
+                        End Try
+
+3760:
+                        ' Walks back from the end of CCopy to the nearest backslash and creates
+                        ' that folder, including any missing parents. If that fails, it tries the
+                        ' next backslash further left. For "E:\Out\A\B\song", it creates
+                        ' "E:\Out\A\B".
+                        For I = Len(CCopy) To 1 Step -1
+3770:
+                            If Mid(CCopy, CInt(I), 1) = "\" Then
+3780:
+                                Try
+3790:
+                                    System.IO.Directory.CreateDirectory(Strings.Left(CCopy, CInt(I - 1)))
+3800:
+                                    Exit For
+                                Catch ex As Exception
+3820:
+                                End Try
+3830:
+                            End If
+3840:
+                        Next I
+
+                        Try 'make export folder
+3850:
+3860:
+                            Dim dirInf As DirectoryInfo = Directory.GetParent(CCopy)
+3870:
+                            Dim pathRoot As String = dirInf.FullName
+                            Try
+                                System.IO.Directory.CreateDirectory(pathRoot)
+                            Catch ex As Exception
+                            End Try
+3970:
+                            ' An empty sExtension means the file is copied unaltered. The built
+                            ' name is kept and not given a new extension.
+                            If sExtension = "" Then
+3980:
+                                GoTo nextfile
+                            End If
+3990:
+                            ' Only the last extension is swapped. "E:\Out\A\Song.m4a" with ".mp3"
+                            ' becomes "E:\Out\A\Song.mp3".
+                            Dim fnString As String = Path.GetFileNameWithoutExtension(CCopy)
+4000:
+                            fnString = fnString & sExtension
+4010:
+                            CCopy = pathRoot & "\" & fnString
+4020:
+                        Catch ex As Exception
+                            If _DebugMode Then DebugLog("I cant seem to get the directory info..")
+                        End Try 'make export folder
+nextfile:
+3960:
+
+                        Dim SeekErr As Long = 0
+4030:
+                        'check for existing file
+                        If My.Forms.frmStart.optUnattended.Checked = False Then
+4040:
+
+                            ' bExists is cleared only once, before the loop. After any choice sets
+                            ' it True, later tracks skip the existence test and go straight to
+                            ' _Action.
+                            If bExists = False Then
+4050:
+                                If System.IO.File.Exists(CCopy) Then
+4060:
+                                    If My.Forms.frmStart.optUnattended.Checked Then
+4070:
+                                        If My.Forms.frmStart.unOpt1.Checked = True Then ExistOpts = 1
+4080:
+                                        If My.Forms.frmStart.unOpt2.Checked = True Then ExistOpts = 2
+4090:
+                                    End If
+4100:
+                                    ' ExistOpts holds the answer for the rest of the run. Case 1
+                                    ' replaces the existing file, Case 2 skips it and counts it in
+                                    ' errCount.
+                                    Select Case ExistOpts
+                                        Case 0
+4110:
+4120:
+                                            Dim ferror As New FrmCopyError
+4130:
+                                            ferror.StartPosition = FormStartPosition.CenterParent
+4140:
+                                            ferror.txtRename.Text = System.IO.Path.GetFileName(CCopy)
+
+4150:
+                                            ' ShowDialog blocks until the user closes the rename
+                                            ' dialog. The copy flags are not changed here.
+                                            ferror.ShowDialog()
+4160:
+                                            Application.DoEvents()
+4170:
+                                        Case 1
+4180:
+                                            PerformCopy = True
+4190:
+                                            PerformCopy2 = True
+                                            bExists = True 'file exists but we get new copy so we must delete original
+4200:
+                                            ExistOpts = 1
+4210:
+                                        Case 2
+                                            bExists = True 'we are skipping file and not incrementing in case we missing
+4220:
+                                            errCount = errCount + 1
+4230:
+                                            PerformCopy = False
+4240:
+                                            ExistOpts = 2
+4250:
+                                            PerformCopy2 = False
+4260:
+                                    End Select
+4270:
+                                Else
+4280:
+                                    PerformCopy = False
+4290:
+                                    PerformCopy2 = True 'file does not exist so copy it
+4300:
+                                    ' A new file needs no overwrite decision, so the _Action rules
+                                    ' are skipped.
+                                    GoTo compewithit
+                                End If
+4320:
+                                ' These rules apply on top of the ExistOpts result above. "Always
+                                ' skip existing" and "Always ask user" both count the file in
+                                ' errCount and turn both copy flags off.
+                                Select Case _Action
+                                    Case "Always overwrite"
+4330:
+                                        If _DebugMode Then DebugLog("Always overwrite")
+4340:
+                                        PerformCopy = True
+4350:
+                                        PerformCopy2 = True
+4360:
+                                    Case "Never overwrite if newer"
+4370:
+                                        If _DebugMode Then DebugLog(" *Never overwrite if newer*   ")
+                                        bExists = True
+4380:
+                                        ExistOpts = 1
+4390:
+                                        PerformCopy = True
+4400:
+                                        PerformCopy2 = True
+4410:
+                                    Case "Always skip existing"
+4420:
+                                        If _DebugMode Then DebugLog("Always skip existing")
+4430:
+                                        errCount = errCount + 1
+4440:
+                                        PerformCopy = False
+4450:
+                                        PerformCopy2 = False
+4460:
+                                    Case "Always ask user"
+4470:
+                                        If _DebugMode Then DebugLog("Always ask user")
+4480:
+                                        errCount = errCount + 1
+4490:
+                                        ExistOpts = 2
+4500:
+                                        PerformCopy = False
+4510:
+                                        PerformCopy2 = False
+4520:
+                                End Select
+4530:
+                            Else
+4540:
+                                Select Case _Action
+                                    Case "Always overwrite"
+4550:
+                                        If _DebugMode Then DebugLog("Always overwrite")
+4560:
+                                        PerformCopy = True
+4570:
+                                        PerformCopy2 = True
+4580:
+                                    Case "Never overwrite if newer"
+4590:
+                                        If _DebugMode Then DebugLog(" *Never overwrite if newer*   ")
+                                        bExists = True
+4600:
+                                        ExistOpts = 1
+4610:
+                                        PerformCopy = True
+4620:
+                                        PerformCopy2 = True
+4630:
+                                    Case "Always skip existing"
+4640:
+                                        If _DebugMode Then DebugLog("Always skip existing")
+4650:
+                                        errCount = errCount + 1
+4660:
+                                        PerformCopy = False
+4670:
+                                        PerformCopy2 = False
+4680:
+                                    Case "Always ask user"
+4690:
+                                        If _DebugMode Then DebugLog("Always ask user")
+4700:
+                                        errCount = errCount + 1
+4710:
+                                        ExistOpts = 2
+4720:
+                                        PerformCopy = False
+4730:
+                                        PerformCopy2 = False
+4740:
+                                End Select
+                            End If
+4750:
+                        Else
+4760:
+                            ' In unattended mode, no prompt is shown. unOpt1 forces a replace and
+                            ' unOpt2 forces a skip. If both are checked, unOpt2 wins because it is
+                            ' tested last.
+                            If My.Forms.frmStart.unOpt1.Checked = True Then
+4770:
+                                PerformCopy = True
+4780:
+                                PerformCopy2 = True
+4790:
+                            End If
+4800:
+                            If My.Forms.frmStart.unOpt2.Checked = True Then
+4810:
+                                PerformCopy = False
+4820:
+                                PerformCopy2 = False
+4830:
+                                If _DebugMode Then DebugLog("Skiping existing.., over write is set to false")
+4840:
+                            End If
+4850:
+                        End If
+compewithit:
+4860:
+                        ' A missing destination is always copied, whatever the overwrite choice.
+                        ' The skip options only ever apply to files that already exist.
+                        If Not System.IO.File.Exists(CCopy) Then
+4870:
+                            PerformCopy2 = True
+4880:
+                        End If
+
+4890:
+                        ' File.Copy without the overwrite flag throws if the target exists. The
+                        ' old file must be deleted first whenever a copy over it was chosen.
+                        ' File.Delete does not throw when the file is already gone.
+                        If PerformCopy Then
+4900:
+                            If _DebugMode Then DebugLog("************Delete (if exists)    ")
+4910:
+                            Try
+4920:
+                                If _DebugMode Then DebugLog("Trying to delete: " & CCopy)
+4930:
+                                System.IO.File.Delete(CCopy)
+4940:
+                            Catch ex As Exception
+4950:
+                                If _DebugMode Then DebugLog("I cant seem to delete the original artifact -- " & ex.Message)
+4960:
+                                If _DebugMode Then DebugLog("I cant seem to delete " & arrTracks.Title & " by " & arrTracks.Artist)
+4970:
+                                lstErrors.Items.Add(GetTime() & "I cant seem to delete the original artifact -- " & ex.Message)
+4980:
+                                lstErrors.Items.Add(GetTime() & " REM:Error location 2 of 20.  This could mean that we expected this file to be found in the iTunes library, but it was not." & arrTracks.Title & " " & arrTracks.Artist)
+4990:
+                            End Try 'delete file if exists
+
+5000:
+                        End If
+5010:
+                        If PerformCopy2 Then
+5020:
+                            If _DebugMode Then DebugLog("************File Create   ")
+5030:
+                            booCdRequestPictureFailed = False
+5040:
+                            Dim tfile As String = ""
+5050:
+                            ' The temporary name keeps the extension of the source file.
+                            tfile = GetTempFileName() & Path.GetExtension(arrTracks.FilePath)
+5060:
+                            If _DebugMode Then DebugLog("Copying song to temp folder to prepare for processing. oFile=" & tfile)
+5080:
+                            If System.IO.File.Exists(arrTracks.FilePath) Then
+5090:
+                                If _DebugMode Then DebugLog("The song exists it seems from the database, we are now trying to copy it.")
+5100:
+                                If My.Forms.frmStart.cboAudioFormat.Text.Trim.ToUpper = "Unaltered Audio (MP3 if streamed from Store)".ToUpper Then
+5110:
+                                    If _DebugMode Then DebugLog("copying:" & arrTracks.FilePath & "         to        " & CCopy)
+
+5120:
+                                    Try
+5130:
+
+                                        System.Threading.Thread.Sleep(10)
+                                        If My.Forms.frmStart.mnuCopyModeBuffer.Checked Then
+1862:
+                                            ' FileCopyBuffer signals failure by returning a
+                                            ' non-empty message rather than by throwing.
+                                            Dim sError As String = FileCopyBuffer(arrTracks.FilePath, CCopy)
+                                            If sError <> "" Then
+
+                                                lstErrors.Items.Add(GetTime() & " Copy Error: " & sError)
+                                                iDumpPro.ModMain.DebugLog("Copy Error: " & sError)
+
+
+                                            End If
+                                        Else
+
+
+                                            ' Throws if CCopy already exists. The delete step
+                                            ' above only runs when PerformCopy is True.
+                                            System.IO.File.Copy(arrTracks.FilePath, CCopy)
+
+                                        End If
+5150:
+                                        ' In this path tfile was never written, so deleting CFile
+                                        ' afterwards finds nothing.
+                                        CFile = tfile
+5160:
+                                        tfile = CCopy
+5170:
+                                        System.Threading.Thread.Sleep(10)
+5180:
+                                        perFileCopy = True 'file is copied
+5190:
+                                        If _DebugMode Then DebugLog("FileCopyBuffer(arrTracks.FilePath, CCopy)")
+5200:
+                                    Catch ex As Exception
+5210:
+                                        If _DebugMode Then DebugLog("the file could not be copied. This could be due to many reasons, but most likely it is because the track is ""unplayable"" -- if this happens to a track you currently have in your iTunes Library..you will need to re-encode it in iTunes to a format supported by iTunes and then re-export it. )" & ex.Message)
+5220:
+                                        lstErrors.Items.Add("the file could not be copied. This could be due to many reasons, but most likely it is because the track is ""unplayable"" -- if this happens to a track you currently have in your iTunes Library..you will need to re-encode it in iTunes to a format supported by iTunes and then re-export it. )" & ex.Message)
+5230:
+                                        GoTo NextOne
+                                    End Try
+
+5250:
+                                Else
+5260:
+                                    If _DebugMode Then DebugLog("Encoding")
+5270:
+                                    If _DebugMode Then DebugLog("Copying to temp file before encoding")
+5280:
+                                    If _DebugMode Then DebugLog("copying:" & arrTracks.FilePath & "         to        " & tfile)
+5290:
+                                    Try
+5300:
+                                        System.Threading.Thread.Sleep(10)
+                                        If My.Forms.frmStart.mnuCopyModeBuffer.Checked Then
+                                            Dim sError As String = FileCopyBuffer(arrTracks.FilePath, tfile)
+                                            If sError <> "" Then
+
+                                                lstErrors.Items.Add(GetTime() & " Copy Error: " & sError)
+                                                iDumpPro.ModMain.DebugLog("Copy Error: " & sError)
+
+                                            End If
+                                        Else
+                                            System.IO.File.Copy(arrTracks.FilePath, tfile)
+                                        End If
+5320:
+                                        System.Threading.Thread.Sleep(10)
+
+                                        If _DebugMode Then DebugLog("FileCopyBuffer(arrTracks.FilePath, tfile)")
+5330:
+                                        'Change exported file meta data
+                                        bExportCompleted = False
+5340:
+                                        XPBar0.Value = 0
+5350:
+                                        lblCurrentFile.Text = "Encoding " & Microsoft.VisualBasic.Left(arrTracks.Title, 90).Trim & " ..."
+5360:
+                                        Application.DoEvents()
+                                        If _DebugMode Then DebugLog("Converting: " & tfile & " to " & CCopy)
+5370:
+                                        ' Going by the log line above, tfile is the source and
+                                        ' CCopy the target. A non-Success return skips the wait
+                                        ' loop and goes to the LastError check.
+                                        If audioSoundRecorder1.StartFromFile(CCopy, tfile) <> enumErrorCodes.Success Then
+5380:
+                                            If _DebugMode Then DebugLog("There was an error converting the integrated master to RRS. " & audioSoundRecorder1.LastError.ToString)
+5390:
+                                            ' sEncodeError is never cleared during the run. Only
+                                            ' the first encode error is kept; a Nothing string
+                                            ' counts as "" here.
+                                            If sEncodeError = "" Then sEncodeError = "Error while encoding track: " & audioSoundRecorder1.LastError.ToString
+5400:
+                                            GoTo WaitLikeWeDontCare
+                                        Else
+5420:
+                                            ' The loop ends only once bExportCompleted becomes
+                                            ' True. DoEvents keeps pumping messages so that can
+                                            ' happen. The flag is cleared just before the encode
+                                            ' starts, so a True left over from the last track
+                                            ' cannot end it early.
+                                            Do Until bExportCompleted
+5430:
+                                                Application.DoEvents()
+5440:
+                                            Loop
+5450:
+                                        End If
+5460:
+                                        ' Adds about 1 second after each encode (100 × 10 ms) with
+                                        ' the UI still responsive.
+                                        For clCnt As Integer = 1 To 100
+5470:
+                                            System.Threading.Thread.Sleep(10)
+
+5480:
+                                            Application.DoEvents()
+5490:
+                                        Next
+5500:
+                                        perFileCopy = True
+                                        Dim szString As String = " 0 Mb "
+                                        ' get the file attributes for file or dir
+                                        Try
+                                            Dim fileInfo As System.IO.FileInfo = New System.IO.FileInfo(CCopy)
+                                            Dim sz As Long = fileInfo.Length
+                                            szString = PodLib.Parsers.Helpers.GetFileSizeString(sz, 2)
+                                        Catch ex As Exception
+
+                                        End Try
+                                        If _DebugMode Then DebugLog("file size after copy = " & szString)
+5510:
+                                    Catch ex As Exception
+5520:
+                                        If _DebugMode Then DebugLog("There was an error converting the integrated master to RRS. " & audioSoundRecorder1.LastError.ToString)
+5530:
+                                        lstErrors.Items.Add("Export Error:" & audioSoundRecorder1.LastError.ToString)
+5540:
+                                        GoTo NextOne
+                                    End Try
+WaitLikeWeDontCare:
+5560:
+                                    If audioSoundRecorder1.LastError = -83 Then
+5570:
+                                        lstErrors.Items.Add("file was found to not be a wav file " & CCopy)
+5580:
+                                        DebugLog("file was found to not be a wav file " & CCopy)
+5590:
+                                        GoTo NextOne
+                                    End If
+5610:
+                                    ' From here CFile names the temporary source copy, which is
+                                    ' deleted after tagging, and tfile names the finished file.
+                                    CFile = tfile
+5620:
+                                    tfile = CCopy
+5630:
+                                    perFileCopy = True 'file is copied.. copy 'temp to final copy
+5640:
+                                End If ''wav
+5650:
+
+                            End If
+
+5660:
+                            If _DebugMode Then DebugLog("Format selected:" & My.Forms.frmStart.cboAudioFormat.Text)
+5670:
+                            ' Cover art is only fetched and embedded for these five format
+                            ' choices. Other formats still get the text tags.
+                            If My.Forms.frmStart.cboAudioFormat.Text = "Unaltered Audio (MP3 if streamed from Store)" Or My.Forms.frmStart.cboAudioFormat.Text = "MP3 Encoding" Or My.Forms.frmStart.cboAudioFormat.Text = "WMA Encoding" Or My.Forms.frmStart.cboAudioFormat.Text = "OGG Vorbis Encoding" Or My.Forms.frmStart.cboAudioFormat.Text = "AAC Encoding" Then
+5680:
+                                If _DebugMode Then DebugLog("OMG! WE NEED TO BURN PICTURES INTO TAGS!")
+5690:
+                                Dim ImLen As Long = 0
+5700:
+                                ' The cover cache file is named from the cleaned artist and album
+                                ' in the temp folder. For example, Artist "A", Album "B" gives
+                                ' "<temp>\A_B.JPG".
+                                sPicPath = System.IO.Path.GetTempPath & GetCleanFile(sFile, False, False) & "_" & GetCleanFile(sAlbum, False, False) & ".JPG"
+5710:
+                                If Not System.IO.File.Exists(sPicPath) And My.Forms.frmStart.mnuActionArtworkFromAmazon.Checked Then
+
+
+5950:
+                                    lblCurrentFile.Text = "Requesting Album Cover for " & Strings.Left(arrTracks.Title, 90) & "..."
+5960:
+                                    Application.DoEvents()
+                                    ' Tracks given the "Unknown Artist" fallback at the top of the
+                                    ' loop are never sent to the cover lookup.
+                                    If Not arrTracks.Album = "Unknown Artist" And Not arrTracks.Artist = "Unknown Artist" Then
+5970:
+                                        If sPicPath.Trim = "" And _isNetworkAvailable Then
+                                            sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(arrTracks.Artist, arrTracks.Album, "", AudioDjStudio.enumCdCoverSizes.CoverMedium)
+                                        End If
+
+                                    End If
+5980:
+                                    Dim nPath As String = GetTempDirectory() & "_" & sFile & "_" & sAlbum & ".JPG"
+
+5990:
+                                    If Trim(sPicPath) <> "" Then
+6000:
+                                        If System.IO.File.Exists(sPicPath) And GetFileLength(sPicPath) > 0 Then
+6010:
+                                            If _DebugMode Then DebugLog(" *IS FILE IMG LEN GREATER THEN ZERO?*")
+6020:
+                                            booCdRequestPictureFailed = False
+6030:
+
+6040:
+                                            Try
+6050:
+                                                nPath = nPath & ".JPG"
+6060:
+                                                ' Copy throws if nPath is left over from an earlier
+                                                ' track. The File.Exists test below still switches
+                                                ' sPicPath to that existing file.
+                                                System.IO.File.Copy(sPicPath, nPath)
+6070:
+                                            Catch ex As Exception
+6080:
+                                                If _DebugMode Then DebugLog(" Album cover could not be copied to destination folder & resized, it will be uploaded as it..")
+6090:
+                                            End Try
+6100:
+                                            If System.IO.File.Exists(nPath) Then
+6110:
+                                                sPicPath = nPath
+6120:
+                                            End If
+6130:
+                                            nPath = ""
+6140:
+                                        Else
+6150:
+                                            If _DebugMode Then DebugLog("There is still no album cover")
+6160:
+                                            booCdRequestPictureFailed = True
+6170:
+                                        End If
+6180:
+                                    End If
+6190:
+6200:
+                                Else
+6210:
+                                    Application.DoEvents()
+6220:
+                                    If sFile <> "Unknown Artist" Then
+6230:
+                                        Dim nPath As String = GetTempDirectory() & "_" & sFile & "_" & sAlbum & ".JPG"
+
+6240:
+                                        lblCurrentFile.Text = "Requesting Album Cover for " & Strings.Left(arrTracks.Title, 90) & "..."
+6250:
+                                        Application.DoEvents()
+6260:
+                                        If sPicPath.Trim = "" And _isNetworkAvailable Then
+                                            sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(arrTracks.Artist, arrTracks.Album, "", AudioDjStudio.enumCdCoverSizes.CoverMedium)
+                                        End If
+6270:
+                                        If Trim(sPicPath) <> "" Then
+6280:
+                                            If _DebugMode Then DebugLog("File exists check (ImLen > 0)")
+6290:
+                                            If System.IO.File.Exists(sPicPath) And GetFileLength(sPicPath) > 0 Then
+6300:
+                                                booCdRequestPictureFailed = False
+6310:
+
+6320:
+                                                Try
+6330:
+                                                    nPath = nPath & ".JPG"
+6340:
+                                                    System.IO.File.Copy(sPicPath, nPath)
+6350:
+                                                Catch ex As Exception
+6360:
+                                                    If _DebugMode Then DebugLog(" Album cover could not be copied to destination folder & resized, it will be uploaded as it..")
+6370:
+                                                End Try
+6380:
+                                                If System.IO.File.Exists(nPath) Then
+6390:
+                                                    sPicPath = nPath
+6400:
+                                                End If
+6410:
+                                                nPath = ""
+6420:
+                                            Else
+6430:
+                                                If _DebugMode Then DebugLog("There is still no album cover")
+6440:
+                                                booCdRequestPictureFailed = True
+6450:
+                                            End If
+6460:
+                                        End If ' 'check for cover art
+
+6470:
+                                        ImLen = 0
+6480:
+                                    End If ' 'unknownalbum
+6490:
+                                End If
+6500:
+                            End If  'cover...
+6510:
+                            Try 'hook tags ' SET TAGS
+6520:
+                                lblCurrentFile.Text = "Writing MetaData (Album Art TODO) " & Microsoft.VisualBasic.Left(arrTracks.Title, 90) & " ..."
+6530:
+                                If _DebugMode Then DebugLog("Writing MetaData (Album Art TODO) " & Microsoft.VisualBasic.Left(arrTracks.Title, 90))
+
+                                Application.DoEvents()
+
+6540:
+                                ' TagLib.File.Create chooses its reader from the file type. A type
+                                ' it cannot open throws here, and the outer Catch skips all tag
+                                ' writing for this track.
+                                Dim f As TagLib.File = TagLib.File.Create(CCopy)
+6550:
+                                If _DebugMode Then DebugLog("f = TagFile.Create(CCopy)")
+6560:
+                                Try
+6570:
+                                    ' Each field sits in its own Try, so a null field or a
+                                    ' rejected value loses only that one tag.
+                                    Try
+
+
+6580:
+                                        f.Tag.Title = arrTracks.Title.ToString
+6590:
+                                    Catch ex As Exception
+6600:
+                                    End Try 'set title
+6610:
+                                    ' Performers, Composers and Genres take string arrays, so each
+                                    ' single value is wrapped in a one-element array.
+                                    Dim newp(0) As String
+6620:
+                                    newp(0) = arrTracks.Artist
+6630:
+                                    Try
+6640:
+                                        f.Tag.Performers = newp
+6650:
+                                    Catch ex As Exception
+6660:
+                                    End Try 'set Artist
+6670:
+                                    Try
+6680:
+                                        f.Tag.Album = arrTracks.Album.ToString
+6690:
+                                    Catch ex As Exception
+6700:
+                                    End Try 'set Album
+6710:
+                                    Try
+6720:
+                                        Dim newpr(0) As String
+6730:
+                                        newpr(0) = arrTracks.Composer.ToString
+6740:
+                                        f.Tag.Composers = newpr
+6750:
+                                    Catch ex As Exception
+6760:
+                                    End Try 'set Composer
+6770:
+                                    Try
+6780:
+                                        Dim newg(0) As String
+6790:
+                                        newg(0) = arrTracks.Genre.ToString
+6800:
+                                        f.Tag.Genres = newg
+6810:
+                                    Catch ex As Exception
+6820:
+                                    End Try 'Set Genre
+6830:
+                                    Try
+6840:
+                                        f.Tag.Track = arrTracks.TrackNumber
+6850:
+                                    Catch ex As Exception
+6860:
+                                    End Try 'Track Number
+6870:
+                                    Try
+6880:
+                                        f.Tag.Year = arrTracks.Year
+6890:
+                                    Catch ex As Exception
+6900:
+                                    End Try 'Year
+6910:
+                                    Try
+6920:
+                                        f.Tag.Comment = arrTracks.Comments.ToString
+6930:
+                                    Catch ex As Exception
+6940:
+                                    End Try 'Comments
+6950:
+                                    Try
+6960:
+                                        f.Tag.Disc = arrTracks.DiscNumber
+6970:
+                                    Catch ex As Exception
+6980:
+                                    End Try 'get disc number
+6990:
+                                    Try
+7000:
+                                        f.Tag.DiscCount = arrTracks.TotalDiscCount
+7010:
+                                    Catch ex As Exception
+7020:
+                                    End Try ''Get total discs from album
+7030:
+                                    Try
+7040:
+                                        f.Tag.TrackCount = arrTracks.AlbumTrackCount
+7050:
+                                    Catch ex As Exception
+7060:
+                                    End Try 'set album track count
+7070:
+                                    Try
+7080:
+                                        ' Text tags are saved before the cover is added. A failure
+                                        ' while reading or embedding the picture cannot undo them.
+                                        f.Save()
+7090:
+7100:
+                                    Catch ex As Exception
+7110:
+                                    End Try
+7120:
+                                    XPBar0.Value = 100
+7130:
+                                    Try
+7140:
+                                        If sPicPath <> "" Then
+7150:
+                                            Dim newPicture As TagLib.Picture = TagLib.Picture.CreateFromPath(sPicPath)
+                                            ' The album cover is a front cover.
+7160:
+                                            newPicture.Type = TagLib.PictureType.FrontCover
+7170:
+                                            newPicture.Description = "Cover"
+7180:
+                                            ' Replaces every picture already in the file with this
+                                            ' single front cover.
+                                            f.Tag.Pictures = New TagLib.IPicture() {newPicture}
+7190:
+                                            If _DebugMode Then DebugLog("BURNING ARTWORK!")
+7200:
+                                            f.Save()
+7210:
+7220:
+                                            lblCurrentFile.Text = "Embedding album cover into MetaData " & Microsoft.VisualBasic.Left(arrTracks.Title, 90) & " ..."
+7230:
+                                            Application.DoEvents()
+7240:
+                                        Else
+7250:
+7260:
+                                        End If
+7270:
+                                    Catch ex As Exception
+7280:
+                                        If sPicPath = "" Then
+7290:
+7300:
+                                        Else
+7310:
+7320:
+                                        End If
+7330:
+                                    End Try
+7340:
+                                Catch ex As Exception
+7350:
+7360:
+                                End Try 'tags
+7370:
+                            Catch ex As Exception
+7380:
+                            End Try  'hook tags
+7390:
+                        End If
+7400:
+                        Try
+7410:
+                            ' The cover file is removed after every track, so the next track of
+                            ' the same album does not find it in the cache.
+                            If System.IO.File.Exists(sPicPath) Then
+                                System.IO.File.Delete(sPicPath)
+
+                            End If
+7420:
+                        Catch ex As Exception
+7430:
+                        End Try
+7440:
+                        Try
+7450:
+                            If System.IO.File.Exists(CFile) Then
+                                System.IO.File.Delete(CFile)
+
+                            End If
+7460:
+                        Catch ex As Exception
+7470:
+                        End Try
+NextOne:
+7500:
+                        Try 'copy
+7510:
+                            ' For track 3 of 12, this is CInt(25) = 25. Once the bar reaches 100
+                            ' it is not set again.
+                            If XPBar1.Value < 100 Then XPBar1.Value = CInt(CurrentCount / _CopyTracks2.Count * 100)
+7520:
+                        Catch ex As Exception
+7530:
+                        End Try 'copy
+7540:
+                        If perFileCopy Or Not PerformCopy2 Then
+
+7550:
+
+                            Try
+7560:
+7570:
+                            Catch ex As Exception
+7580:
+                            End Try
+7590:
+
+                        End If
+7600:
+                        Application.DoEvents()
+                    End If
+                End If
+7610:
+                xBarLoop.Value = 100
+
+7650:
+                If _DebugMode Then DebugLog("Current Count: " & CurrentCount & "   strlen sTracks2: " & _CopyTracks2.Count)
+
+7660:
+                Try
+7670:
+                    ' Forces a collection on every 10th track (10, 20, 30 …).
+                    If CurrentCount Mod 10 = 0 Then
+7680:
+                        System.GC.Collect()
+7690:
+                    End If
+7700:
+                Catch ex As Exception
+7710:
+                End Try
+
+                Try
+                    ' Kill throws when the file does not exist, so the error is ignored.
+                    Kill(System.IO.Path.GetTempPath & "____j.tmp")
+                Catch ex As Exception
+                End Try
+7720:
+            Next
+
+cxl:
+7810:
+            XPBar1.Value = 100
+7820:
+            ' The form is enlarged and the error list shown only when something was logged.
+            If lstErrors.Items.Count > 0 Then
+7830:
+                Me.Height = 400
+                lstErrors.Visible = True
+7840:
+            End If
+7850:
+            lstErrors.Refresh()
+7860:
+            lblCurrentFile.Text = "Export finished @ " & iNow & " - " & "completed" & " @ " & GetTime()
+7870:
+            Me.Refresh()
+7880:
+            My.Forms.frmStart.Refresh()
+7890:
+            lblCopying.Text = "Stopping"
+7900:
+            cmdCancel.Text = "Cancel"
+7910:
+            DebugLog("-----------------------End of Export-----------------------")
+7920:
+            DebugLog("*******************************************")
+7930:
+            cmdCancel.Enabled = True
+7940:
+            ' Clears the busy flag set at the start. It is not reset when the outer Catch handles
+            ' an exception.
+            _bInCopyFunction = False
+7950:
+            tmrTimer1.Enabled = False
+7960:
+            xBarLoop.Value = 100
+            Me.picAnimateBalls.Image = My.Resources.static_progress
+            If _DebugMode Then DebugLog("tmrCopyFiles_Tick")
+            If _DebugMode Then DebugLog("1")
+            If _DebugMode Then DebugLog("tmrCopyFiles_Tick")
+
+7970:
+            If _DebugMode Then DebugLog("tmrCopyFiles_Tick After Loop Completed")
+7980:
+
+
+        Catch ex As Exception
+8010:
+            ' Erl() returns the last numeric label passed before the exception. That label is the
+            ' only step marker in this log line.
+            DebugLog(Err.Description & " tmrCopyFiles_Tick" & Erl())
+
+8020:
+            ReportCrash(ex)
+8030:
+        End Try
+    End Sub
+
+
+End Class

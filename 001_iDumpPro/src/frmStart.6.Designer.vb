@@ -1,0 +1,49 @@
+Partial Class frmStart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDebugOn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSearchForiPods As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtOutPutFormat As System.Windows.Forms.ComboBox
+    Friend WithEvents GoClassicProToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuExit2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuActionMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCopy2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSearch2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLanguageMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEnglish2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGerman2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSpanish2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpdoc2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSupport2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGoClassicPro As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDebugOn2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuAbout2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents sBarStatus2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sBarSongs2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sBarSelected2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sBarProgress2 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents tmrListenForDevices As System.Windows.Forms.Timer
+    Friend WithEvents BGfindDevices As System.ComponentModel.BackgroundWorker
+    Private WithEvents ButClearSearch As System.Windows.Forms.PictureBox
+    Friend WithEvents splitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents TabDest As System.Windows.Forms.TabControl
+    Friend WithEvents TabDestPC As System.Windows.Forms.TabPage
+    Friend WithEvents TabDestDevice As System.Windows.Forms.TabPage
+    Friend WithEvents FRconversion As System.Windows.Forms.GroupBox
+    Friend WithEvents cboEncodeMode As System.Windows.Forms.ComboBox
+    Friend WithEvents cboQuality As System.Windows.Forms.ComboBox
+    Friend WithEvents lblAudioQuality As System.Windows.Forms.Label
+    Friend WithEvents lblAudioEncodeMode As System.Windows.Forms.Label
+    Friend WithEvents cboAudioFormat As System.Windows.Forms.ComboBox
+    Friend WithEvents lblAudioConversionType As System.Windows.Forms.Label
+    Private WithEvents butClearDestSearch As System.Windows.Forms.PictureBox
+    Friend WithEvents cboDestPlaylists As System.Windows.Forms.ComboBox
+End Class

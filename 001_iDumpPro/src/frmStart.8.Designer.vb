@@ -1,0 +1,53 @@
+Partial Class frmStart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents olvAlbum As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvGenre As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvYear As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvRating As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvComment As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvDescriptionText As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvBitrate As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvMediaType As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvFileSize As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvIsCompilation As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvTrackNumber As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvTotalTracks As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvDiscNumber As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvTotalDiscCount As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvDateAdded As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvLength As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvFilePath As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvId As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvDBId As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvFileType As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvTag As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuCheckForUpdate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuPopupSelect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrUpdateSelected As System.Windows.Forms.Timer
+    Friend WithEvents butPCNewFolder As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents chkCreateXML As System.Windows.Forms.CheckBox
+    Friend WithEvents mnuRissian As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuChinese As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuJapanese As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabSrcExplorer As System.Windows.Forms.TabPage
+    Friend WithEvents TabSrcRipCD As System.Windows.Forms.TabPage
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cmdSrcExplorerStart As System.Windows.Forms.Button
+    Friend WithEvents ShellSrcExplorerFolders As Jam.Shell.ShellTreeView
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cmdSrcRipCDStart As System.Windows.Forms.Button
+    Friend WithEvents TabSrciTunes As System.Windows.Forms.TabPage
+    Friend WithEvents cmdSrcStartiTunesCopy As System.Windows.Forms.Button
+    Friend WithEvents splitSrcExplorer As System.Windows.Forms.SplitContainer
+    Friend WithEvents shellSrcExplorerFiles As Jam.Shell.ShellListView
+    Friend WithEvents ContextSrcExplorerFiles As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ContextSrcFileSelect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextSrcFileDeselect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ContextSrcFileSelAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextSrcFileDeSelAll As System.Windows.Forms.ToolStripMenuItem
+End Class

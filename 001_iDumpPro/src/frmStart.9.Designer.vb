@@ -1,0 +1,52 @@
+Partial Class frmStart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ShellControlSrcExplorer As Jam.Shell.ShellControlConnector
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents cboSrcITunes As System.Windows.Forms.ComboBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtSrcItunesSearch As System.Windows.Forms.TextBox
+    Friend WithEvents olvSrciTunes As BrightIdeasSoftware.FastDataListView
+    Friend WithEvents OlvColumn1 As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvSrcItunesGetXTN As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents OlvColumn36 As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents OlvColumn37 As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents OlvColumn38 As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents OlvColumn39 As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents OlvColumn40 As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvSrcRipCD As BrightIdeasSoftware.FastDataListView
+    Friend WithEvents olvSrcRipCDCheck As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvSrcRipCDGetXTN As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvSrcRipCDTitle As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvSrcRipCDDuration As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvSrcRipCDIndex As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents lblLabel12 As System.Windows.Forms.Label
+    Friend WithEvents cboRipCDdrives As System.Windows.Forms.ComboBox
+    Friend WithEvents txtRipCDYear As System.Windows.Forms.TextBox
+    Friend WithEvents txtRipCDArtist As System.Windows.Forms.TextBox
+    Friend WithEvents txtRipCDGenre As System.Windows.Forms.TextBox
+    Friend WithEvents txtRipCDAlbum As System.Windows.Forms.TextBox
+    Friend WithEvents cmdRipCDRefresh As System.Windows.Forms.Button
+    Friend WithEvents chkCompilationCD As System.Windows.Forms.CheckBox
+    Friend WithEvents audioSoundRecorder1RipCD As AudioSoundRecorder.AudioSoundRecorder
+    Friend WithEvents picSrcRipCd As System.Windows.Forms.PictureBox
+    Friend WithEvents mnuPopUpRipCd As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SearchDrivesForAudioCDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrButtons As System.Windows.Forms.Timer
+    Friend WithEvents mnuActionArtwork As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuActionArtworkFromSource As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuActionArtworkFromAmazon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrResetStatusBar As System.Windows.Forms.Timer
+End Class
