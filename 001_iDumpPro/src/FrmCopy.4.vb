@@ -11,7 +11,7 @@ Imports PodLib.IPodDevice.Components.Sync
 Partial Public Class FrmCopy
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmCopy_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FrmCopy_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         ' Any failing step is logged and skipped, and the rest of the setup still runs.
         On Error GoTo errorhandler
         Me.Height = 188

@@ -5,6 +5,12 @@
 Public Class FrmCopyError
     Inherits System.Windows.Forms.Form
 
+    ' The answers that the copy forms read back from _Action.
+    Private Const wordAction1 As String = "Overwrite File"
+    Private Const wordActionAll1 As String = "Overwrite All"
+    Private Const wordAction3 As String = "Don't Overwrite File"
+    Private Const wordActionAll2 As String = "Don't Overwrite All"
+
     ''' <summary>
     ''' Disabled on its first tick, so the timer fires once, about a second after the form is
     ''' created.

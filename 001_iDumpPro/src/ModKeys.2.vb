@@ -1,9 +1,9 @@
 Partial Module ModKeys
-    Friend Class KeyEntry
-        Public Value As String
-        Public Function Matches(s As String) As Boolean
+    Friend Class BuildData
+        Public Key As String
+        Public Function CompareCode(s As String) As Boolean
             ' VB string equality treats Nothing and an empty string as equal.
-            Return s = Value
+            Return s = Key
         End Function
     End Class
 End Module

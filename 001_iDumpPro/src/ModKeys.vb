@@ -13,6 +13,26 @@ Partial Module ModKeys
 
 
 
+    ''' <summary>
+    ''' Loads the table of issued keys' codes. This copy ships none, so the table stays empty and
+    ''' no code is found in it.
+    ''' </summary>
+    Public Sub initKeys()
+        Array.Clear(Keys, 0, Keys.Length)
+    End Sub
+
+    ''' <summary>
+    ''' Days of the trial used so far, counted from the first day the program ran on this account.
+    ''' </summary>
+    Public Function Stored_DaysLeft() As Object
+        Dim firstRun As String = GetSetting("PodSafe", "Registration", "FirstRun", "")
+        If firstRun = "" Then
+            firstRun = Today.ToString("yyyy-MM-dd")
+            SaveSetting("PodSafe", "Registration", "FirstRun", firstRun)
+        End If
+        Return DateDiff(DateInterval.Day, Date.ParseExact(firstRun, "yyyy-MM-dd", Nothing), Today)
+    End Function
+
     Public Function isTrialExpired() As Boolean
         Dim ds_ As Object = Stored_DaysLeft()
         If ds_.ToString > 7 Then Return True

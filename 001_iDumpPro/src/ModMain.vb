@@ -133,6 +133,7 @@ Module ModMain
             artworkBitmap = Nothing
         Catch ex As Exception
         End Try
+        If System.IO.File.Exists(cacheImagePath) Then Return cacheImagePath
     End Function
 
     ''' <summary>
@@ -174,7 +175,7 @@ Module ModMain
         If oldTagFile.Tag.IsEmpty = False Then
             Try
                 oldTagFile.GetTag(TagTypes.Id3v2)
-                Dim img As Image = PictureToImage(oldTagFile.Tag.Pictures(0))
+                Dim img As System.Drawing.Image = PictureToImage(oldTagFile.Tag.Pictures(0))
                 If Not System.IO.File.Exists(sNewName) Then
                     img.Save(sNewName)
                 End If
@@ -189,9 +190,9 @@ Module ModMain
     ''' <summary>
     ''' Returns Nothing on any failure, including a picture with no data.
     ''' </summary>
-    Public Function PictureToImage(ByVal pic As IPicture) As Image
+    Public Function PictureToImage(ByVal pic As IPicture) As System.Drawing.Image
         Try
-            Dim newPicture As Image = Nothing
+            Dim newPicture As System.Drawing.Image = Nothing
             Using ms As New MemoryStream(pic.Data.Data.Length)
                 ms.Write(pic.Data.Data, 0, pic.Data.Data.Length)
                 ms.Flush()

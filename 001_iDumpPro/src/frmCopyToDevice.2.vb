@@ -11,6 +11,13 @@ Partial Public Class frmCopyToDevice
     ''' Each message sits at a fixed index, so inserting or moving an entry changes which text a
     ''' given index yields.
     ''' </summary>
+    ''' <summary>
+    ''' The error text for a key of the list below; the key itself is the text.
+    ''' </summary>
+    Private Function es(ByVal key As Object) As String
+        Return CStr(key)
+    End Function
+
     Sub MakeErrorList()
         sLastError(0) = es("OperationCanceled")
         sLastError(1) = es("UnableToFindCDROM")
@@ -142,7 +149,7 @@ errorHandler:
         ' Returns Nothing when the variable named by es("Temp") is not defined.
         GetTempDirectory = Environment.GetEnvironmentVariable(es("Temp"))
     End Function
-    Private Sub frmCopyToDevice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmCopyToDevice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Height = 212
 1070:   Try
 1080:       System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False

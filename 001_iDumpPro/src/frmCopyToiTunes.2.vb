@@ -3,7 +3,6 @@ Imports System.IO
 Partial Public Class frmCopyToiTunes
     Inherits System.Windows.Forms.Form
 
-    Private sLastError As Object()
 
     Private Function FileCopyBuffer(ByVal sSource As String, ByVal sDest As String) As String
         Try
@@ -189,7 +188,7 @@ L0:
         DebugLog(Err.Description & My.Resources.str_ClassMethod40 & Erl())
         Resume Next
     End Sub
-    Private Sub frmCopyToiTunes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmCopyToiTunes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Height = 188
         On Error GoTo L0
 10:     Control.CheckForIllegalCrossThreadCalls = False

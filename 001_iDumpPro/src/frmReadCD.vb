@@ -436,4 +436,23 @@ Public Class frmReadCD
 
     End Sub
 
+    ''' <summary>
+    ''' The ripping of the current track: XPBar0 shows the rip, xBarLoop each step of it.
+    ''' </summary>
+    Private Sub audioSoundRecorder1RipCD_CdRippingPercentage(ByVal sender As Object, ByVal e As AudioSoundRecorder.CdRippingPercEventArgs)
+        XPBar0.Value = Math.Min(100, e.nCdRippingPercentage)
+    End Sub
+
+    Private Sub audioSoundRecorder1RipCD_CdRippingNormalizePercentage(ByVal sender As Object, ByVal e As AudioSoundRecorder.CdRippingPercEventArgs)
+        xBarLoop.Value = Math.Min(100, e.nCdRippingPercentage)
+    End Sub
+
+    Private Sub audioSoundRecorder1RipCD_CdRippingEncodePercentage(ByVal sender As Object, ByVal e As AudioSoundRecorder.CdRippingPercEventArgs)
+        xBarLoop.Value = Math.Min(100, e.nCdRippingPercentage)
+    End Sub
+
+    Private Sub audioSoundRecorder1RipCD_CdRippingTrackExtractPercentage(ByVal sender As Object, ByVal e As AudioSoundRecorder.CdRippingPercEventArgs)
+        xBarLoop.Value = Math.Min(100, e.nCdRippingPercentage)
+    End Sub
+
 End Class

@@ -34,7 +34,7 @@ Partial Class frmStart
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.olvSrcRipCD.BackColor = System.Drawing.Color.White
         Me.olvSrcRipCD.CheckBoxes = true
-        Me.olvSrcRipCD.CheckedAspectName = "Selected"
+        Me.olvSrcRipCD.CheckedAspectName = "Checked"
         Me.olvSrcRipCD.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.olvSrcRipCDCheck, Me.olvSrcRipCDGetXTN, Me.olvSrcRipCDTitle, Me.olvSrcRipCDDuration, Me.olvSrcRipCDIndex})
         Me.olvSrcRipCD.DataSource = Nothing
         Me.olvSrcRipCD.EmptyListMsg = "No Audio Tracks found !"
@@ -60,15 +60,15 @@ Partial Class frmStart
         Me.olvSrcRipCD.UseFiltering = true
         Me.olvSrcRipCD.View = System.Windows.Forms.View.Details
         Me.olvSrcRipCD.VirtualMode = true
-		Me.olvSrcRipCDCheck.AspectName = "Selected"
+		Me.olvSrcRipCDCheck.AspectName = "Checked"
 		Me.olvSrcRipCDCheck.Text = ""
         Me.olvSrcRipCDCheck.Width = 20
 		Me.olvSrcRipCDGetXTN.AspectName = "MP3"
         Me.olvSrcRipCDGetXTN.IsEditable = false
 		Me.olvSrcRipCDGetXTN.Text = ""
         Me.olvSrcRipCDGetXTN.Width = 20
-		Me.olvSrcRipCDTitle.AspectName = "Titel"
-		Me.olvSrcRipCDTitle.ImageAspectName = "Titel"
+		Me.olvSrcRipCDTitle.AspectName = "Title"
+		Me.olvSrcRipCDTitle.ImageAspectName = "Title"
         Me.olvSrcRipCDTitle.IsEditable = false
 		Me.olvSrcRipCDTitle.Text = "Titel"
         Me.olvSrcRipCDTitle.Width = 297

@@ -10,7 +10,7 @@ Partial Public Class frmStart
     ''' start last. The handler has no outer Try, so an exception that escapes stops it partway
     ''' through.
     ''' </summary>
-    Private Sub frmStart_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub frmStart_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' Evaluated once per load. Nothing in this handler reads it again.
         AppIsRegistered = isRegistered()
         Try

@@ -51,6 +51,15 @@ namespace iTunesLibraryEditor
         DigitalBooklet = 16,
         MusicVideo = 32,
         TVShow = 64,
+
+        /// <summary>
+        /// The names the iPod side uses: Audio is Music, Podcast is AudioPodcast, VideoNoVideo is
+        /// media kind 0; iTunesU has no other name.
+        /// </summary>
+        Audio = Music,
+        Podcast = AudioPodcast,
+        VideoNoVideo = Application,
+        iTunesU = 0x200000,
     }
 
     /// <summary>

@@ -1604,5 +1604,593 @@ Namespace My.Resources
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
+        
+        Friend ReadOnly Property str_ClassMethod40() As String
+            Get
+                Return ResourceManager.GetString("str_ClassMethod40", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_CopyOniPod4() As String
+            Get
+                Return ResourceManager.GetString("str_CopyOniPod4", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_CopyOniPod5() As String
+            Get
+                Return ResourceManager.GetString("str_CopyOniPod5", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_GrabCd17() As String
+            Get
+                Return ResourceManager.GetString("str_GrabCd17", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_InstallingLower1() As String
+            Get
+                Return ResourceManager.GetString("str_InstallingLower1", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_btnCANCEL() As String
+            Get
+                Return ResourceManager.GetString("str_btnCANCEL", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy002() As String
+            Get
+                Return ResourceManager.GetString("str_cpy002", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy003() As String
+            Get
+                Return ResourceManager.GetString("str_cpy003", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy004() As String
+            Get
+                Return ResourceManager.GetString("str_cpy004", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy006() As String
+            Get
+                Return ResourceManager.GetString("str_cpy006", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy007() As String
+            Get
+                Return ResourceManager.GetString("str_cpy007", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy008() As String
+            Get
+                Return ResourceManager.GetString("str_cpy008", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy009() As String
+            Get
+                Return ResourceManager.GetString("str_cpy009", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy010() As String
+            Get
+                Return ResourceManager.GetString("str_cpy010", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy011() As String
+            Get
+                Return ResourceManager.GetString("str_cpy011", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy012() As String
+            Get
+                Return ResourceManager.GetString("str_cpy012", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy013() As String
+            Get
+                Return ResourceManager.GetString("str_cpy013", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy014() As String
+            Get
+                Return ResourceManager.GetString("str_cpy014", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy015() As String
+            Get
+                Return ResourceManager.GetString("str_cpy015", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy016() As String
+            Get
+                Return ResourceManager.GetString("str_cpy016", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy017() As String
+            Get
+                Return ResourceManager.GetString("str_cpy017", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy018() As String
+            Get
+                Return ResourceManager.GetString("str_cpy018", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy019() As String
+            Get
+                Return ResourceManager.GetString("str_cpy019", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy020() As String
+            Get
+                Return ResourceManager.GetString("str_cpy020", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy021() As String
+            Get
+                Return ResourceManager.GetString("str_cpy021", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy022() As String
+            Get
+                Return ResourceManager.GetString("str_cpy022", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy023() As String
+            Get
+                Return ResourceManager.GetString("str_cpy023", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy024() As String
+            Get
+                Return ResourceManager.GetString("str_cpy024", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy025() As String
+            Get
+                Return ResourceManager.GetString("str_cpy025", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy026() As String
+            Get
+                Return ResourceManager.GetString("str_cpy026", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy027() As String
+            Get
+                Return ResourceManager.GetString("str_cpy027", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy028() As String
+            Get
+                Return ResourceManager.GetString("str_cpy028", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy029() As String
+            Get
+                Return ResourceManager.GetString("str_cpy029", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy030() As String
+            Get
+                Return ResourceManager.GetString("str_cpy030", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy031() As String
+            Get
+                Return ResourceManager.GetString("str_cpy031", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy032() As String
+            Get
+                Return ResourceManager.GetString("str_cpy032", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy033() As String
+            Get
+                Return ResourceManager.GetString("str_cpy033", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy034() As String
+            Get
+                Return ResourceManager.GetString("str_cpy034", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy035() As String
+            Get
+                Return ResourceManager.GetString("str_cpy035", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy036() As String
+            Get
+                Return ResourceManager.GetString("str_cpy036", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy037() As String
+            Get
+                Return ResourceManager.GetString("str_cpy037", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy038() As String
+            Get
+                Return ResourceManager.GetString("str_cpy038", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy039() As String
+            Get
+                Return ResourceManager.GetString("str_cpy039", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy040() As String
+            Get
+                Return ResourceManager.GetString("str_cpy040", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy041() As String
+            Get
+                Return ResourceManager.GetString("str_cpy041", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy042() As String
+            Get
+                Return ResourceManager.GetString("str_cpy042", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy043() As String
+            Get
+                Return ResourceManager.GetString("str_cpy043", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy044() As String
+            Get
+                Return ResourceManager.GetString("str_cpy044", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy045() As String
+            Get
+                Return ResourceManager.GetString("str_cpy045", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy046() As String
+            Get
+                Return ResourceManager.GetString("str_cpy046", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy047() As String
+            Get
+                Return ResourceManager.GetString("str_cpy047", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy048() As String
+            Get
+                Return ResourceManager.GetString("str_cpy048", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy049() As String
+            Get
+                Return ResourceManager.GetString("str_cpy049", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy050() As String
+            Get
+                Return ResourceManager.GetString("str_cpy050", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy051() As String
+            Get
+                Return ResourceManager.GetString("str_cpy051", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy052() As String
+            Get
+                Return ResourceManager.GetString("str_cpy052", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy053() As String
+            Get
+                Return ResourceManager.GetString("str_cpy053", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy054() As String
+            Get
+                Return ResourceManager.GetString("str_cpy054", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy055() As String
+            Get
+                Return ResourceManager.GetString("str_cpy055", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy056() As String
+            Get
+                Return ResourceManager.GetString("str_cpy056", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy057() As String
+            Get
+                Return ResourceManager.GetString("str_cpy057", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy058() As String
+            Get
+                Return ResourceManager.GetString("str_cpy058", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy059() As String
+            Get
+                Return ResourceManager.GetString("str_cpy059", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy060() As String
+            Get
+                Return ResourceManager.GetString("str_cpy060", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy061() As String
+            Get
+                Return ResourceManager.GetString("str_cpy061", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy062() As String
+            Get
+                Return ResourceManager.GetString("str_cpy062", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy063() As String
+            Get
+                Return ResourceManager.GetString("str_cpy063", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy064() As String
+            Get
+                Return ResourceManager.GetString("str_cpy064", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy065() As String
+            Get
+                Return ResourceManager.GetString("str_cpy065", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy066() As String
+            Get
+                Return ResourceManager.GetString("str_cpy066", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy067() As String
+            Get
+                Return ResourceManager.GetString("str_cpy067", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy068() As String
+            Get
+                Return ResourceManager.GetString("str_cpy068", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy069() As String
+            Get
+                Return ResourceManager.GetString("str_cpy069", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy070() As String
+            Get
+                Return ResourceManager.GetString("str_cpy070", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy071() As String
+            Get
+                Return ResourceManager.GetString("str_cpy071", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy072() As String
+            Get
+                Return ResourceManager.GetString("str_cpy072", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy073() As String
+            Get
+                Return ResourceManager.GetString("str_cpy073", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy074() As String
+            Get
+                Return ResourceManager.GetString("str_cpy074", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy075() As String
+            Get
+                Return ResourceManager.GetString("str_cpy075", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy076() As String
+            Get
+                Return ResourceManager.GetString("str_cpy076", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy077() As String
+            Get
+                Return ResourceManager.GetString("str_cpy077", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy078() As String
+            Get
+                Return ResourceManager.GetString("str_cpy078", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy079() As String
+            Get
+                Return ResourceManager.GetString("str_cpy079", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy080() As String
+            Get
+                Return ResourceManager.GetString("str_cpy080", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy081() As String
+            Get
+                Return ResourceManager.GetString("str_cpy081", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy082() As String
+            Get
+                Return ResourceManager.GetString("str_cpy082", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy083() As String
+            Get
+                Return ResourceManager.GetString("str_cpy083", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy084() As String
+            Get
+                Return ResourceManager.GetString("str_cpy084", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy085() As String
+            Get
+                Return ResourceManager.GetString("str_cpy085", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy086() As String
+            Get
+                Return ResourceManager.GetString("str_cpy086", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy087() As String
+            Get
+                Return ResourceManager.GetString("str_cpy087", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy088() As String
+            Get
+                Return ResourceManager.GetString("str_cpy088", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy089() As String
+            Get
+                Return ResourceManager.GetString("str_cpy089", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy090() As String
+            Get
+                Return ResourceManager.GetString("str_cpy090", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_cpy091() As String
+            Get
+                Return ResourceManager.GetString("str_cpy091", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_iPodNoAssign() As String
+            Get
+                Return ResourceManager.GetString("str_iPodNoAssign", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_userCOLUMN19() As String
+            Get
+                Return ResourceManager.GetString("str_userCOLUMN19", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property str_userCOLUMN23() As String
+            Get
+                Return ResourceManager.GetString("str_userCOLUMN23", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace
