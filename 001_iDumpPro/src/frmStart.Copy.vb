@@ -69,9 +69,7 @@ Partial Public Class frmStart
         _CopyTracks.Clear()
         _CopyTracks2.Clear()
         If bRipped Then
-            For Each item As clsRipCDItem In olvSrcRipCD.CheckedObjects
-                If File.Exists(item.Index) Then _CopyTracks2.Add(MakeNewTrack(item.Index))
-            Next
+            _CopyTracks2.AddRange(RippedTracks())
         Else
             Select Case TabSrcSelected
                 Case "iPod"

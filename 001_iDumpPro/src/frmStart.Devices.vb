@@ -175,14 +175,15 @@ Partial Public Class frmStart
 
     ''' <summary>
     ''' Shows only the tracks whose title, artist or album holds the text, in any case; an empty
-    ''' text shows them all.
+    ''' text shows them all. A track without a Title property gives its text through rowText.
     ''' </summary>
-    Private Sub FilterTracks(ByVal olv As ObjectListView, ByVal sText As String)
+    Private Sub FilterTracks(ByVal olv As ObjectListView, ByVal sText As String, Optional ByVal rowText As Func(Of Object, String) = Nothing)
+        If rowText Is Nothing Then rowText = Function(row) row.Title & " " & row.Artist & " " & row.Album
         olv.UseFiltering = True
         If sText.Trim = "" Then
             olv.ModelFilter = Nothing
         Else
-            olv.ModelFilter = New ModelFilter(Function(row) (row.Title & " " & row.Artist & " " & row.Album).IndexOf(sText.Trim, StringComparison.OrdinalIgnoreCase) >= 0)
+            olv.ModelFilter = New ModelFilter(Function(row) rowText(row).IndexOf(sText.Trim, StringComparison.OrdinalIgnoreCase) >= 0)
         End If
     End Sub
 #End Region
