@@ -113,17 +113,19 @@ Partial Public Class frmStart
 
 #Region "The iPod's songs"
     ''' <summary>
-    ''' Choosing an iPod reads its songs and playlists on BackgroundWorker1.
+    ''' Choosing an iPod reads its songs and playlists on BackgroundWorker1; an iPod chosen while
+    ''' another is read is read next.
     ''' </summary>
     Private Sub cboiDevices_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboiDevices.SelectedIndexChanged
-        If cboiDevices.SelectedIndex < 0 OrElse BackgroundWorker1.IsBusy Then Exit Sub
+        If cboiDevices.SelectedIndex < 0 Then Exit Sub
         _iPod = _iPods(cboiDevices.SelectedIndex)
         SetStatus("Reading " & _iPod.Name & "...")
-        BackgroundWorker1.RunWorkerAsync(_iPod)
+        If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync(_iPod)
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        e.Result = CType(e.Argument, PodLib.IPod).Playlists.ToList
+        Dim pod As PodLib.IPod = CType(e.Argument, PodLib.IPod)
+        e.Result = New Object() {pod, pod.Playlists.ToList}
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -131,9 +133,14 @@ Partial Public Class frmStart
             SetStatus("Unable to read the iPod: " & e.Error.Message)
             Exit Sub
         End If
+        Dim result() As Object = CType(e.Result, Object())
+        If result(0) IsNot _iPod Then
+            BackgroundWorker1.RunWorkerAsync(_iPod)
+            Exit Sub
+        End If
         SetTrackAspects(olvTitle, olvArtist, olvAlbum, olvGenre, olvYear)
         cboPlaylists.Items.Clear()
-        For Each pl As PodLib.Parsers.iTunesDB.Playlist In CType(e.Result, List(Of PodLib.Parsers.iTunesDB.Playlist))
+        For Each pl As PodLib.Parsers.iTunesDB.Playlist In CType(result(1), List(Of PodLib.Parsers.iTunesDB.Playlist))
             cboPlaylists.Items.Add(pl.Name)
         Next
         If cboPlaylists.Items.Count > 0 Then cboPlaylists.SelectedIndex = 0

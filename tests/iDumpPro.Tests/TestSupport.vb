@@ -84,7 +84,7 @@ Module TestSupport
             SaveSetting("iDumpPro", "Settings", "IPODCheckSetting", True)
             Answering(Of frmRegistration)(Sub(r) r.butContinue.PerformClick(), Sub()
                                                                                   f.Show()
-                                                                                  WaitFor(Function() Not gIsLoading)
+                                                                                  WaitFor(Function() f.tmrUpdateSelected.Enabled AndAlso Not f.BGfindDevices.IsBusy)
                                                                               End Sub)
         End If
         Return f
