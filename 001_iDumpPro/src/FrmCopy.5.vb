@@ -746,17 +746,17 @@ SkipEmptySpot2:
 3280:
                             Try
 3290:
-                                CCopy = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "Artist", sFile, 1, -1)
+                                CCopy = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "Artist", sFile, 1, -1, CompareMethod.Text)
 3300:
-                                CCopy = Replace(CCopy, "Album", sAlbum, 1, -1)
+                                CCopy = Replace(CCopy, "Album", sAlbum, 1, -1, CompareMethod.Text)
 3310:
-                                CCopy = Replace(CCopy, "Title", tTitle, 1, -1)
+                                CCopy = Replace(CCopy, "Title", tTitle, 1, -1, CompareMethod.Text)
 3320:
-                                CCopy = Replace(CCopy, "Genre", sGenre, 1, -1)
+                                CCopy = Replace(CCopy, "Genre", sGenre, 1, -1, CompareMethod.Text)
 3330:
-                                CCopy = Replace(CCopy, "TrackNumber", sTrackNum, 1, -1)
+                                CCopy = Replace(CCopy, "TrackNumber", sTrackNum, 1, -1, CompareMethod.Text)
 3340:
-                                CCopy = Replace(CCopy, "Year", sYear, 1, -1)
+                                CCopy = Replace(CCopy, "Year", sYear, 1, -1, CompareMethod.Text)
 3350:
                                 CCopy = GetCleanFile(CCopy, False, False)
 3360:
@@ -766,17 +766,17 @@ SkipEmptySpot2:
 3380:
                             Try
 3390:
-                                OFile = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "Artist", sFile, 1, -1)
+                                OFile = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "Artist", sFile, 1, -1, CompareMethod.Text)
 3400:
-                                OFile = Replace(OFile, "Title", "")
+                                OFile = Replace(OFile, "Title", "", 1, -1, CompareMethod.Text)
 3410:
-                                OFile = Replace(OFile, "Album", sAlbum, 1, -1)
+                                OFile = Replace(OFile, "Album", sAlbum, 1, -1, CompareMethod.Text)
 3420:
-                                OFile = Replace(OFile, "Genre", sGenre, 1, -1)
+                                OFile = Replace(OFile, "Genre", sGenre, 1, -1, CompareMethod.Text)
 3430:
-                                OFile = Replace(OFile, "TrackNumber", sTrackNum, 1, -1)
+                                OFile = Replace(OFile, "TrackNumber", sTrackNum, 1, -1, CompareMethod.Text)
 3440:
-                                OFile = Replace(OFile, "Year", sYear, 1, -1)
+                                OFile = Replace(OFile, "Year", sYear, 1, -1, CompareMethod.Text)
 3450:
                             Catch ex As Exception
 3460:

@@ -555,12 +555,12 @@ Partial Public Class FrmCopy
                                 ' values, and the whole result is cleaned once more with
                                 ' different flags.
                                 Try
-3290:                                   sNewFile = Replace(frmStart.txtOutPutFormat.Text, "", sCommonArtist)
-3300:                                   sNewFile = Replace(sNewFile, "", sCommonAlbum)
-3310:                                   sNewFile = Replace(sNewFile, "", sCommonTitle)
-3320:                                   sNewFile = Replace(sNewFile, "", sCommonGenre)
-3330:                                   sNewFile = Replace(sNewFile, "", sCommonTrackNumber)
-3340:                                   sNewFile = Replace(sNewFile, "", sCommonYear)
+3290:                                   sNewFile = Replace(frmStart.txtOutPutFormat.Text, "Artist", sCommonArtist, 1, -1, CompareMethod.Text)
+3300:                                   sNewFile = Replace(sNewFile, "Album", sCommonAlbum, 1, -1, CompareMethod.Text)
+3310:                                   sNewFile = Replace(sNewFile, "Title", sCommonTitle, 1, -1, CompareMethod.Text)
+3320:                                   sNewFile = Replace(sNewFile, "Genre", sCommonGenre, 1, -1, CompareMethod.Text)
+3330:                                   sNewFile = Replace(sNewFile, "TrackNumber", sCommonTrackNumber, 1, -1, CompareMethod.Text)
+3340:                                   sNewFile = Replace(sNewFile, "Year", sCommonYear, 1, -1, CompareMethod.Text)
 3350:                                   sNewFile = GetCleanFile(sNewFile, False, False)
 3360:
                                 Catch ex As Exception
@@ -568,12 +568,12 @@ Partial Public Class FrmCopy
                                 End Try
 3380:
                                 Try
-3390:                                   sNewFileObjectOnly = Replace(frmStart.txtOutPutFormat.Text, "", sCommonArtist)
-3400:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "", "")
-3410:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "", sCommonAlbum)
-3420:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "", sCommonGenre)
-3430:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "", sCommonTrackNumber)
-3440:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "", sCommonYear)
+3390:                                   sNewFileObjectOnly = Replace(frmStart.txtOutPutFormat.Text, "Artist", sCommonArtist, 1, -1, CompareMethod.Text)
+3400:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "Title", "", 1, -1, CompareMethod.Text)
+3410:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "Album", sCommonAlbum, 1, -1, CompareMethod.Text)
+3420:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "Genre", sCommonGenre, 1, -1, CompareMethod.Text)
+3430:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "TrackNumber", sCommonTrackNumber, 1, -1, CompareMethod.Text)
+3440:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "Year", sCommonYear, 1, -1, CompareMethod.Text)
 3450:
                                 Catch ex As Exception
 3460:
