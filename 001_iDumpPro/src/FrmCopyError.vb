@@ -41,7 +41,7 @@ ErrorHandler:
     Private Sub XPNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XPNo.Click
         On Error GoTo ErrorHandler
 100:    _Action = wordAction3 'Skip this song/file
-102:    Me.Hide()
+102:    Me.Close()
         Exit Sub
 ErrorHandler:
         Call DebugLog(Err.Description & "." & vbNewLine & "Line #:" & Erl())

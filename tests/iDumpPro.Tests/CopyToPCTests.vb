@@ -1,0 +1,90 @@
+''' <summary>
+''' Copying ticked iPod songs to a folder on the PC, and the answers to a file already there.
+''' </summary>
+Public Class CopyToPCTests
+    Private Shared ReadOnly Pods As String = Path.Combine(Work, "pcpods")
+
+    ''' <summary>
+    ''' Starts the program on an iPod with two songs, the PC folder destination and a naming
+    ''' pattern, and ticks both songs.
+    ''' </summary>
+    Private Shared Function Prepare(ByVal sDest As String) As frmStart
+        If Not Directory.Exists(Pods) Then
+            Dim music As String = Path.Combine(Work, "pcmusic")
+            MakeiPod(Path.Combine(Pods, "P"), "Pod P", MakeAudio(Path.Combine(music, "p1.mp3"), "title=Morning", "artist=Ann", "album=Days", "track=1"),
+                     MakeAudio(Path.Combine(music, "p2.mp3"), "title=Evening", "artist=Ann", "album=Days", "track=2"))
+        End If
+        Environment.SetEnvironmentVariable("PODLIB_DEVICE_FOLDERS", Pods)
+        Dim f As frmStart = StartProgram()
+        f.TabSrc.SelectedTab = f.TabSrcDevice
+        f.TabDest.SelectedTab = f.TabDestiTunes
+        f.TabDest.SelectedTab = f.TabDestPC
+        f.mnuSearchForiPods.PerformClick()
+        WaitFor(Function() Not _bInFindiPods AndAlso Not f.BackgroundWorker1.IsBusy AndAlso f.olvSongs.GetItemCount = 2)
+        f.txtBrowsePath.Text = sDest
+        f.txtOutPutFormat.Text = "TrackNumber Title"
+        f.mnuSelectAll.PerformClick()
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Clicks Copy and waits for the copy window to finish, answering each "already there"
+    ''' question with the given button, then closes the window.
+    ''' </summary>
+    Private Shared Function Copy(ByVal f As frmStart, Optional ByVal answer As Func(Of FrmCopyError, Button) = Nothing, Optional ByVal bCancel As Boolean = False) As Integer
+        Dim asked As Integer = 0
+        Answering(Of FrmCopyError)(Sub(d)
+                                       asked += 1
+                                       answer(d).PerformClick()
+                                   End Sub,
+                                   Sub() Answering(Of FrmCopy)(Sub(c)
+                                                                   If bCancel AndAlso c.cmdCancel.Text = "Cancel" AndAlso c.lblCopying.Text.StartsWith("Copying Track 1") Then c.cmdCancel.PerformClick()
+                                                                   If Not _bInCopyFunction AndAlso c.XPBar1.Value = 100 Then c.Close()
+                                                               End Sub, Sub()
+                                                                            WaitFor(Function() f.cmdCopy.Enabled)
+                                                                            f.cmdCopy.PerformClick()
+                                                                        End Sub))
+        Return asked
+    End Function
+
+    <Fact>
+    Public Sub TickedSongsArriveNamedByThePatternWithTheirTags()
+        Dim sDest As String = Path.Combine(Work, "out1")
+        OnUi(Sub()
+                 Dim f As frmStart = Prepare(sDest)
+                 Copy(f)
+             End Sub)
+        Dim files() As String = Directory.GetFiles(sDest).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray
+        Assert.Equal(New String() {"1 Morning.mp3", "2 Evening.mp3"}, files)
+        Using tf As TagLib.File = TagLib.File.Create(Path.Combine(sDest, "1 Morning.mp3"))
+            Assert.Equal("Morning", tf.Tag.Title)
+            Assert.Equal("Ann", tf.Tag.FirstPerformer)
+            Assert.Equal("Days", tf.Tag.Album)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CancelStopsTheCopyAfterTheCurrentSong()
+        Dim sDest As String = Path.Combine(Work, "out3")
+        OnUi(Sub() Copy(Prepare(sDest), bCancel:=True))
+        Assert.Equal(1, Directory.GetFiles(sDest).Length)
+    End Sub
+
+    <Fact>
+    Public Sub AFileAlreadyThereIsKeptOnNoAndReplacedOnYes()
+        Dim sDest As String = Path.Combine(Work, "out2")
+        Directory.CreateDirectory(sDest)
+        Dim sOld As String = Path.Combine(sDest, "1 Morning.mp3")
+        OnUi(Sub()
+                 Dim f As frmStart = Prepare(sDest)
+                 File.WriteAllText(sOld, "old")
+                 f.optUnattended.Checked = False
+                 Assert.Equal(1, Copy(f, Function(d) d.XPNo))
+                 Assert.Equal("old", File.ReadAllText(sOld))
+                 f.mnuSelectAll.PerformClick()
+                 Assert.Equal(2, Copy(f, Function(d) d.XPYes))
+                 Assert.NotEqual("old", File.ReadAllText(sOld))
+                 f.optUnattended.Checked = True
+             End Sub)
+    End Sub
+End Class
