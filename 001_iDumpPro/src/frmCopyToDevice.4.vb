@@ -232,7 +232,7 @@ Partial Public Class frmCopyToDevice
 2470:               lblCurrentFile.Text = oThisTrack.Artist & " ~ " & oThisTrack.Title
 2480:               System.Windows.Forms.Application.DoEvents()
 
-2490:               If Trim(oThisTrack.FilePath) = "" Or InStr(oThisTrack.FilePath, ":") = 0 Then
+2490:               If Trim(oThisTrack.FilePath) = "" Then
 2500:                   lstErrors.Items.Add(GetTime() & "Error with file path")
 2510:                   lstErrors.Items.Add(GetTime() & " Bad information found for song:" & oThisTrack.Title & " by " & oThisTrack.Artist)
 

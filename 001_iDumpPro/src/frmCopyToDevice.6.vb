@@ -212,7 +212,7 @@ Partial Public Class frmCopyToDevice
 
 2480:           Application.DoEvents()
 
-2490:           If Trim(TrackX.FilePath) = "" Or InStr(TrackX.FilePath, "Stickers") = 0 Then
+2490:           If Trim(TrackX.FilePath) = "" Then
 2500:               lstErrors.Items.Add(GetTime() & "  SOURCE NOT FOUND")
 2510:               lstErrors.Items.Add(GetTime() & " " & TrackX.Title & " by " & TrackX.Artist)
 2520:               ModMain.DebugLog("SOURCE NOT FOUND")

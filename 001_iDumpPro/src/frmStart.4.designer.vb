@@ -309,7 +309,6 @@ Partial Class frmStart
         '
         'cboDestPlaylists
         '
-        Me.cboDestPlaylists.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboDestPlaylists.FormattingEnabled = True
         Me.cboDestPlaylists.Location = New System.Drawing.Point(74, 39)
         Me.cboDestPlaylists.Name = clsAppSettingsF5.LanguagePack.Item(51112)

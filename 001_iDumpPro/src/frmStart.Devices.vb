@@ -132,6 +132,7 @@ Partial Public Class frmStart
             Exit Sub
         End If
         SetTrackAspects(olvTitle, olvArtist, olvAlbum, olvGenre, olvYear)
+        olvSongs.Enabled = True
         cboPlaylists.Items.Clear()
         For Each pl As PodLib.Parsers.iTunesDB.Playlist In CType(e.Result, List(Of PodLib.Parsers.iTunesDB.Playlist))
             cboPlaylists.Items.Add(pl.Name)
