@@ -22,6 +22,9 @@ Partial Public Class frmCopyToiTunes
 
 		'Stop the timer.
 		10: tmrStart.Enabled = False
+		' The iPod's tracks go into the iTunes library through ExportAsXML.
+		ExportAsXML()
+		Exit Sub
 
 		20: XPBar0.Value = 0
 		30: XPBar1.Value = 0

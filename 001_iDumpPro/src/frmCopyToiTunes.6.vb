@@ -98,9 +98,8 @@ Partial Public Class frmCopyToiTunes
                 sDestiTunesQuality = .cboDestiTunesQuality.Text
             End With
 
-            ' The cases must match the combo item text exactly. Unmatched text leaves sSpedFormat
-            ' empty and sCompletedCopiedTrack True, so the conversion path runs with whatever
-            ' format the recorder already had.
+            ' The cases must match the combo item text exactly. Unmatched text, like "No
+            ' Conversion", sends every track through the plain device copy.
             Select Case sDestiTunesConversion
                 Case "No Conversion"
                     ' False sends every track through the plain device copy at 280 instead of the
@@ -144,6 +143,8 @@ Partial Public Class frmCopyToiTunes
                     ElseIf frmStart.cboDestiTunesQuality.Text = "Low" Then
                         audioSoundRecorder1.EncodeFormats.AAC.Quality = 200
                     End If
+                Case Else
+                    sCompletedCopiedTrack = False
             End Select
 
             If _DebugMode = True Then DebugLog("buildplaylist: sDestiTunesConversion:" & sDestiTunesConversion & "/" & sDestiTunesQuality)
@@ -244,9 +245,9 @@ Partial Public Class frmCopyToiTunes
 
                 If _DebugMode = True Then DebugLog("buildplaylist: 0")
 
-                ' Tracks with an empty path, or a path without the text "ipod", are rejected
-                ' before the device is touched. Rejected tracks still count in sCopyTrackNumber.
-                If Trim(iCopy.FilePath) = "" Or InStr(iCopy.FilePath, "ipod") = 0 Then
+                ' Tracks with an empty path, or a path without the text "ipod" in any case, are
+                ' rejected before the device is touched. Rejected tracks still count in sCopyTrackNumber.
+                If Trim(iCopy.FilePath) = "" Or InStr(iCopy.FilePath, "ipod", CompareMethod.Text) = 0 Then
                     lstErrors.Items.Add(GetTime() & "|Error|invalid path: ")
                     lstErrors.Items.Add(GetTime() & "|Error|invalid path: " & iCopy.Title & "|" & iCopy.Artist)
                     DebugLog("Error:track path is not valid")
@@ -266,7 +267,7 @@ Partial Public Class frmCopyToiTunes
 
                     ' Without conversion the file keeps the device's extension. Otherwise the
                     ' extension chosen at 100 is used for every track.
-                    If frmStart.cboDestiTunesConversion.Text = "No Conversion" Then
+                    If sCompletedCopiedTrack = False Then
                         sSpedFormat = IO.Path.GetExtension(iCopy.FilePath)
                     End If
 

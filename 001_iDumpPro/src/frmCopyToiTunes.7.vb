@@ -82,9 +82,9 @@ Partial Public Class frmCopyToiTunes
 
                 iCurrentError = 310
                 ' Encoder settings are set once, before the loop, and every track shares them.
-                ' "None" turns conversion off. The quality choice matters only for MP3 and AAC,
-                ' and any quality text other than Best, Normal or Smallest leaves the recorder's
-                ' current preset or quality unchanged.
+                ' "None", or any text not listed, turns conversion off. The quality choice matters
+                ' only for MP3 and AAC, and any quality text other than Best, Normal or Smallest
+                ' leaves the recorder's current preset or quality unchanged.
                 Select Case sInputEncoderX
                     Case Is = "None"
                         iCurrentError = 320
@@ -172,6 +172,8 @@ Partial Public Class frmCopyToiTunes
                         End If
 
                         iCurrentError = 690
+                    Case Else
+                        bConvert = False
                 End Select
 
 
@@ -261,9 +263,9 @@ Partial Public Class frmCopyToiTunes
                 If _DebugMode Then DebugLog("getting iTunes details")
 
                 iCurrentError = 1400
-                ' A track goes on only when its path is non-blank and contains "://". Any other
-                ' path is listed as an error and the track is skipped.
-                If Trim(oTrack2.FilePath) = "" Or InStr(oTrack2.FilePath, "://") = 0 Then
+                ' A track goes on only when its path is non-blank. A blank path is listed as an
+                ' error and the track is skipped.
+                If Trim(oTrack2.FilePath) = "" Then
                     iCurrentError = 1410
                     lstErrors.Items.Add(GetTime() & " - Cannot open iPod File")
 
@@ -310,7 +312,7 @@ Partial Public Class frmCopyToiTunes
                         ' With no conversion, ext is taken from each source file in turn, so the
                         ' copy keeps its own extension. ext is shared across the loop and is set
                         ' again here for every track.
-                        If My.Forms.frmStart.cboDestiTunesConversion.Text = "None" Then
+                        If bConvert = False Then
                             iCurrentError = 1600
                             ext = IO.Path.GetExtension((oTrack2.FilePath))
                             iCurrentError = 1610

@@ -161,7 +161,6 @@ Partial Class frmStart
         '
         'cboDestiTunesPlayList
         '
-        Me.cboDestiTunesPlayList.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboDestiTunesPlayList.FormattingEnabled = True
         Me.cboDestiTunesPlayList.Location = New System.Drawing.Point(74, 14)
         Me.cboDestiTunesPlayList.Name = clsAppSettingsF5.LanguagePack.Item(50582)
