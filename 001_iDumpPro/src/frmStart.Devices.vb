@@ -140,6 +140,7 @@ Partial Public Class frmStart
         End If
         SetTrackAspects(olvTitle, olvArtist, olvAlbum, olvGenre, olvYear)
         olvSongs.Enabled = True
+        cboPlaylists.Enabled = True
         cboPlaylists.Items.Clear()
         For Each pl As PodLib.Parsers.iTunesDB.Playlist In CType(result(1), List(Of PodLib.Parsers.iTunesDB.Playlist))
             cboPlaylists.Items.Add(pl.Name)
