@@ -1015,11 +1015,12 @@ ExitTrackLoop:
 6790:           End If
 
 6800:           frmStart.cboDestPlaylists.Text = strDestListSelection
-6810:           If strDestListSelection.Trim().ToUpper() = "NONE" Then
+6810:           If strDestListSelection.Trim().ToUpper() = "NONE" OrElse _iPodDest.Playlists.GetPlaylistByName(strDestListSelection) Is Nothing Then
 6820:               frmStart.olvDestSongs.DataSource = _iPodDest.Playlists(0)
 6830:           Else
-                ' A selection of "NONE" in any case binds Playlists(0). Every other selection
-                ' is looked up by name and its BindingTrackList is bound.
+                ' A selection of "NONE" in any case, or one the iPod has no playlist of, binds
+                ' Playlists(0). Every other selection is looked up by name and its
+                ' BindingTrackList is bound.
                 Dim opls As PodLib.Parsers.iTunesDB.Playlist
 6840:               opls = _iPodDest.Playlists.GetPlaylistByName(strDestListSelection)
 

@@ -731,7 +731,7 @@ ALL_DONE:
 
 6800:       frmStart.cboDestPlaylists.Text = ThisPlayList
 
-6810:       If ThisPlayList.Trim.ToUpper = "MASTER (LIBRARY)" Then
+6810:       If ThisPlayList.Trim.ToUpper = "MASTER (LIBRARY)" OrElse ModMain._iPodDest.Playlists.GetPlaylistByName(ThisPlayList) Is Nothing Then
 6820:           frmStart.olvDestSongs.DataSource = ModMain._iPodDest.Playlists(0)
 6830:
             Else
