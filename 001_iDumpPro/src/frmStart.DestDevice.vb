@@ -5,17 +5,19 @@ Partial Public Class frmStart
 
 #Region "The destination iPod"
     ''' <summary>
-    ''' Choosing the destination iPod reads its songs and playlists on BackgroundWorker2.
+    ''' Choosing the destination iPod reads its songs and playlists on BackgroundWorker2; an iPod
+    ''' chosen while another is read is read next.
     ''' </summary>
     Private Sub cboDestiDevices_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboDestiDevices.SelectedIndexChanged
-        If cboDestiDevices.SelectedIndex < 0 OrElse BackgroundWorker2.IsBusy Then Exit Sub
+        If cboDestiDevices.SelectedIndex < 0 Then Exit Sub
         _iPodDest = CType(cboDestiDevices.SelectedItem, clsCBODestiPods).iPod
         SetStatus("Reading " & _iPodDest.Name & "...")
-        BackgroundWorker2.RunWorkerAsync(_iPodDest)
+        If Not BackgroundWorker2.IsBusy Then BackgroundWorker2.RunWorkerAsync(_iPodDest)
     End Sub
 
     Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-        e.Result = CType(e.Argument, PodLib.IPod).Playlists.ToList
+        Dim pod As PodLib.IPod = CType(e.Argument, PodLib.IPod)
+        e.Result = New Object() {pod, pod.Playlists.ToList}
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
@@ -23,10 +25,15 @@ Partial Public Class frmStart
             SetStatus("Unable to read the iPod: " & e.Error.Message)
             Exit Sub
         End If
+        Dim result() As Object = CType(e.Result, Object())
+        If result(0) IsNot _iPodDest Then
+            BackgroundWorker2.RunWorkerAsync(_iPodDest)
+            Exit Sub
+        End If
         SetTrackAspects(OlvDestTitle, OlvDestArtist, OlvDestAlbum, OlvColumn10, OlvColumn11)
         olvDestSongs.Enabled = True
         cboDestPlaylists.Items.Clear()
-        For Each pl As PodLib.Parsers.iTunesDB.Playlist In CType(e.Result, List(Of PodLib.Parsers.iTunesDB.Playlist))
+        For Each pl As PodLib.Parsers.iTunesDB.Playlist In CType(result(1), List(Of PodLib.Parsers.iTunesDB.Playlist))
             cboDestPlaylists.Items.Add(pl.Name)
         Next
         If cboDestPlaylists.Items.Count > 0 Then cboDestPlaylists.SelectedIndex = 0
