@@ -52,9 +52,14 @@ Public Class CopyToPCTests
         Dim sDest As String = Path.Combine(Work, "out1")
         OnUi(Sub()
                  Dim f As frmStart = Prepare(sDest)
+                 f.chkCreateXML.Checked = True
                  Copy(f)
+                 f.chkCreateXML.Checked = False
              End Sub)
-        Dim files() As String = Directory.GetFiles(sDest).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray
+        Dim xml As String = File.ReadAllText(Path.Combine(sDest, "iTunes Music Library.xml"))
+        Assert.Contains("<string>Morning</string>", xml)
+        Assert.Contains("<string>Evening</string>", xml)
+        Dim files() As String = Directory.GetFiles(sDest, "*.mp3").Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray
         Assert.Equal(New String() {"1 Morning.mp3", "2 Evening.mp3"}, files)
         Using tf As TagLib.File = TagLib.File.Create(Path.Combine(sDest, "1 Morning.mp3"))
             Assert.Equal("Morning", tf.Tag.Title)
@@ -86,5 +91,33 @@ Public Class CopyToPCTests
                  Assert.NotEqual("old", File.ReadAllText(sOld))
                  f.optUnattended.Checked = True
              End Sub)
+    End Sub
+    <Fact>
+    Public Sub DestinationFolderAndCopyOptionsAreChosenAndKept()
+        Dim sFolder As String = Path.Combine(Work, "choose")
+        Directory.CreateDirectory(Path.Combine(sFolder, "Sub"))
+        OnUi(Sub()
+                 Dim f As frmStart = StartProgram()
+                 f.TabDest.SelectedTab = f.TabDestPC
+                 f.shellListView1DestPC.Path = Path.Combine(sFolder, "Sub")
+                 InvokeClick(f.shellListView1DestPC)
+                 Assert.Equal(Path.Combine(sFolder, "Sub") & Path.DirectorySeparatorChar, f.txtBrowsePath.Text)
+                 Assert.Equal(f.txtBrowsePath.Text, GetSetting("iDumpPro", "Settings", "OutputFolder"))
+                 InvokeClick(f.cmdDefault)
+                 Assert.EndsWith("iDumpPro" & Path.DirectorySeparatorChar, f.txtBrowsePath.Text)
+                 f.mnuCopyModeFull.PerformClick()
+                 Assert.False(f.mnuCopyModeBuffer.Checked)
+                 Assert.Equal("True", GetSetting("iDumpPro", "Settings", "CopyModeFull"))
+                 f.mnuCopyModeBuffer.PerformClick()
+                 Assert.False(f.mnuCopyModeFull.Checked)
+                 f.cboAudioFormat.SelectedIndex = 3
+                 Assert.True(f.cboQuality.Visible)
+                 f.cboAudioFormat.SelectedIndex = 0
+                 Assert.False(f.cboQuality.Visible)
+             End Sub)
+    End Sub
+
+    Private Shared Sub InvokeClick(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
     End Sub
 End Class
