@@ -653,19 +653,18 @@ Partial Public Class FrmCopy
 2890:
                 Else
 2910:
-                    ' Only tracks whose FilePath contains "D:" in any case go through the export.
+                    ' Only tracks whose FilePath has an extension (a ".") go through the export.
                     ' Other tracks get no output and no entry in lstErrors.
-                    If InStr(arrTracks.FilePath, "D:") = 0 Then
+                    If InStr(arrTracks.FilePath, ".") = 0 Then
 2920:
                     Else
 2940:
-' Walks the start position backwards from the end of FilePath until InStr finds "D:". The result
-' is the last occurrence, matched case-insensitively. The outer InStr test already proved a match
-' exists, so the loop always ends. For "X\D:\Y" (length 6), starts 6, 5 and 4 fail, start 3
-' matches, and dpl becomes "D:\Y".
+' Walks the start position backwards from the end of FilePath until InStr finds ".". The result
+' is the last occurrence, so dpl is the file's extension. The outer InStr test already proved a
+' match exists, so the loop always ends. For "X\a.mp3", dpl becomes ".mp3".
 Loop45:
 2950:
-                        oPos = InStr(CInt(dirName), arrTracks.FilePath, "D:", CompareMethod.Text)
+                        oPos = InStr(CInt(dirName), arrTracks.FilePath, ".", CompareMethod.Text)
 2960:
                         If oPos > 0 Then
 2970:

@@ -246,6 +246,9 @@ INITCONTROLS:
 
         ShellSrcExplorerFolders.SelectedPath = gShellSrcExplorerPath
         LoadItunesXML()
+        ' The tabs shown at start raise no Selected event, so they are taken as chosen here.
+        TabSrc_Selected(TabSrc, New TabControlEventArgs(TabSrc.SelectedTab, TabSrc.SelectedIndex, TabControlAction.Selected))
+        TabDest_Selected(TabDest, New TabControlEventArgs(TabDest.SelectedTab, TabDest.SelectedIndex, TabControlAction.Selected))
         If _DebugMode Then DebugLog(LTrim$(Strings.Left("51.(//=WB!!!Y0HGS06MRSRL42RS5310442O440VUQ133HS334WPLXX239(36(8", 52)))
         SaveSetting(Strings.Left("10013.txt", 5), Strings.Left("15.9IXDLDQLS", 10), Strings.Left("18.ZF9DFXPMLQ3LTS", 14), True)
         ' Timers start only after every control is filled, so their ticks never see half-built

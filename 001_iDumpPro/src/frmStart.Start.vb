@@ -39,7 +39,9 @@ Partial Public Class frmStart
     ''' start.
     ''' </summary>
     Private Sub SaveSettings()
-        If mIsLoading Then Exit Sub
+        ' The designer's naming pattern raises TextChanged before LoadSettings has run; saving
+        ' then would overwrite the saved options with the designer's values.
+        If mIsLoading OrElse Not IsHandleCreated Then Exit Sub
         _CopyArtwork = mnuActionArtworkFromSource.Checked
         _CopyFromAmazon = mnuActionArtworkFromAmazon.Checked
         _IPODScanOnStartUp = mnuSearchForIPodsToolStripMenuItem.Checked
