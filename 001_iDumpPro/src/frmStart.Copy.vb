@@ -136,6 +136,13 @@ Partial Public Class frmStart
         If Directory.Exists(sPath) Then SetOutputFolder(sPath)
     End Sub
 
+    ''' <summary>
+    ''' The folder chosen in the tree above the (collapsed) folder list is the destination too.
+    ''' </summary>
+    Private Sub shellTreeView1DestPC_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles shellTreeView1DestPC.AfterSelect
+        If Directory.Exists(shellTreeView1DestPC.SelectedPath) Then SetOutputFolder(shellTreeView1DestPC.SelectedPath)
+    End Sub
+
     Private Sub cmdBrowse_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBrowse.Click
         folderBrowserDialog1 = New FolderBrowserDialog With {.SelectedPath = txtBrowsePath.Text, .ShowNewFolderButton = True}
         If folderBrowserDialog1.ShowDialog(Me) = DialogResult.OK Then SetOutputFolder(folderBrowserDialog1.SelectedPath)
