@@ -29,7 +29,7 @@ Public Class frmRegistration
     End Sub
 
     Private Sub btnPurchase_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPurchase.Click
-        Process.Start("http://www.vendor.example")
+        frmStart.OpenAddress("http://www.vendor.example")
     End Sub
 
     Private Sub btnRegister_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRegister.Click

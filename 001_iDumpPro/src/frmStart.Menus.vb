@@ -48,15 +48,36 @@ Partial Public Class frmStart
         OpenAddress("mailto:support@vendor.example")
     End Sub
 
-    Private Sub mnuGoClassicPro_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGoClassicPro.Click, picSelectiTle.Click
+    Private Sub mnuGoClassicPro_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGoClassicPro.Click
         OpenAddress("http://www.vendor.example")
     End Sub
 
-    Private Sub OpenAddress(ByVal sAddress As String)
+    ''' <summary>
+    ''' Picks the iTunes library file (.itl) beside its path box on the iTunes destination tab; it
+    ''' is kept under iPodDestPath, as the wizard keeps it.
+    ''' </summary>
+    Private Sub picSelectiTle_Click(ByVal sender As Object, ByVal e As EventArgs) Handles picSelectiTle.Click
+        Using dlg As New OpenFileDialog With {.Filter = "iTunes Library (*.itl)|*.itl", .FileName = "iTunes Library.itl"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            _iTunesDestPathITLE = dlg.FileName
+        End Using
+        txtITLpath.Text = _iTunesDestPathITLE
+        SaveSetting("iDumpPro", "Settings", "iPodDestPath", _iTunesDestPathITLE)
+    End Sub
+
+    ''' <summary>
+    ''' Opens a web or mail address in the system's browser or mail client. Mono 6 no longer hands
+    ''' an address on by itself, so xdg-open is asked next; where neither opens it, it is logged.
+    ''' </summary>
+    Friend Shared Sub OpenAddress(ByVal sAddress As String)
         Try
             Process.Start(sAddress)
-        Catch ex As Exception
-            DebugLog("OpenAddress: " & ex.Message)
+        Catch
+            Try
+                Process.Start("xdg-open", sAddress)
+            Catch ex As Exception
+                DebugLog("OpenAddress: " & ex.Message)
+            End Try
         End Try
     End Sub
 
@@ -101,7 +122,7 @@ Partial Public Class frmStart
             Using client As New WebClient
                 sLatest = client.DownloadString(ServerAddress() & "version.txt").Trim
             End Using
-            If New Version(sLatest) > New Version(Application.ProductVersion) Then
+            If New Version(sLatest) > My.Application.Info.Version Then
                 If MsgBox("Version " & sLatest & " of iDumpPro is available. Download it now?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     OpenAddress(ServerAddress() & "download")
                 End If

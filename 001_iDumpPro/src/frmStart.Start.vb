@@ -36,10 +36,11 @@ Partial Public Class frmStart
 
     ''' <summary>
     ''' Saves the menu options and the copy destination, so LoadSettings finds them at the next
-    ''' start.
+    ''' start. Nothing is saved before the window is up and loaded: the designer's defaults, set as
+    ''' the window is built, would otherwise overwrite the saved options.
     ''' </summary>
     Private Sub SaveSettings()
-        If mIsLoading Then Exit Sub
+        If mIsLoading OrElse Not IsHandleCreated Then Exit Sub
         _CopyArtwork = mnuActionArtworkFromSource.Checked
         _CopyFromAmazon = mnuActionArtworkFromAmazon.Checked
         _IPODScanOnStartUp = mnuSearchForIPodsToolStripMenuItem.Checked
