@@ -36,11 +36,10 @@ Partial Public Class frmStart
 
     ''' <summary>
     ''' Saves the menu options and the copy destination, so LoadSettings finds them at the next
-    ''' start.
+    ''' start. Nothing is saved before the window is up and loaded: the designer's defaults, set as
+    ''' the window is built, would otherwise overwrite the saved options.
     ''' </summary>
     Private Sub SaveSettings()
-        ' The designer's naming pattern raises TextChanged before LoadSettings has run; saving
-        ' then would overwrite the saved options with the designer's values.
         If mIsLoading OrElse Not IsHandleCreated Then Exit Sub
         _CopyArtwork = mnuActionArtworkFromSource.Checked
         _CopyFromAmazon = mnuActionArtworkFromAmazon.Checked
