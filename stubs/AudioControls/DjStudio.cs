@@ -9,6 +9,7 @@ namespace AudioDjStudio
     public enum enumErrorCodes { ERR_NOERROR = 0, NO_ERROR = 0, None = 0 }
     public enum enumCdCoverSizes { UseSmallestAvailable = 0, COVER_SIZE_MEDIUM = 1, CoverMedium = 1, CdCoverMedium = 1, md = 1, ecsLarge = 2, enumcdcoverBESTQUALITY = 2 }
 
+    [Serializable]
     public class FaderObject { }
 
     public class SoundLyricsAvailableEventArgs : EventArgs { public enumErrorCodes nResult; }
