@@ -137,10 +137,11 @@ Partial Public Class frmStart
     End Sub
 
     ''' <summary>
-    ''' The folder chosen in the tree above the (collapsed) folder list is the destination too.
+    ''' The folder the user chooses in the tree above the (collapsed) folder list is the
+    ''' destination too.
     ''' </summary>
     Private Sub shellTreeView1DestPC_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles shellTreeView1DestPC.AfterSelect
-        If Directory.Exists(shellTreeView1DestPC.SelectedPath) Then SetOutputFolder(shellTreeView1DestPC.SelectedPath)
+        If e.Action <> TreeViewAction.Unknown AndAlso Directory.Exists(shellTreeView1DestPC.SelectedPath) Then SetOutputFolder(shellTreeView1DestPC.SelectedPath)
     End Sub
 
     Private Sub cmdBrowse_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBrowse.Click

@@ -32,15 +32,16 @@ Partial Public Class frmStart
 
         txtBrowsePath.Text = GetSetting("iDumpPro", "Settings", "OutputFolder", DefaultOutputFolder())
         txtOutPutFormat.Text = GetSetting("iDumpPro", "Settings", "OutputFormat", txtOutPutFormat.Text)
+        AppStartUpCompleted = True
     End Sub
 
     ''' <summary>
     ''' Saves the menu options and the copy destination, so LoadSettings finds them at the next
-    ''' start. Nothing is saved before the window is up and loaded: the designer's defaults, set as
-    ''' the window is built, would otherwise overwrite the saved options.
+    ''' start. Nothing is saved before LoadSettings has read them and the window has loaded: the
+    ''' designer's defaults would otherwise overwrite the saved options.
     ''' </summary>
     Private Sub SaveSettings()
-        If mIsLoading OrElse Not IsHandleCreated Then Exit Sub
+        If mIsLoading OrElse Not AppStartUpCompleted Then Exit Sub
         _CopyArtwork = mnuActionArtworkFromSource.Checked
         _CopyFromAmazon = mnuActionArtworkFromAmazon.Checked
         _IPODScanOnStartUp = mnuSearchForIPodsToolStripMenuItem.Checked
