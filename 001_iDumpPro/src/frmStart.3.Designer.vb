@@ -36,6 +36,7 @@ Partial Class frmStart
         Me.olvSrcRipCD.CheckBoxes = true
         Me.olvSrcRipCD.CheckedAspectName = "Checked"
         Me.olvSrcRipCD.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.olvSrcRipCDCheck, Me.olvSrcRipCDGetXTN, Me.olvSrcRipCDTitle, Me.olvSrcRipCDDuration, Me.olvSrcRipCDIndex})
+        Me.olvSrcRipCD.ContextMenuStrip = Me.mnuPopUpRipCd
         Me.olvSrcRipCD.DataSource = Nothing
         Me.olvSrcRipCD.EmptyListMsg = "No Audio Tracks found !"
         Me.olvSrcRipCD.EmptyListMsgFont = New System.Drawing.Font("Tahoma", 12!, System.Drawing.FontStyle.Bold)
