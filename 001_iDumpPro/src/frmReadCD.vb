@@ -362,9 +362,9 @@ Public Class frmReadCD
     Private Sub audioSoundRecorder1RipCD_CdRippingAutomationStopped(ByVal sender As Object, ByVal e As AudioSoundRecorder.CdRippingAutomationStoppedEventArgs) Handles audioSoundRecorder1RipCD.CdRippingAutomationStopped
 
         booRipCD = False
+        frmStart.cmdSrcRipCDStart.Enabled = True
         If e.bCompleted Then
 
-            frmStart.cmdSrcRipCDStart.Enabled = True
             frmStart.sBarStatus2.Text = "Ripping Completed!"
             Me.Text = frmStart.sBarStatus2.Text
             Me.Top = -1000
