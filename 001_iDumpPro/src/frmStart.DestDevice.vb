@@ -27,7 +27,7 @@ Partial Public Class frmStart
         End If
         Dim result() As Object = CType(e.Result, Object())
         If result(0) IsNot _iPodDest Then
-            BackgroundWorker2.RunWorkerAsync(_iPodDest)
+            If Not BackgroundWorker2.IsBusy Then BackgroundWorker2.RunWorkerAsync(_iPodDest)
             Exit Sub
         End If
         SetTrackAspects(OlvDestTitle, OlvDestArtist, OlvDestAlbum, OlvColumn10, OlvColumn11)

@@ -135,7 +135,7 @@ Partial Public Class frmStart
         End If
         Dim result() As Object = CType(e.Result, Object())
         If result(0) IsNot _iPod Then
-            BackgroundWorker1.RunWorkerAsync(_iPod)
+            If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync(_iPod)
             Exit Sub
         End If
         SetTrackAspects(olvTitle, olvArtist, olvAlbum, olvGenre, olvYear)

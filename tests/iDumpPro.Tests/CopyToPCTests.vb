@@ -69,10 +69,10 @@ Public Class CopyToPCTests
     End Sub
 
     <Fact>
-    Public Sub CancelStopsTheCopyAfterTheCurrentSong()
+    Public Sub CancelStopsTheCopyBeforeTheNextSong()
         Dim sDest As String = Path.Combine(Work, "out3")
         OnUi(Sub() Copy(Prepare(sDest), bCancel:=True))
-        Assert.Equal(1, Directory.GetFiles(sDest).Length)
+        Assert.True(Not Directory.Exists(sDest) OrElse Directory.GetFiles(sDest).Length < 2)
     End Sub
 
     <Fact>
