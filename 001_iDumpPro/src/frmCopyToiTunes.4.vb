@@ -5,7 +5,9 @@ Partial Public Class frmCopyToiTunes
 	Inherits System.Windows.Forms.Form
 
 	''' <summary>
-	''' Runs the whole copy on the UI thread, once per start. The timer is switched off first
+	''' Runs the whole copy on the UI thread, once per start, through ExportAsXML, which copies
+	''' each track into the library's music folder and adds it to the library; the older folder
+	''' copy below that call is not reached. The timer is switched off first
 	''' because the loop below calls DoEvents many times, and a live timer could tick again and
 	''' start a second copy inside the first. The numbered labels must stay: the GoTo jumps and
 	''' Erl() in the crash log depend on them.

@@ -15,29 +15,9 @@ Partial Public Class frmStart
         If Not BackgroundWorker2.IsBusy Then BackgroundWorker2.RunWorkerAsync(_iPodDest)
     End Sub
 
-    Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-        Dim pod As PodLib.IPod = CType(e.Argument, PodLib.IPod)
-        e.Result = New Object() {pod, pod.Playlists.ToList}
-    End Sub
-
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
-        If e.Error IsNot Nothing Then
-            SetStatus("Unable to read the iPod: " & e.Error.Message)
-            Exit Sub
-        End If
-        Dim result() As Object = CType(e.Result, Object())
-        If result(0) IsNot _iPodDest Then
-            If Not BackgroundWorker2.IsBusy Then BackgroundWorker2.RunWorkerAsync(_iPodDest)
-            Exit Sub
-        End If
         SetTrackAspects(OlvDestTitle, OlvDestArtist, OlvDestAlbum, OlvColumn10, OlvColumn11)
-        olvDestSongs.Enabled = True
-        cboDestPlaylists.Items.Clear()
-        For Each pl As PodLib.Parsers.iTunesDB.Playlist In CType(result(1), List(Of PodLib.Parsers.iTunesDB.Playlist))
-            cboDestPlaylists.Items.Add(pl.Name)
-        Next
-        If cboDestPlaylists.Items.Count > 0 Then cboDestPlaylists.SelectedIndex = 0
-        SetStatus(_iPodDest.Name & " ready")
+        ShowReadiPod(e, BackgroundWorker2, _iPodDest, olvDestSongs, cboDestPlaylists)
     End Sub
 
     ''' <summary>

@@ -123,32 +123,41 @@ Partial Public Class frmStart
         If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync(_iPod)
     End Sub
 
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+    Private Sub ReadiPod_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork, BackgroundWorker2.DoWork
         Dim pod As PodLib.IPod = CType(e.Argument, PodLib.IPod)
         e.Result = New Object() {pod, pod.Playlists.ToList}
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        SetTrackAspects(olvTitle, olvArtist, olvAlbum, olvGenre, olvYear)
+        If ShowReadiPod(e, BackgroundWorker1, _iPod, olvSongs, cboPlaylists) Then sBarSongs.Text = _iPod.Tracks.Count & " songs"
+    End Sub
+
+    ''' <summary>
+    ''' Shows what a worker read of an iPod: the list is enabled and the combo box lists the
+    ''' playlists, the first chosen. When another iPod has been chosen meanwhile, that one is read
+    ''' next instead. Returns whether the iPod was shown.
+    ''' </summary>
+    Private Function ShowReadiPod(ByVal e As RunWorkerCompletedEventArgs, ByVal worker As BackgroundWorker, ByVal chosen As PodLib.IPod, ByVal olv As ObjectListView, ByVal cboList As ComboBox) As Boolean
         If e.Error IsNot Nothing Then
             SetStatus("Unable to read the iPod: " & e.Error.Message)
-            Exit Sub
+            Return False
         End If
         Dim result() As Object = CType(e.Result, Object())
-        If result(0) IsNot _iPod Then
-            If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync(_iPod)
-            Exit Sub
+        If result(0) IsNot chosen Then
+            If Not worker.IsBusy Then worker.RunWorkerAsync(chosen)
+            Return False
         End If
-        SetTrackAspects(olvTitle, olvArtist, olvAlbum, olvGenre, olvYear)
-        olvSongs.Enabled = True
-        cboPlaylists.Enabled = True
-        cboPlaylists.Items.Clear()
+        olv.Enabled = True
+        cboList.Enabled = True
+        cboList.Items.Clear()
         For Each pl As PodLib.Parsers.iTunesDB.Playlist In CType(result(1), List(Of PodLib.Parsers.iTunesDB.Playlist))
-            cboPlaylists.Items.Add(pl.Name)
+            cboList.Items.Add(pl.Name)
         Next
-        If cboPlaylists.Items.Count > 0 Then cboPlaylists.SelectedIndex = 0
-        sBarSongs.Text = _iPod.Tracks.Count & " songs"
-        SetStatus(_iPod.Name & " ready")
-    End Sub
+        If cboList.Items.Count > 0 Then cboList.SelectedIndex = 0
+        SetStatus(chosen.Name & " ready")
+        Return True
+    End Function
 
     ''' <summary>
     ''' The columns show an iPod track's fields through their aspect getters.

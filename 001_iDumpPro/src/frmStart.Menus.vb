@@ -57,12 +57,7 @@ Partial Public Class frmStart
     ''' is kept under iPodDestPath, as the wizard keeps it.
     ''' </summary>
     Private Sub picSelectiTle_Click(ByVal sender As Object, ByVal e As EventArgs) Handles picSelectiTle.Click
-        Using dlg As New OpenFileDialog With {.Filter = "iTunes Library (*.itl)|*.itl", .FileName = "iTunes Library.itl"}
-            If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-            _iTunesDestPathITLE = dlg.FileName
-        End Using
-        txtITLpath.Text = _iTunesDestPathITLE
-        SaveSetting("iDumpPro", "Settings", "iPodDestPath", _iTunesDestPathITLE)
+        PickiTunesLibrary()
     End Sub
 
     ''' <summary>

@@ -12,11 +12,7 @@ Partial Public Class frmStart
     ''' </summary>
     Private Sub mnuLoadiTunesDB_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuLoadiTunesDB.Click
         If _iTunesDestPathITLE.Trim = "" OrElse Not File.Exists(_iTunesDestPathITLE) Then
-            Using dlg As New OpenFileDialog With {.Filter = "iTunes Library (*.itl)|*.itl", .FileName = "iTunes Library.itl"}
-                If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-                _iTunesDestPathITLE = dlg.FileName
-            End Using
-            SaveSetting("iDumpPro", "Settings", "iPodDestPath", _iTunesDestPathITLE)
+            If Not PickiTunesLibrary() Then Exit Sub
         End If
         Try
             _libraryDestiTunes = New iTunesLibraryEditor.iTunesLibrary(_iTunesDestPathITLE)
@@ -44,6 +40,20 @@ Partial Public Class frmStart
         cboDestiTunesPlayList.SelectedIndex = 0
         SetStatus(_libraryDestiTunes.Tracks.Count & " iTunes tracks")
     End Sub
+
+    ''' <summary>
+    ''' Asks for the iTunes library file and keeps its path under iPodDestPath, as the wizard
+    ''' keeps it. Returns False when the user cancels.
+    ''' </summary>
+    Private Function PickiTunesLibrary() As Boolean
+        Using dlg As New OpenFileDialog With {.Filter = "iTunes Library (*.itl)|*.itl", .FileName = "iTunes Library.itl"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return False
+            _iTunesDestPathITLE = dlg.FileName
+        End Using
+        txtITLpath.Text = _iTunesDestPathITLE
+        SaveSetting("iDumpPro", "Settings", "iPodDestPath", _iTunesDestPathITLE)
+        Return True
+    End Function
 
     Private Sub TxtDestiTunesSearch_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TxtDestiTunesSearch.TextChanged
         FilterTracks(olvSongsiTunesTracks, TxtDestiTunesSearch.Text)

@@ -25,7 +25,7 @@ Public Class CopyToDeviceTests
                  Assert.Equal(1, f.olvDestSongs.GetItemCount)
                  Dim butClear As PictureBox = CType(GetType(frmStart).GetProperty("butClearDestSearch", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), PictureBox)
                  Assert.True(butClear.Enabled)
-                 GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(butClear, {EventArgs.Empty})
+                 InvokeClick(butClear)
                  Assert.Equal("", f.txtDestSearch.Text)
                  Assert.Equal(2, f.olvDestSongs.GetItemCount)
              End Sub)

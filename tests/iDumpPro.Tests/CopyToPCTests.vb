@@ -116,8 +116,4 @@ Public Class CopyToPCTests
                  Assert.False(f.cboQuality.Visible)
              End Sub)
     End Sub
-
-    Private Shared Sub InvokeClick(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-    End Sub
 End Class

@@ -19,7 +19,7 @@ Public Class CopyToiTunesTests
                  Assert.Equal(1, f.olvSongsiTunesTracks.GetItemCount)
                  Dim butClear As PictureBox = CType(GetType(frmStart).GetProperty("butClearDestiTunesSearch", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), PictureBox)
                  Assert.True(butClear.Enabled)
-                 GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(butClear, {EventArgs.Empty})
+                 InvokeClick(butClear)
                  Assert.Equal("", f.TxtDestiTunesSearch.Text)
                  Assert.Equal(2, f.olvSongsiTunesTracks.GetItemCount)
              End Sub)

@@ -46,20 +46,18 @@ Public Class IPodSourceTests
         OnUi(Sub()
                  Dim f As frmStart = StartProgram()
                  Dim shown As Integer = 0
+                 Dim searchAnsweringCancel As Action = Sub() Answering(Of frmNoiPod)(Sub(d)
+                                                                                         shown += 1
+                                                                                         d.cmdCancel.PerformClick()
+                                                                                     End Sub, Sub() Search(f))
                  f.mnuIgnoreIPodsNotFoundErrorToolStripMenuItem.Checked = True
                  f.mnuIgnoreIPodsNotFoundErrorToolStripMenuItem.PerformClick()
                  Assert.Equal("False", GetSetting("iDumpPro", "Settings", "IPODCheckSetting"))
-                 Answering(Of frmNoiPod)(Sub(d)
-                                             shown += 1
-                                             d.cmdCancel.PerformClick()
-                                         End Sub, Sub() Search(f))
+                 searchAnsweringCancel()
                  Assert.Equal(1, shown)
                  Assert.Equal(0, f.cboiDevices.Items.Count)
                  f.mnuIgnoreIPodsNotFoundErrorToolStripMenuItem.PerformClick()
-                 Answering(Of frmNoiPod)(Sub(d)
-                                             shown += 1
-                                             d.cmdCancel.PerformClick()
-                                         End Sub, Sub() Search(f))
+                 searchAnsweringCancel()
                  Assert.Equal(1, shown)
              End Sub)
     End Sub
@@ -173,12 +171,5 @@ Public Class IPodSourceTests
                  f.mnuDeselectAll.PerformClick()
                  WaitFor(Function() Not f.backgroundWorkerMultiSelect.IsBusy AndAlso f.olvSongs.CheckedObjects.Count = 0)
              End Sub)
-    End Sub
-
-    ''' <summary>
-    ''' Raises a control's Click as a user's click does.
-    ''' </summary>
-    Private Shared Sub InvokeClick(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
     End Sub
 End Class

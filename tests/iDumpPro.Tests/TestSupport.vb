@@ -91,6 +91,13 @@ Module TestSupport
     End Function
 
     ''' <summary>
+    ''' Raises a control's Click as a user's click does, also for a control the layout hides.
+    ''' </summary>
+    Sub InvokeClick(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
     ''' A short audio file made with ffmpeg, carrying the tags given as name=value pairs.
     ''' </summary>
     Function MakeAudio(ByVal sFile As String, ParamArray tags() As String) As String
