@@ -1757,7 +1757,7 @@ cxl:
 7890:
             lblCopying.Text = "Stopping"
 7900:
-            cmdCancel.Text = "Cancel"
+            cmdCancel.Text = "Close"
 7910:
             DebugLog("-----------------------End of Export-----------------------")
 7920:

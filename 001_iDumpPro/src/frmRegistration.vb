@@ -6,7 +6,7 @@ Public Class frmRegistration
         ' The button text doubles as the expired-trial flag: Load sets it to "EXIT APPLICATION",
         ' so changing either string breaks this check.
         If butContinue.Text.ToUpper = "EXIT APPLICATION" Then
-            Application.Exit()
+            End
         Else
             Me.Close()
         End If

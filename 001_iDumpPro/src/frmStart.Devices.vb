@@ -130,7 +130,7 @@ Partial Public Class frmStart
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         SetTrackAspects(olvTitle, olvArtist, olvAlbum, olvGenre, olvYear)
-        If ShowReadiPod(e, BackgroundWorker1, _iPod, olvSongs, cboPlaylists) Then sBarSongs.Text = _iPod.Tracks.Count & " songs"
+        If ShowReadiPod(e, BackgroundWorker1, _iPod, olvSongs, cboPlaylists) Then sBarSongs2.Text = _iPod.Tracks.Count & " songs"
     End Sub
 
     ''' <summary>
@@ -275,21 +275,21 @@ Partial Public Class frmStart
     End Sub
 
     Private Sub tmrUpdateSelected_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrUpdateSelected.Tick
-        sBarSelected.Text = olvSongs.CheckedObjects.Count & " selected"
+        sBarSelected2.Text = olvSongs.CheckedObjects.Count & " selected"
     End Sub
 
     ''' <summary>
     ''' Shows a status text that tmrResetStatusBar clears after its interval.
     ''' </summary>
     Private Sub SetStatus(ByVal sText As String)
-        sBarStatus.Text = sText
+        sBarStatus2.Text = sText
         tmrResetStatusBar.Enabled = False
         tmrResetStatusBar.Enabled = True
     End Sub
 
     Private Sub tmrResetStatusBar_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrResetStatusBar.Tick
         tmrResetStatusBar.Enabled = False
-        sBarStatus.Text = ""
+        sBarStatus2.Text = ""
     End Sub
 #End Region
 

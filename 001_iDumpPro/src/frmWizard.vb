@@ -204,7 +204,7 @@ Public Class frmWizard
         OpenFileDialog1.InitialDirectory = System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyMusic) & "\iTunes"
         OpenFileDialog1.FileName = "iTunes Library.xml"
         OpenFileDialog1.DefaultExt = "*xml"
-        OpenFileDialog1.Filter = "*xml"
+        OpenFileDialog1.Filter = "iTunes Library (*.itl)|*.itl"
         OpenFileDialog1.ShowDialog()
         itunesrootfolder = OpenFileDialog1.FileName
         TextBox1.Text = itunesrootfolder

@@ -106,7 +106,7 @@ Public Class IPodSourceTests
                  WaitFor(Function() f.olvSongs.GetItemCount = 3)
                  f.mnuSelectAll.PerformClick()
                  Assert.Equal(3, f.olvSongs.CheckedObjects.Count)
-                 WaitFor(Function() f.sBarSelected.Text = "3 selected")
+                 WaitFor(Function() f.sBarSelected2.Text = "3 selected")
                  f.olvSongs.SelectObject(f.olvSongs.CheckedObjects(0), True)
                  f.mnuDeselect.PerformClick()
                  Assert.Equal(2, f.olvSongs.CheckedObjects.Count)

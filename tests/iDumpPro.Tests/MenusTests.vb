@@ -164,6 +164,8 @@ Public Class MenusTests
         Dim music As String = Path.Combine(Work, "music")
         Directory.CreateDirectory(music & "/iTunes/iTunes Media")
         File.WriteAllText(music & "/iTunes/iTunes Library.itl", "")
+        Dim sPicked As String = Directory.CreateDirectory(music & "/Picked").FullName & "/iTunes Library.itl"
+        File.WriteAllText(sPicked, "")
         Environment.SetEnvironmentVariable("XDG_MUSIC_DIR", music)
         Try
             OnUi(Sub()
@@ -176,13 +178,20 @@ Public Class MenusTests
                     Answering(Of frmWizard)(Sub(w)
                         Dim boxes() As CheckBox = {w.chkb_copyartwork, w.chkb_onlineartwork, w.chkb_scandevices, w.chkb_IgnoreIpodsnotFoundError, w.chkDataUsage}
                         For i As Integer = 0 To 4
+                            ' On the iTunes page the picker's file dialog is answered with the chosen library.
+                            If w.PaneliTunesFolder.Visible Then Answering(Of Form)(Sub(d)
+                                If d.GetType.Name <> "DialogForm" Then Exit Sub
+                                Dim field As Func(Of String, Object) = Function(s) GetType(FileDialog).GetField(s, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w.OpenFileDialog1)
+                                CType(field("fileNameComboBox"), ComboBox).Text = sPicked
+                                CType(field("openSaveButton"), Button).PerformClick()
+                            End Sub, Sub() InvokeClick(w.PictureBox2))
                             boxes(i).Checked = Not was(i)
                             w.btn_next.PerformClick()
                         Next
                         w.btn_cancel.PerformClick()
                     End Sub, Sub() f.mnuFileWizard.PerformClick())
                     Assert.Equal(was.Select(Function(b) Not b), items.Select(Function(m) m.Checked))
-                    Assert.Equal(music & "/iTunes/iTunes Library.itl", _iTunesDestPathITLE.Replace("\", "/"))
+                    Assert.Equal(sPicked, GetSetting("iDumpPro", "Settings", "iPodDestPath"))
                 Finally
                     For i As Integer = 0 To 4
                         If items(i).Checked <> was(i) Then items(i).PerformClick()
