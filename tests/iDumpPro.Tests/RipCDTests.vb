@@ -56,18 +56,10 @@ Public Class RipCDTests
                  f.TabDest.SelectedTab = f.TabDestPC
                  f.txtBrowsePath.Text = sOut
                  f.txtOutPutFormat.Text = "Artist\Album\TrackNumber Title"
-                 Dim sStuck As String = Nothing
-                 Answering(Of FrmCopy)(Sub(c)
-                                           If Not _bInCopyFunction AndAlso c.lblCurrentFile.Text.StartsWith("Export finished") Then
-                                               c.cmdCancel.PerformClick()
-                                               If c.Visible Then sStuck = c.cmdCancel.Text : c.Close()
-                                           End If
-                                       End Sub,
-                                       Sub()
-                                           f.cmdSrcRipCDStart.PerformClick()
-                                           WaitFor(Function() Directory.GetFiles(sOut, "*.mp3", SearchOption.AllDirectories).Length = 2 AndAlso Not Application.OpenForms.OfType(Of FrmCopy).Any)
-                                       End Sub)
-                 Assert.Null(sStuck)
+                 Assert.Null(ClosingFinishedCopiesByClick(Sub()
+                                                              f.cmdSrcRipCDStart.PerformClick()
+                                                              WaitFor(Function() Directory.GetFiles(sOut, "*.mp3", SearchOption.AllDirectories).Length = 2 AndAlso Not Application.OpenForms.OfType(Of FrmCopy).Any)
+                                                          End Sub))
                  Dim tags = Directory.GetFiles(sOut, "*.mp3", SearchOption.AllDirectories).Select(Function(s) TagLib.File.Create(s).Tag).OrderBy(Function(t) t.Track).ToList
                  Assert.Equal({"First", "Second"}, tags.Select(Function(t) t.Title))
                  Assert.All(tags, Sub(t)

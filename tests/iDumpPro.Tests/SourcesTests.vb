@@ -35,17 +35,10 @@ Public Class SourcesTests
                  f.olvSrciTunes.Items(1).Checked = True
                  f.txtBrowsePath.Text = sOut
                  f.txtOutPutFormat.Text = "TrackNumber Title"
-                 Dim sStuck As String = Nothing
-                 Answering(Of FrmCopy)(Sub(c)
-                                           If Not _bInCopyFunction AndAlso c.XPBar1.Value = 100 Then
-                                               c.cmdCancel.PerformClick()
-                                               If c.Visible Then sStuck = c.cmdCancel.Text : c.Close()
-                                           End If
-                                       End Sub, Sub()
-                                                    WaitFor(Function() f.cmdSrcStartiTunesCopy.Enabled)
-                                                    f.cmdSrcStartiTunesCopy.PerformClick()
-                                                End Sub)
-                 Assert.Null(sStuck)
+                 Assert.Null(ClosingFinishedCopiesByClick(Sub()
+                                                              WaitFor(Function() f.cmdSrcStartiTunesCopy.Enabled)
+                                                              f.cmdSrcStartiTunesCopy.PerformClick()
+                                                          End Sub))
              End Sub)
         Assert.Equal({"Song One", "Song Two"}, Titles(Directory.GetFiles(sOut)))
     End Sub

@@ -74,6 +74,21 @@ Module TestSupport
     End Sub
 
     ''' <summary>
+    ''' While the action runs, each copy window whose copy has ended is closed by one click on its
+    ''' button, as a user closes it. Returns the caption of a button whose click left the window
+    ''' open (the window is then closed from code), or Nothing.
+    ''' </summary>
+    Function ClosingFinishedCopiesByClick(ByVal action As Action) As String
+        Dim sStuck As String = Nothing
+        Answering(Of FrmCopy)(Sub(c)
+                                  If _bInCopyFunction OrElse Not c.lblCurrentFile.Text.StartsWith("Export finished") Then Exit Sub
+                                  c.cmdCancel.PerformClick()
+                                  If c.Visible Then sStuck = c.cmdCancel.Text : c.Close()
+                              End Sub, action)
+        Return sStuck
+    End Function
+
+    ''' <summary>
     ''' The main window, started as the program starts it: the registration dialog comes first
     ''' and the user continues the trial.
     ''' </summary>
