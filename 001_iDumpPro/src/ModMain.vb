@@ -130,7 +130,7 @@ Module ModMain
             ' Any load or save failure is swallowed, so no image file is left behind for this key.
             Dim artworkBitmap As System.Drawing.Bitmap = trk.Artwork(bestNum).LoadFromFile
             artworkBitmap.Save(cacheImagePath)
-            artworkBitmap = Nothing
+            artworkBitmap.Dispose()
         Catch ex As Exception
         End Try
         If System.IO.File.Exists(cacheImagePath) Then Return cacheImagePath
@@ -161,11 +161,14 @@ Module ModMain
             imageData = newTagFile.Tag.Pictures(0).Data.Data
             ' The first embedded picture is scaled to exactly 256 x 256 whatever its source aspect
             ' ratio.
-            Dim resized As System.Drawing.Image = System.Drawing.Image.FromStream(New MemoryStream(imageData)).GetThumbnailImage(256, 256, Nothing, IntPtr.Zero)
+            Dim source As System.Drawing.Image = System.Drawing.Image.FromStream(New MemoryStream(imageData))
+            Dim resized As System.Drawing.Image = source.GetThumbnailImage(256, 256, Nothing, IntPtr.Zero)
             Try
                 resized.Save(sNewName)
             Catch ex As Exception
             End Try
+            resized.Dispose()
+            source.Dispose()
         End If
 
         ' Second pass over the same file. It only writes when the thumbnail pass produced nothing,
@@ -186,6 +189,7 @@ Module ModMain
         End If
 
         oldTagFile = Nothing
+        If System.IO.File.Exists(sNewName) Then Return sNewName
     End Function
     ''' <summary>
     ''' Returns Nothing on any failure, including a picture with no data.
@@ -193,27 +197,24 @@ Module ModMain
     Public Function PictureToImage(ByVal pic As IPicture) As System.Drawing.Image
         Try
             Dim newPicture As System.Drawing.Image = Nothing
-            Using ms As New MemoryStream(pic.Data.Data.Length)
-                ms.Write(pic.Data.Data, 0, pic.Data.Data.Length)
-                ms.Flush()
-                newPicture = System.Drawing.Image.FromStream(ms)
-                ms.Close()
-            End Using
+            ' The stream stays open: the image reads from it for as long as the image lives.
+            Dim ms As New MemoryStream(pic.Data.Data.Length)
+            ms.Write(pic.Data.Data, 0, pic.Data.Data.Length)
+            ms.Flush()
+            newPicture = System.Drawing.Image.FromStream(ms)
             Return newPicture
         Catch ex As Exception
         End Try
     End Function
     ''' <summary>
-    ''' Case-insensitive extension check. The list includes .m4a, so files with that extension are
-    ''' treated as video too.
+    ''' Case-insensitive extension check.
     ''' </summary>
     Public Function isFileVideo(ByVal spath As String) As Boolean
         If spath.ToLower.EndsWith(".m4v") Or _
             spath.ToLower.EndsWith(".mov") Or _
             spath.ToLower.EndsWith(".wmv") Or _
             spath.ToLower.EndsWith(".avi") Or _
-            spath.ToLower.EndsWith(".mp4") Or _
-            spath.ToLower.EndsWith(".m4a") Then
+            spath.ToLower.EndsWith(".mp4") Then
             Return True
         Else
             Return False
@@ -266,7 +267,7 @@ Module ModMain
 
         Dim strDebugLogFile As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DebugIDP.log"
         If Not System.IO.File.Exists(strDebugLogFile) Then
-            strDebugLogFile = False
+            strDebugLogFile = Nothing
         End If
 
         Dim crashReporter As New CrashReporterDotNET.ReportCrash() With { _
@@ -304,7 +305,7 @@ Module ModMain
     ''' </summary>
     Public Function IsitunesRunning() As Boolean
         Try
-            Dim lPtr As IntPtr = FindWindow(vbNullString, vbNullString)
+            Dim lPtr As IntPtr = FindWindow("iTunes", vbNullString)
             If lPtr <> IntPtr.Zero Then
                 Return True
             Else
@@ -317,7 +318,7 @@ Module ModMain
     Public Sub KillITunes()
         Dim lngProcHandle As Long = 0
         Try
-            Dim lPtr As IntPtr = FindWindow(vbNullString, vbNullString)
+            Dim lPtr As IntPtr = FindWindow("iTunes", vbNullString)
 
             If lPtr <> IntPtr.Zero Then
 
@@ -359,12 +360,13 @@ Module ModMain
         Exit Sub
 
 Err_Handler:
-        Call DebugLog(Err.Description & "--> " & Erl)
+        ' The logger itself failed, so the error goes to the debug output and not back to it.
+        Debug.WriteLine(Err.Description & "--> " & Erl)
         Resume Next
     End Sub
 
     Public Function DriveExists(ByVal sDrive As String) As Boolean
-        Dim sDrives As String = String.Empty
+        Dim sDrives As String = String.Join(";", My.Computer.FileSystem.Drives.Select(Function(d) d.Name))
         Dim sDriveList() As String = sDrives.Split(";")
         For i As Integer = 0 To My.Computer.FileSystem.Drives.Count - 1
             For x As Integer = 0 To sDriveList.Length - 1
@@ -649,9 +651,9 @@ Err_Handler:
             Dim directory_info As DirectoryInfo = Directory.GetParent(path)
             Console.WriteLine(directory_info.FullName)
         Catch ex As ArgumentNullException
-            Console.WriteLine("{0} is not a valid file or directory.")
+            Console.WriteLine("{0} is not a valid file or directory.", path)
         Catch ex As ArgumentException
-            Console.WriteLine("The path {0} is not valid.")
+            Console.WriteLine("The path {0} is not valid.", path)
         End Try
     End Sub
     ''' <summary>
