@@ -370,20 +370,19 @@ ContinueWithCopy:
 
                         ' The argument order is destination first, then source. A return of 0
                         ' means the conversion started and the code waits at SkipInitError. Any
-                        ' other value is logged and jumps straight to CheckConversionError without
-                        ' waiting.
+                        ' other value is listed and the track is skipped without waiting.
                         iReturn = audioSoundRecorder1.StartFromFile(sDestionFilename, sHoldFile)
                         If iReturn = 0 Then GoTo SkipInitError
 
                         If _DebugMode = True Then DebugLog("buildplaylist: INIT ERROR: " & audioSoundRecorder1.LastError.ToString)
                         Try
-                            If sErrorLog = "" Then sErrorLog = "ERROR: " & audioSoundRecorder1.LastError.ToString
+                            sErrorLog = "ERROR: " & audioSoundRecorder1.LastError.ToString
                             sErrorLog = sErrorLog & " track not added"
                             lstErrors.Items.Add(sErrorLog)
                         Catch ex As Exception
 
                         End Try
-                        GoTo CheckConversionError
+                        GoTo NextTrack
 
 ' There is no timeout here. The loop pumps messages until bExportCompleted becomes True, and
 ' nothing in this method sets it to True after the reset at 324, so it must be set from outside
@@ -400,6 +399,13 @@ SkipInitError:
                             Application.DoEvents()
                         Next XX
 CheckConversionError:
+                        ' The temp copy made for drive letter "/" is not needed once the conversion has ended.
+                        If _iPod.FileSystem.DriveLetter = "/" Then
+                            Try
+                                System.IO.File.Delete(sHoldFile)
+                            Catch ex As Exception
+                            End Try
+                        End If
 
                         ' Only the -83 code is reported as a conversion failure. Any other value
                         ' falls through, and the track is still tagged and added to the library
@@ -417,7 +423,7 @@ NoCopyOrConvert:
                         sLargestPicture = 0
                         sPictureSize = 0
 
-                        sPicPath = GetTempDirectory() & "\" & sCleanArtist & "\" & sCleanAlbum & "\"
+                        sPicPath = GetTempFileGUID() & ".jpg"
 
                         Try
                             If iCopy.Artwork.Count > 0 Then
@@ -444,7 +450,8 @@ NoCopyOrConvert:
                                 Dim bt As Bitmap
                                 Try
                                     bt = iCopy.Artwork(CInt(sLargestPicture)).LoadFromFile()
-                                    bt.Save(sPicPath)
+                                    bt.Save(sPicPath, ImageFormat.Jpeg)
+                                    bt.Dispose()
                                 Catch ex As Exception
                                     sPicPath = ""
                                 End Try
@@ -489,7 +496,7 @@ NoCopyOrConvert:
                                 If System.IO.File.Exists(sPicPath) Then
                                     booCdRequestPictureFailed = False
                                     Try
-                                        sCopyPicPath = GetTempDirectory() & "\" & sCleanArtist & "\" & sCleanAlbum & "\"
+                                        sCopyPicPath = GetTempFileGUID() & IO.Path.GetExtension(sPicPath)
 
                                         System.IO.File.Copy(sPicPath, sCopyPicPath)
                                     Catch ex As Exception
@@ -698,13 +705,9 @@ NoCopyOrConvert:
 
                             iTrackReady.MediaType = iCopy.MediaType
 
-                            ' Only these five string forms set a rating. Any other text leaves the
-                            ' library track's rating as it was.
-                            If iCopy.Rating.StarRating.ToString = "0.5" Then iTrackReady.Rating = New iTunesLibraryEditor.DataTypes.ITunesRating(1)
-                            If iCopy.Rating.StarRating.ToString = "1.0" Then iTrackReady.Rating = New iTunesLibraryEditor.DataTypes.ITunesRating(2)
-                            If iCopy.Rating.StarRating.ToString = "1.5" Then iTrackReady.Rating = New iTunesLibraryEditor.DataTypes.ITunesRating(3)
-                            If iCopy.Rating.StarRating.ToString = "2.0" Then iTrackReady.Rating = New iTunesLibraryEditor.DataTypes.ITunesRating(4)
-                            If iCopy.Rating.StarRating.ToString = "2.5" Then iTrackReady.Rating = New iTunesLibraryEditor.DataTypes.ITunesRating(5)
+                            ' The device gives 20 for each star. A track without a whole star
+                            ' leaves the library track's rating as it was.
+                            If iCopy.Rating.Value >= 20 Then iTrackReady.Rating = New iTunesLibraryEditor.DataTypes.ITunesRating(iCopy.Rating.Value \ 20)
 
                             iTrackReady.Title = iCopy.Title
                             iTrackReady.TotalDiscCount = iCopy.TotalDiscCount
@@ -721,14 +724,14 @@ NoCopyOrConvert:
                             If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.Movie Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.Movie
 
                             If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.TVshow Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.TVShow
-                            If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.Podcast Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.Movie
+                            If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.Podcast Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.Podcast
 
-                            If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.VideoPodcast Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.Podcast
+                            If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.VideoPodcast Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.VideoPodcast
 
                             If iCopy.MediaType = 16384 Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.Audio
 
                             If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.iTunesU Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.iTunesU
-                            If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.AudioPodcast Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.iTunesU
+                            If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.AudioPodcast Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.Podcast
 
                             If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.MusicVideo Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.MusicVideo
                             If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.VideoNoVideo Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.VideoNoVideo
@@ -845,13 +848,16 @@ TimeTotempAbort:
                         frmStart.cboDestiTunesPlayList.Items.Add(newSearchPlayList.Name)
                     End If
                 Next
-                frmStart.cboDestiTunesPlayList.Text = nTextField
+                frmStart.cboDestiTunesPlayList.Text = origText
 
             End If
 
-            bm.DataSource = iTunesPlayList.Tracks
-            frmStart.olvSongsiTunesTracks.DataSource = bm
-            frmStart.olvSongsiTunesTracks.Refresh()
+            ' bm is only made once a playlist was found or created; the jump at 220 skips it.
+            If Not (bm Is Nothing) Then
+                bm.DataSource = iTunesPlayList.Tracks
+                frmStart.olvSongsiTunesTracks.DataSource = bm
+                frmStart.olvSongsiTunesTracks.Refresh()
+            End If
             Application.DoEvents()
 
             lblCopying.Text = "Copying..."

@@ -32,6 +32,18 @@ Public Class CopyToiTunesTests
                                       MakeAudio(Path.Combine(root, "src", "1.mp3"), "title=One", "artist=Ann", "album=Trip"),
                                       MakeAudio(Path.Combine(root, "src", "2.mp3"), "title=Two", "artist=Ann", "album=Trip"),
                                       MakeAudio(Path.Combine(root, "src", "3.mp3"), "title=Three", "artist=Ann", "album=Trip"))
+        ' One gets three stars and a cover, Two is a podcast of one star. ThumbnailsSet is called
+        ' late bound: its other forms take gdk-sharp types, which the tests do not reference.
+        Dim sCover As String = Path.Combine(root, "cover.png")
+        Using bmp As New Drawing.Bitmap(60, 60)
+            bmp.Save(sCover, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim db As New GPod.ITDB(sPod)
+        For Each t As GPod.Track In db.Tracks
+            If t.Title = "One" Then t.Rating = 60 : CObj(t).ThumbnailsSet(sCover)
+            If t.Title = "Two" Then t.Rating = 20 : t.MediaType = GPod.MediaType.Podcast
+        Next
+        Assert.True(db.Write())
         Dim sMusic As String = Path.Combine(root, "music")
         Dim sItl As String = MakeItl(Path.Combine(root, "iTunes Library.itl"), sMusic, "Song One")
         Dim errors As New List(Of String)
@@ -70,6 +82,15 @@ Public Class CopyToiTunesTests
         Assert.Equal({"One", "Two"}, library.Playlists.GetPlaylistByName("Road Trip").Tracks.Select(Function(t) t.Title).OrderBy(Function(s) s))
         Assert.Equal(3, library.Playlists(0).Tracks.Count)
         Assert.All(library.Tracks.Where(Function(t) t.Artist = "Ann"), Sub(t) Assert.True(File.Exists(t.FilePath) AndAlso t.FilePath.Replace("\", "/").StartsWith(sMusic), t.FilePath))
+
+        ' What the iPod holds of a song beside its file goes with it: its stars, its kind and its cover.
+        Dim one As iTunesLibraryEditor.Track = library.Tracks.Single(Function(t) t.Title = "One")
+        Dim two As iTunesLibraryEditor.Track = library.Tracks.Single(Function(t) t.Title = "Two")
+        Assert.Equal({3, 1}, {one.Rating.Stars, two.Rating.Stars})
+        Assert.Equal(iTunesLibraryEditor.MediaType.Podcast, two.MediaType)
+        Using tf As TagLib.File = TagLib.File.Create(one.FilePath)
+            Assert.Equal(1, tf.Tag.Pictures.Length)
+        End Using
     End Sub
 
     ''' <summary>
