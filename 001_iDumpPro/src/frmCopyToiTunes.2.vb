@@ -14,7 +14,7 @@ Partial Public Class frmCopyToiTunes
             fi = Nothing
 
             'Destination file must not exist
-            Using streamRead As New FileStream(sSource, FileMode.Open)
+            Using streamRead As New FileStream(sSource, FileMode.Open, FileAccess.Read)
                 Using streamWrite As New FileStream(sDest, FileMode.Create)
 
                     'Read some bytes

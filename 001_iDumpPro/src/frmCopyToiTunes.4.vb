@@ -14,8 +14,8 @@ Partial Public Class frmCopyToiTunes
 	''' </summary>
 	Private Sub tmrStart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrStart.Tick
 
-		' Stays the same for every track in one run. It starts as Nothing, and VB treats
-		' Nothing = "" as True, so the first conversion error sets the message text.
+		' Emptied once each conversion error is listed. It starts as Nothing, and VB treats
+		' Nothing = "" as True, so each conversion error sets the message text.
 		Dim sInitialString As String
 		' Together with sCoverGUID this names the temporary cover image
 		' "<temp>\<album>.<cover>.jpg".
@@ -179,7 +179,7 @@ Partial Public Class frmCopyToiTunes
 				1370: lblCurrentFile.Text = oTrack.Artist & " - " & oTrack.Title
 				1380: Application.DoEvents()
 				1390: If _DebugMode Then DebugLog(("..Creating Destination Path"))
-				1400: If Trim(oTrack.FilePath) = "" Or InStr(oTrack.FilePath, "Recording") = 0 Then
+				1400: If Trim(oTrack.FilePath) = "" Or InStr(oTrack.FilePath, "ipod", CompareMethod.Text) = 0 Then
 					1410: lstErrors.Items.Add(GetTime() & " Cannot locate file to Copy for ")
 					1420: lstErrors.Items.Add(GetTime() & " : " & oTrack.Title & " by " & oTrack.Artist)
 					1430: DebugLog(("Cannot locate file to Copy for "))
@@ -200,13 +200,13 @@ Partial Public Class frmCopyToiTunes
 							1610:
 						End If
 						1620: If _DebugMode Then DebugLog(("..Checking Extension " & sExtension))
-						' The destination name comes from the title alone. A later track with
-						' the same title gets the same path, so the File.Exists check skips it
-						' with no entry in the error list. Existing files are never
-						' overwritten.
+						' The destination name comes from the artist and the title. A later
+						' track with the same artist and title gets the same path, so the
+						' File.Exists check skips it with no entry in the error list. Existing
+						' files are never overwritten.
 						Dim sOrigFileName As String
 
-						1650: sOrigFileName = GetCleanFile(Trim(oTrack.Title), False, True)
+						1650: sOrigFileName = GetCleanFile(Trim(oTrack.Artist & " " & oTrack.Title), False, True)
 						1700: sNewfileName = _iTunesAutomaticallyAddtoiTunesFolder & "\" & sOrigFileName & sExtension
 
 						1720: sNewfileName = GetDosPath(sNewfileName)
@@ -251,7 +251,7 @@ Partial Public Class frmCopyToiTunes
 							Else
 								' FIRST COPY TO TEMP FOLDER
 								1960: Dim sTempLocalCD As String = GetTempFileGUID() & System.IO.Path.GetExtension(oTrack.FilePath)
-								1970: If _iPod.FileSystem.DriveLetter = " . Quality selected: " Then
+								1970: If _iPod.FileSystem.DriveLetter = "/" Then
 									1980: If _DebugMode Then DebugLog("..<<frmStart.copyDevicePathToPCPath>>:  DriveLetter " & _iPod.FileSystem.DriveLetter & oTrack.FilePath & " to " & sTempLocalCD)
 									1990: Try
 										2000: _iPod.FileSystem.CopyFileFromDevice(_iPod.FileSystem.DriveLetter & oTrack.FilePath, sTempLocalCD)
@@ -285,10 +285,8 @@ Partial Public Class frmCopyToiTunes
 									' *** Error returned ***
 									2200: Try
 										2210: If sInitialString = "" Then
-											' Each later failure adds one more "." and adds the
-											' whole string as a new list entry. After three
-											' failures the list holds "...: X.", "...: X.." and
-											' "...: X...", where X is the first error seen.
+											' Each failure is listed as "...: X.", where X is
+											' that track's error.
 											' After StartFromFile succeeds, the loop waits with
 											' DoEvents until bExportCompleted is True, with no
 											' time limit. It then waits about 0.5 s more (50 ×
@@ -297,6 +295,7 @@ Partial Public Class frmCopyToiTunes
 										End If
 										2220: sInitialString &= "." ' There are more errors
 										2230: lstErrors.Items.Add(sInitialString)
+										sInitialString = ""
 										2240:
 									Catch ex As Exception
 										2250:
@@ -365,6 +364,7 @@ Partial Public Class frmCopyToiTunes
 									2600: Try
 										2610: bmTemp = oTrack.Artwork(ipicType).LoadFromFile()
 										2620: bmTemp.Save(sPicPath)
+										bmTemp.Dispose()
 										2630:
 									Catch ex As Exception
 										2640: sPicPath = ""

@@ -324,9 +324,9 @@ Partial Public Class frmCopyToiTunes
 
                         iCurrentError = 1650
                         Dim sTitleX As String
-                        ' The destination name comes from the track title alone, not from artist
-                        ' or album, followed by the chosen extension.
-                        sTitleX = GetCleanFile(Trim(oTrack2.Title), False, True)
+                        ' The destination name comes from the artist and the title, not from the
+                        ' album, followed by the chosen extension.
+                        sTitleX = GetCleanFile(Trim(oTrack2.Artist & " " & oTrack2.Title), False, True)
 
                         iCurrentError = 1700
                         sNewFileName = _iTunesAutomaticallyAddtoiTunesFolder & "\" & sTitleX & ext
@@ -363,9 +363,9 @@ Partial Public Class frmCopyToiTunes
                         'conversion
                         iCurrentError = 1830
                         ' An existing destination is never overwritten. A later track whose
-                        ' cleaned title matches an earlier one finds the file already there and
-                        ' gets no copy, conversion, tags or artwork, and nothing is added to the
-                        ' error list.
+                        ' cleaned artist and title match an earlier one finds the file already
+                        ' there and gets no copy, conversion, tags or artwork, and nothing is added
+                        ' to the error list.
                         If IO.File.Exists(sNewFileName) = False Then
                             iCurrentError = 1840
                             If bConvert = False Then
@@ -466,6 +466,7 @@ Partial Public Class frmCopyToiTunes
 
                                         iCurrentError = 2230
                                         lstErrors.Items.Add(sErr)
+                                        sErr = ""
 
                                         iCurrentError = 2240
                                     Catch
@@ -912,21 +913,21 @@ clearup:
                     GoTo outofit
                 End If
 
-                ' Try and delete all the temp user files stored in the c:\windows\temp
+                ' Try and delete the program's own temp files stored in the c:\windows\temp
                 Try
-                    ' Kill with a wildcard removes every matching file in the current user's temp
-                    ' folder, not only files made by this run, and raises an error when nothing
+                    ' Kill with a wildcard removes the matching files that carry the program's
+                    ' "iDump~" temp prefix (GetTempFileGUID), and raises an error when nothing
                     ' matches. Each pattern has its own Try so that an empty match for one still
                     ' lets the others run.
-                    Kill(System.IO.Path.GetTempPath() & "\*.mp3")
+                    Kill(System.IO.Path.GetTempPath() & "\iDump~*.mp3")
                 Catch
                 End Try
                 Try
-                    Kill(System.IO.Path.GetTempPath() & "\*.m4a")
+                    Kill(System.IO.Path.GetTempPath() & "\iDump~*.m4a")
                 Catch
                 End Try
                 Try
-                    Kill(System.IO.Path.GetTempPath() & "\*.wav")
+                    Kill(System.IO.Path.GetTempPath() & "\iDump~*.wav")
                 Catch
                 End Try
                 iCurrentError = 4960

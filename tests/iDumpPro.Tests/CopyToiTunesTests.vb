@@ -2,7 +2,7 @@ Imports iTunesLibraryEditor.Forms
 
 ''' <summary>
 ''' The iTunes library as the destination: loading it lists its tracks and playlists, and ticked
-''' iPod songs are copied into it with frmCopyToiTunes.
+''' iPod songs and explorer files are copied into it with frmCopyToiTunes.
 ''' </summary>
 Public Class CopyToiTunesTests
 
@@ -70,6 +70,52 @@ Public Class CopyToiTunesTests
         Assert.Equal({"One", "Two"}, library.Playlists.GetPlaylistByName("Road Trip").Tracks.Select(Function(t) t.Title).OrderBy(Function(s) s))
         Assert.Equal(3, library.Playlists(0).Tracks.Count)
         Assert.All(library.Tracks.Where(Function(t) t.Artist = "Ann"), Sub(t) Assert.True(File.Exists(t.FilePath) AndAlso t.FilePath.Replace("\", "/").StartsWith(sMusic), t.FilePath))
+    End Sub
+
+    ''' <summary>
+    ''' Files ticked in the explorer pane are copied into the library's music folder: a file that
+    ''' another program is reading, and two songs of one title by different artists, each get
+    ''' their copy, and other programs' files in the temp folder stay.
+    ''' </summary>
+    <Fact>
+    Public Sub TickedExplorerFilesGoIntoTheMusicFolder()
+        Dim root As String = Path.Combine(Work, "itunes-" & Guid.NewGuid.ToString("N"))
+        Dim sFiles As String = Path.Combine(root, "files")
+        MakeAudio(Path.Combine(sFiles, "a.mp3"), "title=Song", "artist=Ann")
+        MakeAudio(Path.Combine(sFiles, "b.mp3"), "title=Song", "artist=Bob")
+        MakeAudio(Path.Combine(sFiles, "c.mp3"), "title=Tune", "artist=Cy")
+        Dim sOther As String = MakeAudio(Path.Combine(Path.GetTempPath(), "other-" & Guid.NewGuid.ToString("N") & ".mp3"))
+        Dim sMusic As String = Path.Combine(root, "music")
+        Dim sItl As String = MakeItl(Path.Combine(root, "iTunes Library.itl"), sMusic, "Song One")
+        Dim errors As New List(Of String)
+        ' A player that plays c.mp3 lets others only read it, as read-only media do.
+        Using player As New FileStream(Path.Combine(sFiles, "c.mp3"), FileMode.Open, FileAccess.Read, FileShare.Read)
+            OnUi(Sub()
+                     Dim f As frmStart = LoadLibrary(sItl)
+                     f.TabSrc.SelectedTab = f.TabSrcDevice
+                     f.TabSrc.SelectedTab = f.TabSrcExplorer
+                     f.shellSrcExplorerFiles.Path = sFiles
+                     f.ContextSrcFileSelAll.PerformClick()
+                     f.TabDest.SelectedTab = f.TabDestPC
+                     f.TabDest.SelectedTab = f.TabDestiTunes
+                     Answering(Of frmCopyToiTunes)(Sub(c)
+                                                       If _bInCopyFunction OrElse c.cmdCancel.Text <> "Close" Then Exit Sub
+                                                       errors.AddRange(c.lstErrors.Items.Cast(Of Object).Select(Function(o) o.ToString))
+                                                       c.cmdCancel.PerformClick()
+                                                   End Sub, Sub()
+                                                                WaitFor(Function() f.cmdSrcExplorerStart.Enabled)
+                                                                f.cmdSrcExplorerStart.PerformClick()
+                                                            End Sub)
+                 End Sub)
+        End Using
+        Assert.Empty(errors)
+        Assert.Equal({"Ann", "Bob", "Cy"}, Directory.GetFiles(sMusic).Select(Function(s)
+                                                                                  Using tf As TagLib.File = TagLib.File.Create(s)
+                                                                                      Return tf.Tag.FirstPerformer
+                                                                                  End Using
+                                                                              End Function).OrderBy(Function(s) s))
+        Assert.True(File.Exists(sOther))
+        File.Delete(sOther)
     End Sub
 
     ''' <summary>
