@@ -58,8 +58,8 @@ errorhandler:
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Toggles between the short window and the taller one that shows the error list; any
-        ' height above 181 counts as expanded.
-        If Me.Height <= 181 Then
+        ' height above 188, the height the form loads at, counts as expanded.
+        If Me.Height <= 188 Then
             Me.Height = 384
         Else
             Me.Height = 181

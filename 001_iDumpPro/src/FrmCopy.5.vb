@@ -355,9 +355,9 @@ Partial Public Class FrmCopy
                         If _DebugMode Then DebugLog(".012PAF")
 1430:
 
-                    Case "NIST Encoding" 'Nist Encoding
+                    Case "SVX Encoding" 'SVX Encoding
 1440:
-                        sExtension = ".nist"
+                        sExtension = ".svx"
 1450:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncSVX
 1460:
@@ -740,22 +740,23 @@ SkipEmptySpot2:
 3270:
                             End Try 'get clean strings
                             ' Upper-cases the pattern in the text box itself, so every later track
-                            ' sees the upper-case form.
+                            ' sees the upper-case form. The names below are matched in upper case
+                            ' only, so a value such as the title "Happy New Year" is not replaced.
                             My.Forms.frmStart.txtOutPutFormat.Text = My.Forms.frmStart.txtOutPutFormat.Text.ToUpper
 3280:
                             Try
 3290:
-                                CCopy = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "Artist", sFile, 1, -1, CompareMethod.Text)
+                                CCopy = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "ARTIST", sFile, 1, -1)
 3300:
-                                CCopy = Replace(CCopy, "Album", sAlbum, 1, -1, CompareMethod.Text)
+                                CCopy = Replace(CCopy, "ALBUM", sAlbum, 1, -1)
 3310:
-                                CCopy = Replace(CCopy, "Title", tTitle, 1, -1, CompareMethod.Text)
+                                CCopy = Replace(CCopy, "TITLE", tTitle, 1, -1)
 3320:
-                                CCopy = Replace(CCopy, "Genre", sGenre, 1, -1, CompareMethod.Text)
+                                CCopy = Replace(CCopy, "GENRE", sGenre, 1, -1)
 3330:
-                                CCopy = Replace(CCopy, "TrackNumber", sTrackNum, 1, -1, CompareMethod.Text)
+                                CCopy = Replace(CCopy, "TRACKNUMBER", sTrackNum, 1, -1)
 3340:
-                                CCopy = Replace(CCopy, "Year", sYear, 1, -1, CompareMethod.Text)
+                                CCopy = Replace(CCopy, "YEAR", sYear, 1, -1)
 3350:
                                 CCopy = GetCleanFile(CCopy, False, False)
 3360:
@@ -765,17 +766,17 @@ SkipEmptySpot2:
 3380:
                             Try
 3390:
-                                OFile = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "Artist", sFile, 1, -1, CompareMethod.Text)
+                                OFile = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "ARTIST", sFile, 1, -1)
 3400:
-                                OFile = Replace(OFile, "Title", "", 1, -1, CompareMethod.Text)
+                                OFile = Replace(OFile, "TITLE", "", 1, -1)
 3410:
-                                OFile = Replace(OFile, "Album", sAlbum, 1, -1, CompareMethod.Text)
+                                OFile = Replace(OFile, "ALBUM", sAlbum, 1, -1)
 3420:
-                                OFile = Replace(OFile, "Genre", sGenre, 1, -1, CompareMethod.Text)
+                                OFile = Replace(OFile, "GENRE", sGenre, 1, -1)
 3430:
-                                OFile = Replace(OFile, "TrackNumber", sTrackNum, 1, -1, CompareMethod.Text)
+                                OFile = Replace(OFile, "TRACKNUMBER", sTrackNum, 1, -1)
 3440:
-                                OFile = Replace(OFile, "Year", sYear, 1, -1, CompareMethod.Text)
+                                OFile = Replace(OFile, "YEAR", sYear, 1, -1)
 3450:
                             Catch ex As Exception
 3460:
@@ -974,11 +975,12 @@ nextfile:
                                     GoTo compewithit
                                 End If
 4320:
-                                ' These rules apply on top of the ExistOpts result above. "Always
-                                ' skip existing" and "Always ask user" both count the file in
-                                ' errCount and turn both copy flags off.
+                                ' These rules, the answers FrmCopyError leaves in _Action, apply on
+                                ' top of the ExistOpts result above. "Don't Overwrite File" and
+                                ' "Don't Overwrite All" both count the file in errCount and turn
+                                ' both copy flags off.
                                 Select Case _Action
-                                    Case "Always overwrite"
+                                    Case "Overwrite File"
 4330:
                                         If _DebugMode Then DebugLog("Always overwrite")
 4340:
@@ -986,7 +988,7 @@ nextfile:
 4350:
                                         PerformCopy2 = True
 4360:
-                                    Case "Never overwrite if newer"
+                                    Case "Overwrite All"
 4370:
                                         If _DebugMode Then DebugLog(" *Never overwrite if newer*   ")
                                         bExists = True
@@ -997,7 +999,7 @@ nextfile:
 4400:
                                         PerformCopy2 = True
 4410:
-                                    Case "Always skip existing"
+                                    Case "Don't Overwrite File"
 4420:
                                         If _DebugMode Then DebugLog("Always skip existing")
 4430:
@@ -1007,7 +1009,7 @@ nextfile:
 4450:
                                         PerformCopy2 = False
 4460:
-                                    Case "Always ask user"
+                                    Case "Don't Overwrite All"
 4470:
                                         If _DebugMode Then DebugLog("Always ask user")
 4480:
@@ -1024,7 +1026,7 @@ nextfile:
                             Else
 4540:
                                 Select Case _Action
-                                    Case "Always overwrite"
+                                    Case "Overwrite File"
 4550:
                                         If _DebugMode Then DebugLog("Always overwrite")
 4560:
@@ -1032,7 +1034,7 @@ nextfile:
 4570:
                                         PerformCopy2 = True
 4580:
-                                    Case "Never overwrite if newer"
+                                    Case "Overwrite All"
 4590:
                                         If _DebugMode Then DebugLog(" *Never overwrite if newer*   ")
                                         bExists = True
@@ -1043,7 +1045,7 @@ nextfile:
 4620:
                                         PerformCopy2 = True
 4630:
-                                    Case "Always skip existing"
+                                    Case "Don't Overwrite File"
 4640:
                                         If _DebugMode Then DebugLog("Always skip existing")
 4650:
@@ -1053,7 +1055,7 @@ nextfile:
 4670:
                                         PerformCopy2 = False
 4680:
-                                    Case "Always ask user"
+                                    Case "Don't Overwrite All"
 4690:
                                         If _DebugMode Then DebugLog("Always ask user")
 4700:
@@ -1238,18 +1240,16 @@ compewithit:
                                         If _DebugMode Then DebugLog("Converting: " & tfile & " to " & CCopy)
 5370:
                                         ' Going by the log line above, tfile is the source and
-                                        ' CCopy the target. A non-Success return skips the wait
-                                        ' loop and goes to the LastError check.
+                                        ' CCopy the target. A non-Success return lists the error
+                                        ' and skips the track.
                                         If audioSoundRecorder1.StartFromFile(CCopy, tfile) <> enumErrorCodes.Success Then
 5380:
                                             If _DebugMode Then DebugLog("There was an error converting the integrated master to RRS. " & audioSoundRecorder1.LastError.ToString)
 5390:
-                                            ' sEncodeError is never cleared during the run. Only
-                                            ' the first encode error is kept; a Nothing string
-                                            ' counts as "" here.
-                                            If sEncodeError = "" Then sEncodeError = "Error while encoding track: " & audioSoundRecorder1.LastError.ToString
+                                            sEncodeError = "Error while encoding track: " & audioSoundRecorder1.LastError.ToString
+                                            lstErrors.Items.Add(GetTime() & " " & sEncodeError)
 5400:
-                                            GoTo WaitLikeWeDontCare
+                                            GoTo NextOne
                                         Else
 5420:
                                             ' The loop ends only once bExportCompleted becomes
@@ -1347,7 +1347,7 @@ WaitLikeWeDontCare:
                                     ' loop are never sent to the cover lookup.
                                     If Not arrTracks.Album = "Unknown Artist" And Not arrTracks.Artist = "Unknown Artist" Then
 5970:
-                                        If sPicPath.Trim = "" And _isNetworkAvailable Then
+                                        If Not System.IO.File.Exists(sPicPath) And _isNetworkAvailable Then
                                             sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(arrTracks.Artist, arrTracks.Album, "", AudioDjStudio.enumCdCoverSizes.CoverMedium)
                                         End If
 

@@ -478,6 +478,7 @@ Partial Public Class FrmCopy
 2750:               bProcessedOK = False
 2760:               sTempSourceFile = ""
 2770:               sNewFileObjectOnly = ""
+                sNewFile = ""
 2780:               lngCount += 1
 2790:               lngPos = 0
 
@@ -522,7 +523,7 @@ Partial Public Class FrmCopy
                         Try
                             '-- Special Handling If No Artist Or Album Is Selected.
 3090:                           If i.Artist = "" And i.Album = "" Then
-3100:                               sNewFile = "" & GetCleanFile(i.Title, False, True) & sExt
+3100:                               sNewFile = "" & GetCleanFile(i.Title, False, True)
 3110:
                             Else
 3130:                               If InStr(frmStart.txtOutPutFormat.Text.ToUpper(), "", CompareMethod.Text) = 0 Then
@@ -551,16 +552,17 @@ Partial Public Class FrmCopy
                                 ' it stays uppercase for every later track and after the run.
                                 frmStart.txtOutPutFormat.Text = frmStart.txtOutPutFormat.Text.ToUpper()
 3280:
-                                ' The pattern's placeholders are replaced with the cleaned
-                                ' values, and the whole result is cleaned once more with
-                                ' different flags.
+                                ' The pattern's placeholders, matched in upper case only so a
+                                ' value such as the title "Happy New Year" is not replaced, get
+                                ' the cleaned values, and the whole result is cleaned once more
+                                ' with different flags.
                                 Try
-3290:                                   sNewFile = Replace(frmStart.txtOutPutFormat.Text, "Artist", sCommonArtist, 1, -1, CompareMethod.Text)
-3300:                                   sNewFile = Replace(sNewFile, "Album", sCommonAlbum, 1, -1, CompareMethod.Text)
-3310:                                   sNewFile = Replace(sNewFile, "Title", sCommonTitle, 1, -1, CompareMethod.Text)
-3320:                                   sNewFile = Replace(sNewFile, "Genre", sCommonGenre, 1, -1, CompareMethod.Text)
-3330:                                   sNewFile = Replace(sNewFile, "TrackNumber", sCommonTrackNumber, 1, -1, CompareMethod.Text)
-3340:                                   sNewFile = Replace(sNewFile, "Year", sCommonYear, 1, -1, CompareMethod.Text)
+3290:                                   sNewFile = Replace(frmStart.txtOutPutFormat.Text, "ARTIST", sCommonArtist, 1, -1)
+3300:                                   sNewFile = Replace(sNewFile, "ALBUM", sCommonAlbum, 1, -1)
+3310:                                   sNewFile = Replace(sNewFile, "TITLE", sCommonTitle, 1, -1)
+3320:                                   sNewFile = Replace(sNewFile, "GENRE", sCommonGenre, 1, -1)
+3330:                                   sNewFile = Replace(sNewFile, "TRACKNUMBER", sCommonTrackNumber, 1, -1)
+3340:                                   sNewFile = Replace(sNewFile, "YEAR", sCommonYear, 1, -1)
 3350:                                   sNewFile = GetCleanFile(sNewFile, False, False)
 3360:
                                 Catch ex As Exception
@@ -568,12 +570,12 @@ Partial Public Class FrmCopy
                                 End Try
 3380:
                                 Try
-3390:                                   sNewFileObjectOnly = Replace(frmStart.txtOutPutFormat.Text, "Artist", sCommonArtist, 1, -1, CompareMethod.Text)
-3400:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "Title", "", 1, -1, CompareMethod.Text)
-3410:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "Album", sCommonAlbum, 1, -1, CompareMethod.Text)
-3420:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "Genre", sCommonGenre, 1, -1, CompareMethod.Text)
-3430:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "TrackNumber", sCommonTrackNumber, 1, -1, CompareMethod.Text)
-3440:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "Year", sCommonYear, 1, -1, CompareMethod.Text)
+3390:                                   sNewFileObjectOnly = Replace(frmStart.txtOutPutFormat.Text, "ARTIST", sCommonArtist, 1, -1)
+3400:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "TITLE", "", 1, -1)
+3410:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "ALBUM", sCommonAlbum, 1, -1)
+3420:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "GENRE", sCommonGenre, 1, -1)
+3430:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "TRACKNUMBER", sCommonTrackNumber, 1, -1)
+3440:                                   sNewFileObjectOnly = Replace(sNewFileObjectOnly, "YEAR", sCommonYear, 1, -1)
 3450:
                                 Catch ex As Exception
 3460:
@@ -912,14 +914,14 @@ contextproc:
 5350:                                       lblCurrentFile.Text = "Converting: " & Strings.Left(i.Title, 90).Trim() & "..."
 5360:                                       System.Windows.Forms.Application.DoEvents()
                                         ' StartFromFile takes the output path first and the
-                                        ' input path second. The first compression error of
-                                        ' the run is kept in sErrorMsg, and later ones do not
-                                        ' replace it.
+                                        ' input path second. A start that fails is listed with
+                                        ' its error and the track is skipped.
                                         If _DebugMode Then DebugLog("ATTEMPTING TO CREATE NEW FILE USING COMPRESSION FROM: " & sFileToCopyBeforeTagWriting & " NEW: " & sNewFile)
 5370:                                       If audioSoundRecorder1.StartFromFile(sNewFile, sFileToCopyBeforeTagWriting) <> enumErrorCodes.ERR_NOERROR Then
 5380:                                           If _DebugMode Then DebugLog("ERROR: Compression: " & audioSoundRecorder1.LastError.ToString())
-5390:                                           If sErrorMsg = "" Then sErrorMsg = "Error: Compression: " & audioSoundRecorder1.LastError.ToString()
-5400:                                           GoTo NextCopy
+5390:                                           sErrorMsg = "Error: Compression: " & audioSoundRecorder1.LastError.ToString()
+                                            lstErrors.Items.Add(GetTime() & " " & sErrorMsg)
+5400:                                           GoTo NextTrack
                                         End If
 5420:                                       While bExportCompleted = False
 5430:                                           System.Windows.Forms.Application.DoEvents()
@@ -948,8 +950,8 @@ contextproc:
 5530:                                       lstErrors.Items.Add(" Compression Error: " & audioSoundRecorder1.LastError.ToString())
 5540:                                       GoTo NextTrack
                                     End Try
-' LastError -83 abandons the track. Any other failure reported by StartFromFile also arrives here
-' and is still treated as processed, with the recorder output as the file to tag.
+' LastError -83 after the conversion abandons the track. Otherwise the track is treated as
+' processed, with the recorder output as the file to tag.
 NextCopy:
 5560:                                   If audioSoundRecorder1.LastError = -83 Then
 5570:                                       lstErrors.Items.Add("Audio Compression Error: " & sNewFile)
@@ -1019,11 +1021,12 @@ NextCopy:
 5920:                                               If _DebugMode Then DebugLog("DEBUG: Error Creating New Image For Ogg File: " & ex.Message)
 5930:
                                             End Try
+                                            bmp.Dispose()
 5940:
                                         ElseIf frmStart.mnuActionArtworkFromAmazon.Checked = True Then
 5950:                                           lblCurrentFile.Text = "Acquiring Cover From Internet: " & Strings.Left(i.Title, 90) & "..."
 5960:                                           System.Windows.Forms.Application.DoEvents()
-5970:                                           If sPicPath.Trim() = "" And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(i.Artist, i.Album, "", AudioDjStudio.enumCdCoverSizes.ecsLarge)
+5970:                                           If System.IO.File.Exists(sPicPath) = False And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(i.Artist, i.Album, "", AudioDjStudio.enumCdCoverSizes.ecsLarge)
 5980:                                           sNAPath = GetTempDirectory() & "-" & sCommonArtist & "-" & sCommonAlbum & ".jpg"
 5990:                                           If Trim(sPicPath) <> "" Then
 6000:                                               If System.IO.File.Exists(sPicPath) = True And GetFileLength(sPicPath) > 0 Then
@@ -1065,7 +1068,7 @@ NextCopy:
 6230:                                       sAmazonPath = GetTempDirectory() & "-" & sCommonArtist & "-" & sCommonAlbum & ".jpg"
 6240:                                       lblCurrentFile.Text = "Acquiring Cover From Internet: " & Strings.Left(i.Title, 90) & "..."
 6250:                                       System.Windows.Forms.Application.DoEvents()
-6260:                                       If sPicPath.Trim() = "" And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(i.Artist, i.Album, "", AudioDjStudio.enumCdCoverSizes.ecsLarge)
+6260:                                       If System.IO.File.Exists(sPicPath) = False And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(i.Artist, i.Album, "", AudioDjStudio.enumCdCoverSizes.ecsLarge)
 6270:                                       If Trim(sPicPath) <> "" Then
 6280:                                           If _DebugMode Then DebugLog("DEBUG: COVER DOWNLOADED") 'DEBUGMODE
 6290:                                           If System.IO.File.Exists(sPicPath) = True And GetFileLength(sPicPath) > 0 Then

@@ -5,22 +5,22 @@ Public Class CopyToPCTests
     Private Shared ReadOnly Pods As String = Path.Combine(Work, "pcpods")
 
     ''' <summary>
-    ''' Starts the program on an iPod with two songs, the PC folder destination and a naming
-    ''' pattern, and ticks both songs.
+    ''' Starts the program on an iPod with two songs (or the given iPods and count), the PC
+    ''' folder destination and a naming pattern, and ticks all songs.
     ''' </summary>
-    Private Shared Function Prepare(ByVal sDest As String) As frmStart
-        If Not Directory.Exists(Pods) Then
+    Private Shared Function Prepare(ByVal sDest As String, Optional ByVal sPods As String = Nothing, Optional ByVal nSongs As Integer = 2) As frmStart
+        If sPods Is Nothing AndAlso Not Directory.Exists(Pods) Then
             Dim music As String = Path.Combine(Work, "pcmusic")
             MakeiPod(Path.Combine(Pods, "P"), "Pod P", MakeAudio(Path.Combine(music, "p1.mp3"), "title=Morning", "artist=Ann", "album=Days", "track=1"),
                      MakeAudio(Path.Combine(music, "p2.mp3"), "title=Evening", "artist=Ann", "album=Days", "track=2"))
         End If
-        Environment.SetEnvironmentVariable("PODLIB_DEVICE_FOLDERS", Pods)
+        Environment.SetEnvironmentVariable("PODLIB_DEVICE_FOLDERS", If(sPods, Pods))
         Dim f As frmStart = StartProgram()
         f.TabSrc.SelectedTab = f.TabSrcDevice
         f.TabDest.SelectedTab = f.TabDestiTunes
         f.TabDest.SelectedTab = f.TabDestPC
         f.mnuSearchForiPods.PerformClick()
-        WaitFor(Function() Not _bInFindiPods AndAlso Not f.BackgroundWorker1.IsBusy AndAlso f.olvSongs.GetItemCount = 2)
+        WaitFor(Function() Not _bInFindiPods AndAlso Not f.BackgroundWorker1.IsBusy AndAlso f.olvSongs.GetItemCount = nSongs)
         f.txtBrowsePath.Text = sDest
         f.txtOutPutFormat.Text = "TrackNumber Title"
         f.mnuSelectAll.PerformClick()
@@ -66,6 +66,32 @@ Public Class CopyToPCTests
             Assert.Equal("Ann", tf.Tag.FirstPerformer)
             Assert.Equal("Days", tf.Tag.Album)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' A title holding a pattern word keeps it, a song with no artist and album is named by its
+    ''' title, and a song whose file is not on the iPod gets no entry in the XML.
+    ''' </summary>
+    <Fact>
+    Public Sub SongsAreNamedByTheirOwnTagsAndASongWithoutAFileIsNotInTheXml()
+        Dim sPods As String = Path.Combine(Work, "pcpods2")
+        Dim music As String = Path.Combine(Work, "pcmusic2")
+        Dim sPod As String = MakeiPod(Path.Combine(sPods, "Q"), "Pod Q", MakeAudio(Path.Combine(music, "q1.mp3"), "title=Happy New Year", "artist=Ann", "album=Days", "track=2"),
+                                      MakeAudio(Path.Combine(music, "q2.mp3"), "title=Loose"))
+        Dim db As New GPod.ITDB(sPod)
+        Dim t As New GPod.Track With {.Title = "No File", .Artist = "Ann", .Album = "Days"}
+        db.Tracks.Add(t)
+        db.MasterPlaylist.Tracks.Add(t)
+        db.Write()
+        Dim sDest As String = Path.Combine(Work, "out4")
+        OnUi(Sub()
+                 Dim f As frmStart = Prepare(sDest, sPods, 3)
+                 f.chkCreateXML.Checked = True
+                 Copy(f)
+                 f.chkCreateXML.Checked = False
+             End Sub)
+        Assert.Equal(New String() {"2 Happy New Year.mp3", "Loose.mp3"}, Directory.GetFiles(sDest, "*.mp3").Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray)
+        Assert.DoesNotContain("No File", File.ReadAllText(Path.Combine(sDest, "iTunes Music Library.xml")))
     End Sub
 
     <Fact>

@@ -43,6 +43,39 @@ Public Class SourcesTests
         Assert.Equal({"Song One", "Song Two"}, Titles(Directory.GetFiles(sOut)))
     End Sub
 
+    ''' <summary>
+    ''' Explorer files copied to a PC folder: a file already there is replaced on Yes, and a title
+    ''' holding a pattern word keeps it.
+    ''' </summary>
+    <Fact>
+    Public Sub ExplorerFilesCopyToAPcFolderNamedByTheirTagsAndReplaceAFileThereOnYes()
+        Dim root As String = Path.Combine(Work, "exppc-" & Guid.NewGuid.ToString("N"))
+        Dim sFiles As String = Path.Combine(root, "files")
+        MakeAudio(Path.Combine(sFiles, "a.mp3"), "title=Morning", "artist=Ann", "album=Days", "track=1")
+        MakeAudio(Path.Combine(sFiles, "b.mp3"), "title=Happy New Year", "artist=Ann", "album=Days", "track=2")
+        Dim sOut As String = Path.Combine(root, "out") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(sOut)
+        File.WriteAllText(sOut & "1 Morning.mp3", "old")
+        OnUi(Sub()
+                 Dim f As frmStart = StartProgram()
+                 f.TabSrc.SelectedTab = f.TabSrcExplorer
+                 f.TabDest.SelectedTab = f.TabDestPC
+                 f.shellSrcExplorerFiles.Path = sFiles
+                 f.ContextSrcFileSelAll.PerformClick()
+                 f.txtBrowsePath.Text = sOut
+                 f.txtOutPutFormat.Text = "TrackNumber Title"
+                 f.optUnattended.Checked = False
+                 Answering(Of FrmCopyError)(Sub(d) d.XPYes.PerformClick(),
+                                            Sub() Assert.Null(ClosingFinishedCopiesByClick(Sub()
+                                                                                               WaitFor(Function() f.cmdSrcExplorerStart.Enabled)
+                                                                                               f.cmdSrcExplorerStart.PerformClick()
+                                                                                           End Sub)))
+                 f.optUnattended.Checked = True
+             End Sub)
+        Assert.Equal({"1 Morning.mp3", "2 Happy New Year.mp3"}, Directory.GetFiles(sOut).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s))
+        Assert.NotEqual("old", File.ReadAllText(sOut & "1 Morning.mp3"))
+    End Sub
+
     <Fact>
     Public Sub TwoFilesTickedInTheExplorerPaneGoOntoTheIPod()
         Dim root As String = Path.Combine(Work, "exp-" & Guid.NewGuid.ToString("N"))
