@@ -46,6 +46,7 @@ Public Class frmReadCD
         If OrgY = -1 Then OrgY = Me.Top
         Dim nRet As AudioSoundRecorder.enumErrorCodes = audioSoundRecorder1RipCD.InitRecordingSystem
         If nRet <> AudioSoundRecorder.enumErrorCodes.OK Then
+            Exit Sub
         End If
         Dim nCdDriveCount As Short
         Dim nCdDriveIndex As Short
@@ -244,8 +245,9 @@ Public Class frmReadCD
                 End If
                 If System.IO.File.Exists(strCoverFleName) Then
 
-                    ' A Bitmap built from a file keeps that file open while the image is in use.
-                    Dim bmp As Bitmap = New Bitmap(strCoverFleName)
+                    ' Built from the file's bytes in memory, so the image holds no handle on the
+                    ' cover file while it is in use.
+                    Dim bmp As Bitmap = New Bitmap(New MemoryStream(File.ReadAllBytes(strCoverFleName)))
 
                     frmStart.picSrcRipCd.Image = bmp
                     bHasCover = True

@@ -11,8 +11,9 @@ Public Class frmSplash
         ' Clearing the flag means only a "True" written after this call ends the wait.
         SaveSetting("iFUNBOX", "Preferences", "CloseSplash", "")
 
-        ' Polls every 20 ms, pumping messages so the form keeps painting while it waits.
-        Do While Not CanClose()
+        ' Polls every 20 ms, pumping messages so the form keeps painting while it waits; the wait
+        ' also ends once the timer has closed the form.
+        Do While Not CanClose() AndAlso Not Me.IsDisposed
             Threading.Thread.Sleep(20)
             Me.ProgressBar1.Value = CInt(ccx)
             ccx = ccx + 1
@@ -51,7 +52,7 @@ Public Class frmSplash
 
     Private Sub frmSplash_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        SaveSetting("iFUNBOX", "Preferences", "CurrentStep", "")
+        SaveSetting("iFUNBOX", "Preferences", "CurrentStep", "Extending Functionality...")
         lblStatus.Text = GetSetting("iFUNBOX", "Preferences", "CurrentStep", "Extending Functionality...")
 
 

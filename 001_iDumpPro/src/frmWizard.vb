@@ -71,7 +71,7 @@ Public Class frmWizard
         Catch ex As Exception
             Dim response As MsgBoxResult = MsgBox("Unable to find default iTunes files in the default location. Would you like to create the default folder location and try again. Please note this cannot be undone", MsgBoxStyle.YesNo, "Unable to find default iTunes folder")
             If response = MsgBoxResult.Yes Then
-                Process.Start("%USERPROFILE")
+                frmStart.OpenAddress(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile))
                 MsgBox("Please copy your iTunes Media folder to the relevant location in Windows Explorer that opened and try again", MsgBoxStyle.OkOnly)
                 _CloseApp = True
                 Me.Close()
@@ -205,7 +205,7 @@ Public Class frmWizard
         OpenFileDialog1.FileName = "iTunes Library.xml"
         OpenFileDialog1.DefaultExt = "*xml"
         OpenFileDialog1.Filter = "iTunes Library (*.itl)|*.itl"
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         itunesrootfolder = OpenFileDialog1.FileName
         TextBox1.Text = itunesrootfolder
     End Sub
@@ -217,7 +217,7 @@ Public Class frmWizard
         FolderBrowserDialog1.SelectedPath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyMusic)
         FolderBrowserDialog1.Description = "Please specify the location of the iPod music folder. Usually this location is in the same location as iTunes Media"
         FolderBrowserDialog1.ShowNewFolderButton = False
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         itunesmediafolder = FolderBrowserDialog1.SelectedPath
         TextBox2.Text = itunesmediafolder
     End Sub

@@ -178,13 +178,20 @@ Public Class MenusTests
                     Answering(Of frmWizard)(Sub(w)
                         Dim boxes() As CheckBox = {w.chkb_copyartwork, w.chkb_onlineartwork, w.chkb_scandevices, w.chkb_IgnoreIpodsnotFoundError, w.chkDataUsage}
                         For i As Integer = 0 To 4
-                            ' On the iTunes page the picker's file dialog is answered with the chosen library.
-                            If w.PaneliTunesFolder.Visible Then Answering(Of Form)(Sub(d)
-                                If d.GetType.Name <> "DialogForm" Then Exit Sub
-                                Dim field As Func(Of String, Object) = Function(s) GetType(FileDialog).GetField(s, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w.OpenFileDialog1)
-                                CType(field("fileNameComboBox"), ComboBox).Text = sPicked
-                                CType(field("openSaveButton"), Button).PerformClick()
-                            End Sub, Sub() InvokeClick(w.PictureBox2))
+                            ' On the iTunes page the picker's file dialog is answered with the chosen library,
+                            ' and the media folder's picker is cancelled.
+                            If w.PaneliTunesFolder.Visible Then
+                                Answering(Of Form)(Sub(d)
+                                    If d.GetType.Name <> "DialogForm" Then Exit Sub
+                                    Dim field As Func(Of String, Object) = Function(s) GetType(FileDialog).GetField(s, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w.OpenFileDialog1)
+                                    CType(field("fileNameComboBox"), ComboBox).Text = sPicked
+                                    CType(field("openSaveButton"), Button).PerformClick()
+                                End Sub, Sub() InvokeClick(w.PictureBox2))
+                                Answering(Of Form)(Sub(d)
+                                    If d.GetType.Name <> "DialogForm" Then Exit Sub
+                                    CType(GetType(FolderBrowserDialog).GetField("cancelButton", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w.FolderBrowserDialog1), Button).PerformClick()
+                                End Sub, Sub() InvokeClick(w.PictureBox3))
+                            End If
                             boxes(i).Checked = Not was(i)
                             w.btn_next.PerformClick()
                         Next
@@ -192,6 +199,7 @@ Public Class MenusTests
                     End Sub, Sub() f.mnuFileWizard.PerformClick())
                     Assert.Equal(was.Select(Function(b) Not b), items.Select(Function(m) m.Checked))
                     Assert.Equal(sPicked, GetSetting("iDumpPro", "Settings", "iPodDestPath"))
+                    Assert.Equal(music & "\iTunes\iTunes Media", GetSetting("iDumpPro", "Settings", "iPodDestPathOLD"))
                 Finally
                     For i As Integer = 0 To 4
                         If items(i).Checked <> was(i) Then items(i).PerformClick()
@@ -201,6 +209,22 @@ Public Class MenusTests
                     _iTunesDestPathITLE = sOld(0)
                     _iTunesDestPath = sOld(1)
                 End Try
+            End Sub)
+        Finally
+            Environment.SetEnvironmentVariable("XDG_MUSIC_DIR", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WizardOpensTheProfileFolderWhereTheDefaultiTunesFolderIsMissing()
+        Environment.SetEnvironmentVariable("XDG_MUSIC_DIR", Directory.CreateDirectory(Path.Combine(Work, "music-without-itunes")).FullName)
+        Try
+            OnUi(Sub()
+                Dim f As frmStart = StartProgram()
+                Dim opened As String = FakeBrowser()
+                Assert.StartsWith("Unable to find default iTunes files", Said(DialogResult.Yes, Sub() f.mnuFileWizard.PerformClick()).First)
+                WaitFor(Function() File.Exists(opened))
+                Assert.Equal({Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)}, File.ReadAllLines(opened))
             End Sub)
         Finally
             Environment.SetEnvironmentVariable("XDG_MUSIC_DIR", Nothing)

@@ -17,6 +17,23 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub TheSplashWaitEndsWhenTheSplashClosesOnTheStartsSignal()
+        OnUi(Sub()
+                 Dim s As New frmSplash
+                 s.Show()
+                 ' The start signals that it is done a moment after the splash began to wait.
+                 Dim signal As New Timer With {.Interval = 500}
+                 AddHandler signal.Tick, Sub() SaveSetting("iFUNBOX", "Preferences", "CloseSplash", "True")
+                 signal.Start()
+                 Dim watch As Stopwatch = Stopwatch.StartNew
+                 s.OnLoadComplete()
+                 signal.Dispose()
+                 Assert.True(s.IsDisposed)
+                 Assert.InRange(watch.Elapsed.TotalSeconds, 0, 10)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NoKeyPassesTheLicenceCheck()
         Assert.False(isKeyValid("ANY-CODE-1234"))
         Assert.False(isKeyValid(""))
