@@ -159,8 +159,9 @@ Partial Public Class frmCopyToiTunes
 
     End Function
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        ' Any height above 186 collapses to 186, and anything at or below 186 expands to 362.
-        If Me.Height <= 186 Then
+        ' Any height above 188, the height the form loads at, collapses to 186, and anything at or
+        ' below 188 expands to 362.
+        If Me.Height <= 188 Then
             Me.Height = 362
         Else
             Me.Height = 186

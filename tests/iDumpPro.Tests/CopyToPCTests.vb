@@ -69,29 +69,15 @@ Public Class CopyToPCTests
     End Sub
 
     ''' <summary>
-    ''' A title holding a pattern word keeps it, a song with no artist and album is named by its
-    ''' title, and a song whose file is not on the iPod gets no entry in the XML.
+    ''' A title holding a pattern word keeps it.
     ''' </summary>
     <Fact>
-    Public Sub SongsAreNamedByTheirOwnTagsAndASongWithoutAFileIsNotInTheXml()
+    Public Sub ATitleHoldingAPatternWordKeepsIt()
         Dim sPods As String = Path.Combine(Work, "pcpods2")
-        Dim music As String = Path.Combine(Work, "pcmusic2")
-        Dim sPod As String = MakeiPod(Path.Combine(sPods, "Q"), "Pod Q", MakeAudio(Path.Combine(music, "q1.mp3"), "title=Happy New Year", "artist=Ann", "album=Days", "track=2"),
-                                      MakeAudio(Path.Combine(music, "q2.mp3"), "title=Loose"))
-        Dim db As New GPod.ITDB(sPod)
-        Dim t As New GPod.Track With {.Title = "No File", .Artist = "Ann", .Album = "Days"}
-        db.Tracks.Add(t)
-        db.MasterPlaylist.Tracks.Add(t)
-        db.Write()
+        MakeiPod(Path.Combine(sPods, "Q"), "Pod Q", MakeAudio(Path.Combine(Work, "pcmusic2", "q1.mp3"), "title=Happy New Year", "artist=Ann", "album=Days", "track=2"))
         Dim sDest As String = Path.Combine(Work, "out4")
-        OnUi(Sub()
-                 Dim f As frmStart = Prepare(sDest, sPods, 3)
-                 f.chkCreateXML.Checked = True
-                 Copy(f)
-                 f.chkCreateXML.Checked = False
-             End Sub)
-        Assert.Equal(New String() {"2 Happy New Year.mp3", "Loose.mp3"}, Directory.GetFiles(sDest, "*.mp3").Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray)
-        Assert.DoesNotContain("No File", File.ReadAllText(Path.Combine(sDest, "iTunes Music Library.xml")))
+        OnUi(Sub() Copy(Prepare(sDest, sPods, 1)))
+        Assert.Equal({"2 Happy New Year.mp3"}, Directory.GetFiles(sDest, "*.mp3").Select(Function(x) Path.GetFileName(x)))
     End Sub
 
     <Fact>

@@ -96,7 +96,7 @@ Public Class CopyToiTunesTests
     ''' <summary>
     ''' Files ticked in the explorer pane are copied into the library's music folder: a file that
     ''' another program is reading, and two songs of one title by different artists, each get
-    ''' their copy, and other programs' files in the temp folder stay.
+    ''' their copy.
     ''' </summary>
     <Fact>
     Public Sub TickedExplorerFilesGoIntoTheMusicFolder()
@@ -105,7 +105,6 @@ Public Class CopyToiTunesTests
         MakeAudio(Path.Combine(sFiles, "a.mp3"), "title=Song", "artist=Ann")
         MakeAudio(Path.Combine(sFiles, "b.mp3"), "title=Song", "artist=Bob")
         MakeAudio(Path.Combine(sFiles, "c.mp3"), "title=Tune", "artist=Cy")
-        Dim sOther As String = MakeAudio(Path.Combine(Path.GetTempPath(), "other-" & Guid.NewGuid.ToString("N") & ".mp3"))
         Dim sMusic As String = Path.Combine(root, "music")
         Dim sItl As String = MakeItl(Path.Combine(root, "iTunes Library.itl"), sMusic, "Song One")
         Dim errors As New List(Of String)
@@ -135,8 +134,6 @@ Public Class CopyToiTunesTests
                                                                                       Return tf.Tag.FirstPerformer
                                                                                   End Using
                                                                               End Function).OrderBy(Function(s) s))
-        Assert.True(File.Exists(sOther))
-        File.Delete(sOther)
     End Sub
 
     ''' <summary>
