@@ -187,10 +187,10 @@ errorHandler:
     End Sub
 
     Private Sub FileCopy(ByVal fileLength As Long, ByVal bytesTransferred As Long)
-        ' fileLength must be above zero and bytesTransferred no larger than it. The result must
-        ' stay within the bar's range. For example, 1,000 of 3,000 bytes gives 33.33, which rounds
-        ' to 33.
-        XPBar0.Value = CInt((bytesTransferred / fileLength) * 100)
+        ' A zero fileLength (an empty file) leaves the bar as it is. bytesTransferred must be no
+        ' larger than fileLength, so the result stays within the bar's range. For example, 1,000
+        ' of 3,000 bytes gives 33.33, which rounds to 33.
+        If fileLength > 0 Then XPBar0.Value = CInt((bytesTransferred / fileLength) * 100)
 
         ' Pumps the message queue during the copy so the bars repaint and a Cancel click can run.
         Application.DoEvents()
@@ -198,7 +198,7 @@ errorHandler:
 
     Private Sub FileCopy2(ByVal fileLength As Long, ByVal bytesTransferred As Long)
         ' Same calculation as FileCopy, but it drives XPBar1 for the destination device.
-        XPBar1.Value = CInt((bytesTransferred / fileLength) * 100)
+        If fileLength > 0 Then XPBar1.Value = CInt((bytesTransferred / fileLength) * 100)
 
         Application.DoEvents()
     End Sub

@@ -261,6 +261,7 @@ Partial Public Class frmCopyToDevice
 
 2630:
 2640:               sSourceFilePath = ""
+                str = ""
 
 2650:               sArtistFromFileName = GetCleanFile(Trim(oThisTrack.Artist), False, True)
 2660:               sAlbumFromFilename = GetCleanFile(Trim(oThisTrack.Album), False, True)
@@ -580,12 +581,13 @@ dest:
 4220:                               If str = "" Then str = "Conversion Error: " & audioSoundRecorder1.LastError.ToString()
 4230:                               str = str & vbCrLf & "Could not convert the file to the requested format."
 4240:                               lstErrors.Items.Add(str)
-                                ' A failed start is only listed. The track is not skipped:
-                                ' tagging and the add below still run against sSourceFilePath.
+                                ' A failed start is listed and, with no output to tag or add,
+                                ' the track is skipped.
                                 If _DebugMode Then DebugLog(str)
 4250:                           Catch ex As Exception
 
 4260:                           End Try
+                            GoTo NextSong
 
 4270:                       Else
 4290:                           While bExportCompleted = False
@@ -603,6 +605,7 @@ dest:
 4370:                       If audioSoundRecorder1.LastError = -83 Then
 4380:                           lstErrors.Items.Add(GetTime() & " DRM protected file: " & oThisTrack.Title)
 4390:                           DebugLog("DRM protected file: " & oThisTrack.Title)
+                            GoTo NextSong
 4400:                       End If
 
                         ' Tagging runs only on converted output that is not WAV, so a "None"
@@ -901,6 +904,13 @@ dest:
 ' CInt(37.5) = 38, and the 1st gives CInt(12.5) = 12, because CInt rounds halves to even. userStop
 ' is only checked here, so a cancel takes effect after the current track finishes.
 NextSong:
+                ' A converted temporary output is on the device by now, or was not added, so it goes.
+                If s Then
+                    Try
+                        File.Delete(sSourceFilePath)
+                    Catch ex As Exception
+                    End Try
+                End If
                 'Apply copy progress bars before next track is processed
 6190:               lngffTimeIdx = CInt(((lngCopyProgress) / _CopyTracks.Count) * 100)
 6200:               XPBar2.Value = lngffTimeIdx

@@ -28,11 +28,11 @@ Partial Public Class frmCopyToDevice
         ' This is False only for "COPY DIRECT". The source file then goes to the device as it is,
         ' with no temporary output, no tags and no artwork embedding.
         Dim booRequestOk As Boolean
-        ' This has no initial value. VB compares Nothing as equal to "", so the first conversion
-        ' failure sets the message and later ones only append "; ".
+        ' This is cleared for each track, so a conversion failure lists its own error code.
         Dim strCopyError As String
 
-        ' This form-level path is cleared once per run, not once per track.
+        ' This form-level path is cleared here and again for each track below, so a track never
+        ' gets the picture of the one before it.
         sPicPath = ""
 
         If ModMain._DebugMode Then ModMain.DebugLog("====================================")
@@ -230,6 +230,8 @@ Partial Public Class frmCopyToDevice
 
 2630:
 2640:           strOutFile = ""
+                sPicPath = ""
+                strCopyError = ""
 
 2650:           Dim strCleanArtist As String = GetCleanFile(Trim(TrackX.Artist), False, True)
 2660:           Dim strCleanalbum As String = GetCleanFile(Trim(TrackX.Album), False, True)
@@ -349,6 +351,8 @@ Partial Public Class frmCopyToDevice
                         Catch ex As Exception
 4260:
                         End Try
+                        ' There is no output to tag or add, so the track is skipped.
+                        GoTo NEXT_TRACK
 4270:
                     Else
 4290:                   Do While bExportCompleted = False
@@ -366,6 +370,7 @@ Partial Public Class frmCopyToDevice
 4370:               If audioSoundRecorder1.LastError = -83 Then
 4380:                   lstErrors.Items.Add(GetTime() & "  Conversion failed: " & TrackX.Title)
 4390:                   ModMain.DebugLog("Conversion failed: " & TrackX.Title)
+                        GoTo NEXT_TRACK
 4400:
                     End If
 
@@ -661,6 +666,13 @@ Partial Public Class frmCopyToDevice
 ' bar counts tracks attempted. For example, 3 of 7 gives 42.857, which rounds to 43. CInt rounds
 ' halves to even, so 1 of 8 gives 12.5, which becomes 12.
 NEXT_TRACK:
+                ' A converted temporary output is on the device by now, or was not added, so it goes.
+                If booRequestOk Then
+                    Try
+                        IO.File.Delete(strOutFile)
+                    Catch ex As Exception
+                    End Try
+                End If
                 'UPDATE OVERALL TRACK LIST (COPYTRACKS2) PROGRESS
                 Dim iPerc As Long
 6190:           iPerc = CInt((iTrackCount / ModMain._CopyTracks2.Count) * 100)

@@ -59,6 +59,39 @@ Public Class CopyToDeviceTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ASongThatCannotBeConvertedIsListedAndSkippedAndTheRunIsSaved()
+        Dim root As String = Path.Combine(Work, "dest-" & Guid.NewGuid.ToString("N"))
+        Dim sA As String = MakeiPod(Path.Combine(root, "A"), "iPod A",
+                                    MakeAudio(Path.Combine(root, "src", "1.mp3"), "title=One", "artist=Ann", "album=Trip"),
+                                    MakeAudio(Path.Combine(root, "src", "2.mp3"), "title=Two", "artist=Ann", "album=Trip"),
+                                    MakeAudio(Path.Combine(root, "src", "3.mp3"), "title=Three", "artist=Ann", "album=Trip"))
+        File.WriteAllText(sA & New PodLib.IPod(sA).Tracks.First(Function(t) t.Title = "Three").FilePath, "not audio")
+        Dim sB As String = MakeiPod(Path.Combine(root, "B"), "iPod B")
+        Dim sPath As String = Environment.GetEnvironmentVariable("PATH")
+        OnUi(Sub()
+                 Dim f As frmStart = ShowiPods(root)
+                 ChooseDestination(f, sB)
+                 ' No encoder to start: each song is listed with its own error and skipped, and the
+                 ' new playlist is saved.
+                 Dim errors As List(Of String)
+                 Environment.SetEnvironmentVariable("PATH", root)
+                 Try
+                     errors = CopyToDestination(f, "Road Trip", "One", "Two")
+                 Finally
+                     Environment.SetEnvironmentVariable("PATH", sPath)
+                 End Try
+                 Assert.Equal(Enumerable.Repeat("Conversion Error: ERR_ENCODER_NOT_FOUND" & vbCrLf & "Could not convert the file to the requested format.", 2), errors)
+                 Assert.Empty(New PodLib.IPod(sB).Tracks)
+                 Assert.NotNull(New PodLib.IPod(sB).Playlists.GetPlaylistByName("Road Trip"))
+
+                 ' A song whose file cannot be decoded is listed and skipped; the other goes on.
+                 errors = CopyToDestination(f, "Road Trip", "Two", "Three")
+                 Assert.Single(errors, Function(s) s.EndsWith(" DRM protected file: Three"))
+                 Assert.Equal({"Two"}, New PodLib.IPod(sB).Tracks.Select(Function(t) t.Title))
+             End Sub)
+    End Sub
+
     ''' <summary>
     ''' The device search run over the iPod folders under root, once the search at the start is
     ''' over; the first is the source.
