@@ -48,9 +48,15 @@ namespace iTunesLibraryEditor
             var bfr = new EndianBinaryReader(new BigEndianBitConverter(), new FileStream(filePath, FileMode.Open));
             // The root is read before compatibility is tested, because TestCompatibility writes
             // this root back out for comparison.
-            _root = new DatabaseRoot(this);
-            _root.Read(bfr);
-            bfr.Close();
+            try
+            {
+                _root = new DatabaseRoot(this);
+                _root.Read(bfr);
+            }
+            finally
+            {
+                bfr.Close();
+            }
 
             // test for write compatibility
             IsCompatible = TestCompatibility(filePath);
@@ -112,10 +118,12 @@ namespace iTunesLibraryEditor
             {
                 // FileMode.Create truncates the existing library before anything is written, so a
                 // failure partway through leaves a partial file on disk.
-                var file = new FileStream(filePath, FileMode.Create, FileAccess.Write);
-                var bew = new EndianBinaryWriter(new BigEndianBitConverter(), file);
-                _root.Write(bew, encrypted);
-                bew.Close();
+                using (var file = new FileStream(filePath, FileMode.Create, FileAccess.Write))
+                {
+                    var bew = new EndianBinaryWriter(new BigEndianBitConverter(), file);
+                    _root.Write(bew, encrypted);
+                    bew.Close();
+                }
 
                 Trace.WriteLine("iTunes Library " + filePath + " saved");
                 success = true;
@@ -125,16 +133,19 @@ namespace iTunesLibraryEditor
                 Trace.WriteLine("Error writing .itl to: " + filePath + " " + ex);
             }
 
-            // A failed first write is retried once with the same path and settings; any exception
-            // is only traced, never rethrown, so callers see no error on failure.
+            // A failed first write is retried once with the same path and settings; each exception
+            // is traced, and if the retry fails too, the caller gets an IOException once the lock
+            // state is restored.
             if (!success)
             {
                 try
                 {
-                    var file = new FileStream(filePath, FileMode.Create, FileAccess.Write);
-                    var bew = new EndianBinaryWriter(new BigEndianBitConverter(), file);
-                    _root.Write(bew, encrypted);
-                    bew.Close();
+                    using (var file = new FileStream(filePath, FileMode.Create, FileAccess.Write))
+                    {
+                        var bew = new EndianBinaryWriter(new BigEndianBitConverter(), file);
+                        _root.Write(bew, encrypted);
+                        bew.Close();
+                    }
 
                     Trace.WriteLine("iTunes Library " + filePath + " saved");
                     success = true;
@@ -153,6 +164,9 @@ namespace iTunesLibraryEditor
             // Runs whether or not the save succeeded, restoring the caller's lock state.
             if(locked)
                 AcquireLock();
+
+            if (!success)
+                throw new IOException("Failed to save .itl to: " + filePath);
         }
 
         public Version Version { get { return _root.Version; } }

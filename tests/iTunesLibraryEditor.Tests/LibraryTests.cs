@@ -282,6 +282,12 @@ namespace iTunesLibraryEditor.Tests
             library.ReleaseLock();
             File.Open(path, FileMode.Open, FileAccess.Write, FileShare.ReadWrite).Dispose();
             Assert.Equal("Locked", Open(path).Tracks[0].Title);
+
+            // A save that cannot write, here to a file another program holds, reaches the caller.
+            using (File.Open(path, FileMode.Open, FileAccess.Read, FileShare.Read))
+            {
+                Assert.Throws<IOException>(() => library.SaveChanges());
+            }
         }
     }
 }
