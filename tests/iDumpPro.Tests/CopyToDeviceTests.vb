@@ -34,11 +34,7 @@ Public Class CopyToDeviceTests
     <Fact>
     Public Sub TickedSongsGoOntoTheOtherIPodUnderANewPlaylistAndASongAlreadyThereIsReused()
         Dim root As String = Path.Combine(Work, "dest-" & Guid.NewGuid.ToString("N"))
-        MakeiPod(Path.Combine(root, "A"), "iPod A",
-                 MakeAudio(Path.Combine(root, "src", "1.mp3"), "title=One", "artist=Ann", "album=Trip"),
-                 MakeAudio(Path.Combine(root, "src", "2.mp3"), "title=Two", "artist=Ann", "album=Trip"),
-                 MakeAudio(Path.Combine(root, "src", "3.mp3"), "title=Three", "artist=Ann", "album=Trip"))
-        Dim sB As String = MakeiPod(Path.Combine(root, "B"), "iPod B")
+        Dim sB As String = MakeTripiPods(root)
         OnUi(Sub()
                  Dim f As frmStart = ShowiPods(root)
                  ChooseDestination(f, sB)
@@ -62,12 +58,9 @@ Public Class CopyToDeviceTests
     <Fact>
     Public Sub ASongThatCannotBeConvertedIsListedAndSkippedAndTheRunIsSaved()
         Dim root As String = Path.Combine(Work, "dest-" & Guid.NewGuid.ToString("N"))
-        Dim sA As String = MakeiPod(Path.Combine(root, "A"), "iPod A",
-                                    MakeAudio(Path.Combine(root, "src", "1.mp3"), "title=One", "artist=Ann", "album=Trip"),
-                                    MakeAudio(Path.Combine(root, "src", "2.mp3"), "title=Two", "artist=Ann", "album=Trip"),
-                                    MakeAudio(Path.Combine(root, "src", "3.mp3"), "title=Three", "artist=Ann", "album=Trip"))
+        Dim sB As String = MakeTripiPods(root)
+        Dim sA As String = Path.Combine(root, "A")
         File.WriteAllText(sA & New PodLib.IPod(sA).Tracks.First(Function(t) t.Title = "Three").FilePath, "not audio")
-        Dim sB As String = MakeiPod(Path.Combine(root, "B"), "iPod B")
         Dim sPath As String = Environment.GetEnvironmentVariable("PATH")
         OnUi(Sub()
                  Dim f As frmStart = ShowiPods(root)
@@ -91,6 +84,17 @@ Public Class CopyToDeviceTests
                  Assert.Equal({"Two"}, New PodLib.IPod(sB).Tracks.Select(Function(t) t.Title))
              End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Under root, iPod A holding One, Two and Three, and an empty iPod B, whose folder is returned.
+    ''' </summary>
+    Private Function MakeTripiPods(ByVal root As String) As String
+        MakeiPod(Path.Combine(root, "A"), "iPod A",
+                 MakeAudio(Path.Combine(root, "src", "1.mp3"), "title=One", "artist=Ann", "album=Trip"),
+                 MakeAudio(Path.Combine(root, "src", "2.mp3"), "title=Two", "artist=Ann", "album=Trip"),
+                 MakeAudio(Path.Combine(root, "src", "3.mp3"), "title=Three", "artist=Ann", "album=Trip"))
+        Return MakeiPod(Path.Combine(root, "B"), "iPod B")
+    End Function
 
     ''' <summary>
     ''' The device search run over the iPod folders under root, once the search at the start is
