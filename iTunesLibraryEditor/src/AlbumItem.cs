@@ -12,7 +12,7 @@ namespace iTunesLibraryEditor
 
         List<BaseHohmElement> _children = new List<BaseHohmElement>();
 
-        internal override void Read(iTunesLibraryEditor.Util.EndianBinaryReader reader)
+        internal override void Read(EndianBinaryReader reader)
         {
             ReadStandardHeader(reader);
             ValidateIdentifier("haim");
@@ -29,7 +29,7 @@ namespace iTunesLibraryEditor
             }
         }
 
-        internal override void Write(iTunesLibraryEditor.Util.EndianBinaryWriter writer)
+        internal override void Write(EndianBinaryWriter writer)
         {
             _elementLength = GetElementLength();
 
@@ -94,15 +94,15 @@ namespace iTunesLibraryEditor
         {
             this._identifier = "haim";
             this._headerLength = 88;
-            this._unusedHeader = new byte[60];
+            this._restOfHeader = new byte[60];
         }
 
         private string GetDataElement(HohmElementType type)
         {
-            StringHohm hohmType = GetChildByType(type);
-            if (hohmType != null)
+            StringHohm hohm = GetChildByType(type);
+            if (hohm != null)
             {
-                return hohmType.Data;
+                return hohm.Data;
             }
 
             return string.Empty;

@@ -15,7 +15,7 @@ namespace iTunesLibraryEditor
             _header = parent;
         }
 
-        internal override void Read(iTunesLibraryEditor.Util.EndianBinaryReader reader)
+        internal override void Read(EndianBinaryReader reader)
         {
             _childSection = new AlbumList(_header.Library);
             _childSection.Read(reader);

@@ -7,7 +7,7 @@ namespace iTunesLibraryEditor
     public abstract class BaseElement
     {
         protected long _startOffset;
-        protected byte[] _unusedHeader;
+        protected byte[] _restOfHeader;
         protected string _identifier;
         protected int _headerLength;
         protected int _elementLength;
@@ -34,7 +34,7 @@ namespace iTunesLibraryEditor
             long remaining = _startOffset + _headerLength - reader.BaseStream.Position;
             if (remaining > 0)
             {
-                _unusedHeader = reader.ReadBytes((int)remaining);
+                _restOfHeader = reader.ReadBytes((int)remaining);
             }
             else if (remaining < 0)
             {
@@ -56,7 +56,7 @@ namespace iTunesLibraryEditor
 
         internal void WriteEndOfHeader(EndianBinaryWriter writer)
         {
-            writer.Write(_unusedHeader);
+            writer.Write(_restOfHeader);
         }
 
         #endregion IO

@@ -68,8 +68,8 @@ namespace iTunesLibraryEditor
         {
             _identifier = "hpim";
             _headerLength = DefaultHeaderLength;
-            _unusedHeader = new byte[DefaultHeaderLength - HeaderStart];
-            new BigEndianBitConverter().CopyBytes((long)library.IdGenerator.GetNewPersistentId(), 8, _unusedHeader, PersistentIdOffset - HeaderStart);
+            _restOfHeader = new byte[DefaultHeaderLength - HeaderStart];
+            new BigEndianBitConverter().CopyBytes((long)library.IdGenerator.GetNewPersistentId(), 8, _restOfHeader, PersistentIdOffset - HeaderStart);
             Name = name;
         }
 

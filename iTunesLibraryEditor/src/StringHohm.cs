@@ -19,7 +19,7 @@ namespace iTunesLibraryEditor
         {
             _identifier = "hohm";
             _headerLength = 24;
-            _unusedHeader = new byte[4];
+            _restOfHeader = new byte[4];
             _encoding = (int)StringEncoding.UnicodeBE;
             Type = type;
         }

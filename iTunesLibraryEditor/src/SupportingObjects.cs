@@ -53,10 +53,10 @@ namespace iTunesLibraryEditor
 
     class DataEncryption
     {
-        public static byte[] Decrypt(byte[] encrypted, Version Vernum)
+        public static byte[] Decrypt(byte[] encrypted, Version version)
         {            
             int encryptedlength = encrypted.Length;
-            if (Vernum >= new Version(10, 0))
+            if (version >= new Version(10, 0))
                 encryptedlength = Math.Min(102400, encrypted.Length);            
             int encryptedmod16 = encryptedlength % 16;            
 
@@ -68,19 +68,19 @@ namespace iTunesLibraryEditor
             var decryptor = provider.CreateDecryptor(System.Text.Encoding.ASCII.GetBytes("BHUILuilfghuila3"), new byte[0]);
             var result = decryptor.TransformFinalBlock(encrypted, 0, encryptedlength-encryptedmod16);
             decryptor.Dispose();
-            var enclen = encrypted.Length - encryptedlength;
-            var result2 = new byte[encryptedlength + enclen];
-            Array.Copy(result, result2, result.Length);
-            Array.Copy(encrypted, encryptedlength - encryptedmod16, result2, result.Length, encryptedmod16);
-            Array.Copy(encrypted, encryptedlength, result2, result.Length + encryptedmod16, enclen);
-            return result2;
+            var tailLength = encrypted.Length - encryptedlength;
+            var output = new byte[encryptedlength + tailLength];
+            Array.Copy(result, output, result.Length);
+            Array.Copy(encrypted, encryptedlength - encryptedmod16, output, result.Length, encryptedmod16);
+            Array.Copy(encrypted, encryptedlength, output, result.Length + encryptedmod16, tailLength);
+            return output;
         }
 
-        public static byte[] Encrypt(byte[] encrypted, Version Vernum)
+        public static byte[] Encrypt(byte[] data, Version version)
         {
-            int encryptedlength = encrypted.Length;
-            if (Vernum >= new Version(10, 0))
-                encryptedlength = Math.Min(102400, encrypted.Length);            
+            int encryptedlength = data.Length;
+            if (version >= new Version(10, 0))
+                encryptedlength = Math.Min(102400, data.Length);            
             int encryptedmod16 = encryptedlength % 16;            
 
             var provider = new RijndaelManaged
@@ -89,14 +89,14 @@ namespace iTunesLibraryEditor
                 Padding = PaddingMode.None
             };
             var encryptor = provider.CreateEncryptor(System.Text.Encoding.ASCII.GetBytes("BHUILuilfghuila3"), new byte[0]);
-            var result = encryptor.TransformFinalBlock(encrypted, 0, encryptedlength-encryptedmod16);
+            var result = encryptor.TransformFinalBlock(data, 0, encryptedlength-encryptedmod16);
             encryptor.Dispose();
-            var enclen = encrypted.Length - encryptedlength;
-            var result2 = new byte[encryptedlength + enclen];
-            Array.Copy(result, result2, result.Length);
-            Array.Copy(encrypted, encryptedlength - encryptedmod16, result2, result.Length, encryptedmod16);
-            Array.Copy(encrypted, encryptedlength, result2, result.Length + encryptedmod16, enclen);
-            return result2;
+            var tailLength = data.Length - encryptedlength;
+            var output = new byte[encryptedlength + tailLength];
+            Array.Copy(result, output, result.Length);
+            Array.Copy(data, encryptedlength - encryptedmod16, output, result.Length, encryptedmod16);
+            Array.Copy(data, encryptedlength, output, result.Length + encryptedmod16, tailLength);
+            return output;
         }
     }
 }

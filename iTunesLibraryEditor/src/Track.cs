@@ -30,7 +30,7 @@ namespace iTunesLibraryEditor
         private const int PersistentIdOffset = 128;
         private const int MediaTypeOffset = 144;
 
-        // _unusedHeader holds the header from just after the hohm count.
+        // _restOfHeader holds the header from just after the hohm count.
         private const int HeaderStart = 16;
         private const int DefaultHeaderLength = 156;
 
@@ -73,7 +73,7 @@ namespace iTunesLibraryEditor
         {
             _identifier = "htim";
             _headerLength = DefaultHeaderLength;
-            _unusedHeader = new byte[DefaultHeaderLength - HeaderStart];
+            _restOfHeader = new byte[DefaultHeaderLength - HeaderStart];
             SetNumber(IdOffset, 4, library.IdGenerator.GetNextId());
             SetNumber(BlockTypeOffset, 4, 1);
             SetNumber(PersistentIdOffset, 8, (long)library.IdGenerator.GetNewPersistentId());
@@ -109,12 +109,12 @@ namespace iTunesLibraryEditor
 
         private int GetInt(int offset)
         {
-            return Converter.ToInt32(_unusedHeader, offset - HeaderStart);
+            return Converter.ToInt32(_restOfHeader, offset - HeaderStart);
         }
 
         private void SetNumber(int offset, int bytes, long value)
         {
-            Converter.CopyBytes(value, bytes, _unusedHeader, offset - HeaderStart);
+            Converter.CopyBytes(value, bytes, _restOfHeader, offset - HeaderStart);
         }
 
         #region Properties
@@ -125,7 +125,7 @@ namespace iTunesLibraryEditor
 
         internal ulong PersistentId
         {
-            get { return Converter.ToUInt64(_unusedHeader, PersistentIdOffset - HeaderStart); }
+            get { return Converter.ToUInt64(_restOfHeader, PersistentIdOffset - HeaderStart); }
         }
 
         public string Title
@@ -190,32 +190,32 @@ namespace iTunesLibraryEditor
 
         public int DiscNumber
         {
-            get { return _unusedHeader[DiscNumberOffset - HeaderStart]; }
-            set { _unusedHeader[DiscNumberOffset - HeaderStart] = (byte)value; }
+            get { return _restOfHeader[DiscNumberOffset - HeaderStart]; }
+            set { _restOfHeader[DiscNumberOffset - HeaderStart] = (byte)value; }
         }
 
         public int TotalDiscCount
         {
-            get { return _unusedHeader[DiscCountOffset - HeaderStart]; }
-            set { _unusedHeader[DiscCountOffset - HeaderStart] = (byte)value; }
+            get { return _restOfHeader[DiscCountOffset - HeaderStart]; }
+            set { _restOfHeader[DiscCountOffset - HeaderStart] = (byte)value; }
         }
 
         public int Year
         {
-            get { return Converter.ToUInt16(_unusedHeader, YearOffset - HeaderStart); }
+            get { return Converter.ToUInt16(_restOfHeader, YearOffset - HeaderStart); }
             set { SetNumber(YearOffset, 2, value); }
         }
 
         public bool IsCompilation
         {
-            get { return Converter.ToUInt16(_unusedHeader, CompilationOffset - HeaderStart) != 0; }
+            get { return Converter.ToUInt16(_restOfHeader, CompilationOffset - HeaderStart) != 0; }
             set { SetNumber(CompilationOffset, 2, value ? 1 : 0); }
         }
 
         public ITunesRating Rating
         {
-            get { return new ITunesRating(_unusedHeader[RatingOffset - HeaderStart]); }
-            set { _unusedHeader[RatingOffset - HeaderStart] = value.Value; }
+            get { return new ITunesRating(_restOfHeader[RatingOffset - HeaderStart]); }
+            set { _restOfHeader[RatingOffset - HeaderStart] = value.Value; }
         }
 
         public MediaType MediaType
