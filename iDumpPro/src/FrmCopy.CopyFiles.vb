@@ -17,23 +17,22 @@ Partial Public Class FrmCopy
         Dim I As Long
 
         Dim oPos As Long
-        Dim dirName As Long
-        Dim CFile As String
+        Dim lngLen As Long
+        Dim sTempSourceFile As String
 
-        Dim CCopy As String
+        Dim sNewFile As String
         Dim OFile As String
 
         Dim bExists As Boolean
         Dim fName As String
         Dim pName As String
-        Dim dpl As String
+        Dim sExt As String
         Dim oTmp As String
         Dim iNow As Object
 
-        Dim PerformCopy As Boolean
+        Dim bDeleteExisting As Boolean
 
-        Dim sEncodeError As String
-        Dim sFile As String
+        Dim sArtist As String
         Dim sAlbum As String
         Dim tTitle As String
         Dim sGenre As String
@@ -73,9 +72,9 @@ Partial Public Class FrmCopy
         sErrorList.Clear()
 
 150:
-        dpl = ""
+        sExt = ""
 160:
-        CCopy = ""
+        sNewFile = ""
 170:
         tmrTimer1.Enabled = True
 
@@ -103,7 +102,7 @@ Partial Public Class FrmCopy
             _bInCopyFunction = True
 
 330:
-            Dim sCopyFormat As String = ""
+            Dim sEncodeMode As String = ""
 
 340:
             Dim bNoAudioEncode As Boolean = True
@@ -119,14 +118,13 @@ Partial Public Class FrmCopy
 380:
             With My.Forms.frmStart
 390:
-                sCopyFormat = .cboEncodeMode.Text
+                sEncodeMode = .cboEncodeMode.Text
 
 400:
-                Dim audioTypeFormat As String = .cboAudioFormat.Text
 
                 ' Each Case text must match the combo text exactly. Any unlisted text leaves
                 ' sExtension empty and the recorder settings unchanged.
-                Select Case audioTypeFormat
+                Select Case .cboAudioFormat.Text
 
                     ' An empty sExtension is the marker for "no re-encode". It is used further
                     ' down to keep the copied file's name.
@@ -145,21 +143,21 @@ Partial Public Class FrmCopy
 460:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncWAV
 470:
-                        ' sCopyFormat is compared exactly. A value not listed keeps whatever
+                        ' sEncodeMode is compared exactly. A value not listed keeps whatever
                         ' EncodeMode the recorder already had.
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 480:
                             audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAV16bit
 490:
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 500:
                             audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAV32bit
 510:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 520:
                             audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAVADPCM
 530:
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 540:
                             audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAVMULAW
 550:
@@ -280,19 +278,19 @@ Partial Public Class FrmCopy
 1070:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncAIFF
 1080:
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 1090:
                             audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFFPCM16
 1100:
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 1110:
                             audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFFPCM32
 1120:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 1130:
                             audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFFADPCM
 1140:
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 1150:
                             audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFFULAW
 1160:
@@ -307,19 +305,19 @@ Partial Public Class FrmCopy
 1200:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncAU
 1210:
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 1220:
                             audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AUPCM16
 1230:
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 1240:
                             audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AUPCM32
 1250:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 1260:
                             audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AUADPCM
 1270:
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 1280:
                             audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AUULAW
 1290:
@@ -334,20 +332,20 @@ Partial Public Class FrmCopy
 1330:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncPAF
 1340:
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 1350:
                             audioSoundRecorder1.EncodeFormats.PAF.EncodeMode = enumPAFEncodeModes.PAFPCM16Int
 1360:
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 1370:
                             audioSoundRecorder1.EncodeFormats.PAF.EncodeMode = enumPAFEncodeModes.PAFPCM24Int
 1380:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 1390:
                             audioSoundRecorder1.EncodeFormats.PAF.EncodeMode = enumPAFEncodeModes.PAFPCM32Int
 
 1400:
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 1410:
 
                         End If
@@ -361,19 +359,19 @@ Partial Public Class FrmCopy
 1450:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncSVX
 1460:
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 1470:
                             audioSoundRecorder1.EncodeFormats.SVX.EncodeMode = enumSVXEncodeModes.VX8Bit
 1480:
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 1490:
                             audioSoundRecorder1.EncodeFormats.SVX.EncodeMode = enumSVXEncodeModes.VX8BitFibonacci
 
 1500:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 1510:
 
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 1520:
 
                         End If
@@ -387,19 +385,19 @@ Partial Public Class FrmCopy
 1560:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncNIST
 1570:
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 1580:
                             audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST16Bit
 1590:
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 1600:
                             audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST24Bit
 1610:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 1620:
                             audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST32Bit
 1630:
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 1640:
                             audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NISTULaw
 1650:
@@ -414,18 +412,18 @@ Partial Public Class FrmCopy
 1690:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncIRCAM
 1700:
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 1710:
 
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 1720:
                             audioSoundRecorder1.EncodeFormats.IRCAM.EncodeMode = enumIRCAMEncodeModes.IRCAMVAXInt16
 1730:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 1740:
                             audioSoundRecorder1.EncodeFormats.IRCAM.EncodeMode = enumIRCAMEncodeModes.IRCAMVAXFloat32
 1750:
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 1760:
                             audioSoundRecorder1.EncodeFormats.IRCAM.EncodeMode = enumIRCAMEncodeModes.IRCAMSunInt16
 1770:
@@ -440,19 +438,19 @@ Partial Public Class FrmCopy
 1810:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncVOC
 1820:
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 1830:
                             audioSoundRecorder1.EncodeFormats.VOC.EncodeMode = enumVOCEncodeModes.VOC16Bit
 1840:
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 1850:
                             audioSoundRecorder1.EncodeFormats.VOC.EncodeMode = enumVOCEncodeModes.VOC8Bit
 
 1860:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 1870:
 
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 1880:
 
                         End If
@@ -466,19 +464,19 @@ Partial Public Class FrmCopy
 1920:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncPVF
 1930:
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 1940:
                             audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVFPCM16
 1950:
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 1960:
                             audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVFPCM8
 
 1970:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 1980:
 
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 1990:
                             audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVFPCM32
 2000:
@@ -493,19 +491,19 @@ Partial Public Class FrmCopy
 2040:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncCAF
 2050:
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 2060:
                             audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAFPCM16
 2070:
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 2080:
                             audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAFPCM24
 2090:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 2100:
                             audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAFPCM32
 2110:
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 2120:
                             audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAFFLOAT
 2130:
@@ -520,19 +518,19 @@ Partial Public Class FrmCopy
 2170:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncRAW
 2180:
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 2190:
                             audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM16
 2200:
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 2210:
                             audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM8
 2220:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 2230:
                             audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM24
 2240:
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 2250:
                             audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM32
 2260:
@@ -547,19 +545,19 @@ Partial Public Class FrmCopy
 2300:
                         audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncFLAC
 2310:
-                        If sCopyFormat = "16bit" Then
+                        If sEncodeMode = "16bit" Then
 2320:
                             audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLACInt8
 2330:
-                        ElseIf sCopyFormat = "32bit" Then
+                        ElseIf sEncodeMode = "32bit" Then
 2340:
                             audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLACInt16
 2350:
-                        ElseIf sCopyFormat = "ADPCM" Then
+                        ElseIf sEncodeMode = "ADPCM" Then
 2360:
                             audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLACInt24
 2370:
-                        ElseIf sCopyFormat = "MU-LAW" Then
+                        ElseIf sEncodeMode = "MU-LAW" Then
 2380:
 
                         End If
@@ -572,19 +570,19 @@ Partial Public Class FrmCopy
             End With
 
 2420:
-            If _DebugMode Then DebugLog(".015" & sCopyFormat)
+            If _DebugMode Then DebugLog(".015" & sEncodeMode)
 
 2430:
-            Dim sOPath As String = ""
+            Dim sTargetFolder As String = ""
 
 2440:
-            sOPath = Trim(My.Forms.frmStart.txtBrowsePath.Text)
+            sTargetFolder = Trim(My.Forms.frmStart.txtBrowsePath.Text)
 2450:
-            ' Adds the trailing backslash that the later "sOPath & CCopy" concatenation relies on.
+            ' Adds the trailing backslash that the later "sTargetFolder & sNewFile" concatenation relies on.
             ' "E:\Out" becomes "E:\Out\".
-            If Strings.Right(sOPath, 1) <> "\" Then sOPath = sOPath & "\"
+            If Strings.Right(sTargetFolder, 1) <> "\" Then sTargetFolder = sTargetFolder & "\"
 2470:
-            ensureValidFileString(sOPath, True)
+            ensureValidFileString(sTargetFolder, True)
 2480:
             If _DebugMode Then DebugLog(".017")
 2490:
@@ -597,33 +595,33 @@ Partial Public Class FrmCopy
 2520:
             If _DebugMode Then DebugLog("-----------------------Begin Export-----------------------")
 2610:
-            PerformCopy = False
+            bDeleteExisting = False
 
 2620:
-            Dim PerformCopy2 As Boolean = False
+            Dim bDoCopy As Boolean = False
 2630:
 
 2640:
-            Dim perFileCopy As Boolean = False
+            Dim bProcessedOK As Boolean = False
 
 2650:
             ' Only the seconds field (0–59) of the start time is kept. It is used as a two-digit
             ' suffix for fallback titles.
-            Dim _SendSeconds As Long = DateAndTime.Second(Date.Now())
+            Dim lngSecond As Long = DateAndTime.Second(Date.Now())
 
 2720:
             If _DebugMode Then DebugLog("About to iterate through _CopyTracks2")
 
 2730:
-            For Each arrTracks As PodLib.NewTrack In _CopyTracks2
+            For Each oTrack As PodLib.NewTrack In _CopyTracks2
 
 2740:
-                If _DebugMode Then DebugLog("Export track: " & arrTracks.Title)
+                If _DebugMode Then DebugLog("Export track: " & oTrack.Title)
 
 2750:
-                perFileCopy = False
+                bProcessedOK = False
 2760:
-                CFile = ""
+                sTempSourceFile = ""
 2770:
                 OFile = ""
 2780:
@@ -633,49 +631,49 @@ Partial Public Class FrmCopy
 2800:
                 lblCopying.Text = "Copying file " & CurrentCount & " of " & _CopyTracks2.Count()
 2810:
-                lblCurrentFile.Text = arrTracks.Artist & " - " & arrTracks.Title
+                lblCurrentFile.Text = oTrack.Artist & " - " & oTrack.Title
 2820:
                 XPBar0.Value = 0
 2830:
                 ' Lets the Cancel button and the labels update between tracks.
                 Application.DoEvents()
 2840:
-                dirName = Len(arrTracks.FilePath)
+                lngLen = Len(oTrack.FilePath)
 2850:
                 If _DebugMode Then DebugLog(".02")
 2860:
                 ' A track with no file path is logged twice and skipped.
-                If Trim(arrTracks.FilePath) = "" Then
+                If Trim(oTrack.FilePath) = "" Then
 2870:
                     lstErrors.Items.Add(GetTime() & " Error location 1 of 20.  This could mean that we expected this file to be found in the iTunes library, but it was not.")
 2880:
-                    lstErrors.Items.Add(GetTime() & " REM:Error location 2 of 20.  This could mean that we expected this file to be found in the iTunes library, but it was not." & arrTracks.Title & " " & arrTracks.Artist)
+                    lstErrors.Items.Add(GetTime() & " REM:Error location 2 of 20.  This could mean that we expected this file to be found in the iTunes library, but it was not." & oTrack.Title & " " & oTrack.Artist)
 2890:
                 Else
 2910:
                     ' Only tracks whose FilePath has an extension (a ".") go through the export.
                     ' Other tracks get no output and no entry in lstErrors.
-                    If InStr(arrTracks.FilePath, ".") = 0 Then
+                    If InStr(oTrack.FilePath, ".") = 0 Then
 2920:
                     Else
 2940:
 ' Walks the start position backwards from the end of FilePath until InStr finds ".". The result
-' is the last occurrence, so dpl is the file's extension. The outer InStr test already proved a
-' match exists, so the loop always ends. For "X\a.mp3", dpl becomes ".mp3".
+' is the last occurrence, so sExt is the file's extension. The outer InStr test already proved a
+' match exists, so the loop always ends. For "X\a.mp3", sExt becomes ".mp3".
 Loop45:
 2950:
-                        oPos = InStr(CInt(dirName), arrTracks.FilePath, ".", CompareMethod.Text)
+                        oPos = InStr(CInt(lngLen), oTrack.FilePath, ".", CompareMethod.Text)
 2960:
                         If oPos > 0 Then
 2970:
                             ' Takes at most 10 characters from the match. A shorter tail is
                             ' returned whole.
-                            dpl = Mid(arrTracks.FilePath, CInt(oPos), 10)
+                            sExt = Mid(oTrack.FilePath, CInt(oPos), 10)
 2980:
                             GoTo SkipEmptySpot2
                         End If
 3000:
-                        dirName = dirName - 1
+                        lngLen = lngLen - 1
 3010:
                         GoTo Loop45
 SkipEmptySpot2:
@@ -699,9 +697,9 @@ SkipEmptySpot2:
 3090:
                             ' Album is set to "Unknown Artist" as well. The cover lookup compares
                             ' both fields against that exact text.
-                            If arrTracks.Artist = "" And arrTracks.Album = "" Then
-                                arrTracks.Artist = "Unknown Artist"
-                                arrTracks.Album = "Unknown Artist"
+                            If oTrack.Artist = "" And oTrack.Album = "" Then
+                                oTrack.Artist = "Unknown Artist"
+                                oTrack.Album = "Unknown Artist"
 3100:
 3110:
 3120:
@@ -718,23 +716,23 @@ SkipEmptySpot2:
 3160:
                             If _DebugMode Then DebugLog("output mask")
 3170:
-                            oTmp = arrTracks.Title
+                            oTmp = oTrack.Title
 3180:
                             ensureValidFileString(oTmp, False)
 3190:
                             Try
 3200:
-                                sFile = GetCleanFile(Trim(arrTracks.Artist), False, True)
+                                sArtist = GetCleanFile(Trim(oTrack.Artist), False, True)
 3210:
-                                sAlbum = GetCleanFile(Trim(arrTracks.Album), False, True)
+                                sAlbum = GetCleanFile(Trim(oTrack.Album), False, True)
 3220:
-                                tTitle = GetCleanFile(Trim(arrTracks.Title), False, True)
+                                tTitle = GetCleanFile(Trim(oTrack.Title), False, True)
 3230:
-                                sGenre = GetCleanFile(Trim(arrTracks.Genre), False, True)
+                                sGenre = GetCleanFile(Trim(oTrack.Genre), False, True)
 3240:
-                                sTrackNum = GetCleanFile(Trim(CStr(arrTracks.TrackNumber)), False, True)
+                                sTrackNum = GetCleanFile(Trim(CStr(oTrack.TrackNumber)), False, True)
 3250:
-                                sYear = GetCleanFile(Trim(CStr(arrTracks.Year)), False, True)
+                                sYear = GetCleanFile(Trim(CStr(oTrack.Year)), False, True)
 3260:
                             Catch ex As Exception
 3270:
@@ -746,19 +744,19 @@ SkipEmptySpot2:
 3280:
                             Try
 3290:
-                                CCopy = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "ARTIST", sFile, 1, -1)
+                                sNewFile = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "ARTIST", sArtist, 1, -1)
 3300:
-                                CCopy = Replace(CCopy, "ALBUM", sAlbum, 1, -1)
+                                sNewFile = Replace(sNewFile, "ALBUM", sAlbum, 1, -1)
 3310:
-                                CCopy = Replace(CCopy, "TITLE", tTitle, 1, -1)
+                                sNewFile = Replace(sNewFile, "TITLE", tTitle, 1, -1)
 3320:
-                                CCopy = Replace(CCopy, "GENRE", sGenre, 1, -1)
+                                sNewFile = Replace(sNewFile, "GENRE", sGenre, 1, -1)
 3330:
-                                CCopy = Replace(CCopy, "TRACKNUMBER", sTrackNum, 1, -1)
+                                sNewFile = Replace(sNewFile, "TRACKNUMBER", sTrackNum, 1, -1)
 3340:
-                                CCopy = Replace(CCopy, "YEAR", sYear, 1, -1)
+                                sNewFile = Replace(sNewFile, "YEAR", sYear, 1, -1)
 3350:
-                                CCopy = GetCleanFile(CCopy, False, False)
+                                sNewFile = GetCleanFile(sNewFile, False, False)
 3360:
                             Catch ex As Exception
 3370:
@@ -766,7 +764,7 @@ SkipEmptySpot2:
 3380:
                             Try
 3390:
-                                OFile = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "ARTIST", sFile, 1, -1)
+                                OFile = Replace(My.Forms.frmStart.txtOutPutFormat.Text, "ARTIST", sArtist, 1, -1)
 3400:
                                 OFile = Replace(OFile, "TITLE", "", 1, -1)
 3410:
@@ -785,17 +783,17 @@ SkipEmptySpot2:
                             Try
 
 3480:
-                                OFile = sOPath & OFile
+                                OFile = sTargetFolder & OFile
 3490:
-                                CCopy = sOPath & CCopy
+                                sNewFile = sTargetFolder & sNewFile
 3500:
-                                ' dpl is appended to the end of the built path, so it becomes part
+                                ' sExt is appended to the end of the built path, so it becomes part
                                 ' of the file name. When re-encoding, only its last extension is
                                 ' replaced further down.
-                                CCopy = CCopy & dpl
+                                sNewFile = sNewFile & sExt
 3510:
-                                CCopy = _
-                                  GetDosPath(CCopy)
+                                sNewFile = _
+                                  GetDosPath(sNewFile)
 3520:
                             Catch ex As Exception
 3530:
@@ -803,20 +801,20 @@ SkipEmptySpot2:
 3540:
                             Try
 3550:
-                                sFile = GetCleanFile(Trim(arrTracks.Artist), False, True)
+                                sArtist = GetCleanFile(Trim(oTrack.Artist), False, True)
 3560:
-                                sAlbum = GetCleanFile(Trim(arrTracks.Album), False, True)
+                                sAlbum = GetCleanFile(Trim(oTrack.Album), False, True)
 3570:
-                                tTitle = GetCleanFile(Trim(arrTracks.Title), False, True)
+                                tTitle = GetCleanFile(Trim(oTrack.Title), False, True)
 3580:
                             Catch ex As Exception
 3590:
-                                If sFile Is Nothing Then sFile = "Unknown Artist"
+                                If sArtist Is Nothing Then sArtist = "Unknown Artist"
 3600:
                                 If sAlbum Is Nothing Then sAlbum = "Unknown Artist"
 3610:
-                                ' With _SendSeconds = 7, the fallback title is "Unknown Artist07".
-                                If tTitle Is Nothing Then tTitle = "Unknown Artist" & Format(_SendSeconds, "00")
+                                ' With lngSecond = 7, the fallback title is "Unknown Artist07".
+                                If tTitle Is Nothing Then tTitle = "Unknown Artist" & Format(lngSecond, "00")
 3620:
                             End Try 'get clean strings
 3630:
@@ -831,34 +829,34 @@ SkipEmptySpot2:
 3670:
                             ' Trim on a Nothing string throws. The Catch below then fills in the
                             ' same fallbacks for the Nothing values.
-                            If sFile.Trim = "" Then sFile = "Unknown Artist"
+                            If sArtist.Trim = "" Then sArtist = "Unknown Artist"
 3680:
                             If sAlbum.Trim = "" Then sAlbum = "Unknown Artist"
 3690:
-                            If tTitle.Trim = "" Then tTitle = "Unknown Artist" & Format(_SendSeconds, "00")
+                            If tTitle.Trim = "" Then tTitle = "Unknown Artist" & Format(lngSecond, "00")
 3700:
                         Catch ex As Exception
 3710:
-                            If sFile Is Nothing Then sFile = "Unknown Artist"
+                            If sArtist Is Nothing Then sArtist = "Unknown Artist"
 3720:
                             If sAlbum Is Nothing Then sAlbum = "Unknown Artist"
 3730:
-                            If tTitle Is Nothing Then tTitle = "Unknown Artist" & Format(_SendSeconds, "00")
+                            If tTitle Is Nothing Then tTitle = "Unknown Artist" & Format(lngSecond, "00")
 3740:
                         End Try
 
 3760:
-                        ' Walks back from the end of CCopy to the nearest backslash and creates
+                        ' Walks back from the end of sNewFile to the nearest backslash and creates
                         ' that folder, including any missing parents. If that fails, it tries the
                         ' next backslash further left. For "E:\Out\A\B\song", it creates
                         ' "E:\Out\A\B".
-                        For I = Len(CCopy) To 1 Step -1
+                        For I = Len(sNewFile) To 1 Step -1
 3770:
-                            If Mid(CCopy, CInt(I), 1) = "\" Then
+                            If Mid(sNewFile, CInt(I), 1) = "\" Then
 3780:
                                 Try
 3790:
-                                    System.IO.Directory.CreateDirectory(Strings.Left(CCopy, CInt(I - 1)))
+                                    System.IO.Directory.CreateDirectory(Strings.Left(sNewFile, CInt(I - 1)))
 3800:
                                     Exit For
                                 Catch ex As Exception
@@ -872,7 +870,7 @@ SkipEmptySpot2:
                         Try 'make export folder
 3850:
 3860:
-                            Dim dirInf As DirectoryInfo = Directory.GetParent(CCopy)
+                            Dim dirInf As DirectoryInfo = Directory.GetParent(sNewFile)
 3870:
                             Dim pathRoot As String = dirInf.FullName
                             Try
@@ -889,11 +887,11 @@ SkipEmptySpot2:
 3990:
                             ' Only the last extension is swapped. "E:\Out\A\Song.m4a" with ".mp3"
                             ' becomes "E:\Out\A\Song.mp3".
-                            Dim fnString As String = Path.GetFileNameWithoutExtension(CCopy)
+                            Dim fnString As String = Path.GetFileNameWithoutExtension(sNewFile)
 4000:
                             fnString = fnString & sExtension
 4010:
-                            CCopy = pathRoot & "\" & fnString
+                            sNewFile = pathRoot & "\" & fnString
 4020:
                         Catch ex As Exception
                             If _DebugMode Then DebugLog("I cant seem to get the directory info..")
@@ -912,7 +910,7 @@ nextfile:
                             ' _Action.
                             If bExists = False Then
 4050:
-                                If System.IO.File.Exists(CCopy) Then
+                                If System.IO.File.Exists(sNewFile) Then
 4060:
                                     If My.Forms.frmStart.optUnattended.Checked Then
 4070:
@@ -929,24 +927,24 @@ nextfile:
                                         Case 0
 4110:
 4120:
-                                            Dim ferror As New FrmCopyError
+                                            Dim frmError As New FrmCopyError
 4130:
-                                            ferror.StartPosition = FormStartPosition.CenterParent
+                                            frmError.StartPosition = FormStartPosition.CenterParent
 4140:
-                                            ferror.txtRename.Text = System.IO.Path.GetFileName(CCopy)
+                                            frmError.txtRename.Text = System.IO.Path.GetFileName(sNewFile)
 
 4150:
                                             ' ShowDialog blocks until the user closes the rename
                                             ' dialog. The copy flags are not changed here.
-                                            ferror.ShowDialog()
+                                            frmError.ShowDialog()
 4160:
                                             Application.DoEvents()
 4170:
                                         Case 1
 4180:
-                                            PerformCopy = True
+                                            bDeleteExisting = True
 4190:
-                                            PerformCopy2 = True
+                                            bDoCopy = True
                                             bExists = True 'file exists but we get new copy so we must delete original
 4200:
                                             ExistOpts = 1
@@ -956,19 +954,19 @@ nextfile:
 4220:
                                             errCount = errCount + 1
 4230:
-                                            PerformCopy = False
+                                            bDeleteExisting = False
 4240:
                                             ExistOpts = 2
 4250:
-                                            PerformCopy2 = False
+                                            bDoCopy = False
 4260:
                                     End Select
 4270:
                                 Else
 4280:
-                                    PerformCopy = False
+                                    bDeleteExisting = False
 4290:
-                                    PerformCopy2 = True 'file does not exist so copy it
+                                    bDoCopy = True 'file does not exist so copy it
 4300:
                                     ' A new file needs no overwrite decision, so the _Action rules
                                     ' are skipped.
@@ -984,9 +982,9 @@ nextfile:
 4330:
                                         If _DebugMode Then DebugLog("Always overwrite")
 4340:
-                                        PerformCopy = True
+                                        bDeleteExisting = True
 4350:
-                                        PerformCopy2 = True
+                                        bDoCopy = True
 4360:
                                     Case "Overwrite All"
 4370:
@@ -995,9 +993,9 @@ nextfile:
 4380:
                                         ExistOpts = 1
 4390:
-                                        PerformCopy = True
+                                        bDeleteExisting = True
 4400:
-                                        PerformCopy2 = True
+                                        bDoCopy = True
 4410:
                                     Case "Don't Overwrite File"
 4420:
@@ -1005,9 +1003,9 @@ nextfile:
 4430:
                                         errCount = errCount + 1
 4440:
-                                        PerformCopy = False
+                                        bDeleteExisting = False
 4450:
-                                        PerformCopy2 = False
+                                        bDoCopy = False
 4460:
                                     Case "Don't Overwrite All"
 4470:
@@ -1017,9 +1015,9 @@ nextfile:
 4490:
                                         ExistOpts = 2
 4500:
-                                        PerformCopy = False
+                                        bDeleteExisting = False
 4510:
-                                        PerformCopy2 = False
+                                        bDoCopy = False
 4520:
                                 End Select
 4530:
@@ -1030,9 +1028,9 @@ nextfile:
 4550:
                                         If _DebugMode Then DebugLog("Always overwrite")
 4560:
-                                        PerformCopy = True
+                                        bDeleteExisting = True
 4570:
-                                        PerformCopy2 = True
+                                        bDoCopy = True
 4580:
                                     Case "Overwrite All"
 4590:
@@ -1041,9 +1039,9 @@ nextfile:
 4600:
                                         ExistOpts = 1
 4610:
-                                        PerformCopy = True
+                                        bDeleteExisting = True
 4620:
-                                        PerformCopy2 = True
+                                        bDoCopy = True
 4630:
                                     Case "Don't Overwrite File"
 4640:
@@ -1051,9 +1049,9 @@ nextfile:
 4650:
                                         errCount = errCount + 1
 4660:
-                                        PerformCopy = False
+                                        bDeleteExisting = False
 4670:
-                                        PerformCopy2 = False
+                                        bDoCopy = False
 4680:
                                     Case "Don't Overwrite All"
 4690:
@@ -1063,9 +1061,9 @@ nextfile:
 4710:
                                         ExistOpts = 2
 4720:
-                                        PerformCopy = False
+                                        bDeleteExisting = False
 4730:
-                                        PerformCopy2 = False
+                                        bDoCopy = False
 4740:
                                 End Select
                             End If
@@ -1077,17 +1075,17 @@ nextfile:
                             ' tested last.
                             If My.Forms.frmStart.unOpt1.Checked = True Then
 4770:
-                                PerformCopy = True
+                                bDeleteExisting = True
 4780:
-                                PerformCopy2 = True
+                                bDoCopy = True
 4790:
                             End If
 4800:
                             If My.Forms.frmStart.unOpt2.Checked = True Then
 4810:
-                                PerformCopy = False
+                                bDeleteExisting = False
 4820:
-                                PerformCopy2 = False
+                                bDoCopy = False
 4830:
                                 If _DebugMode Then DebugLog("Skiping existing.., over write is set to false")
 4840:
@@ -1098,9 +1096,9 @@ compewithit:
 4860:
                         ' A missing destination is always copied, whatever the overwrite choice.
                         ' The skip options only ever apply to files that already exist.
-                        If Not System.IO.File.Exists(CCopy) Then
+                        If Not System.IO.File.Exists(sNewFile) Then
 4870:
-                            PerformCopy2 = True
+                            bDoCopy = True
 4880:
                         End If
 
@@ -1108,32 +1106,32 @@ compewithit:
                         ' File.Copy without the overwrite flag throws if the target exists. The
                         ' old file must be deleted first whenever a copy over it was chosen.
                         ' File.Delete does not throw when the file is already gone.
-                        If PerformCopy Then
+                        If bDeleteExisting Then
 4900:
                             If _DebugMode Then DebugLog("************Delete (if exists)    ")
 4910:
                             Try
 4920:
-                                If _DebugMode Then DebugLog("Trying to delete: " & CCopy)
+                                If _DebugMode Then DebugLog("Trying to delete: " & sNewFile)
 4930:
-                                System.IO.File.Delete(CCopy)
+                                System.IO.File.Delete(sNewFile)
 4940:
                             Catch ex As Exception
 4950:
                                 If _DebugMode Then DebugLog("I cant seem to delete the original artifact -- " & ex.Message)
 4960:
-                                If _DebugMode Then DebugLog("I cant seem to delete " & arrTracks.Title & " by " & arrTracks.Artist)
+                                If _DebugMode Then DebugLog("I cant seem to delete " & oTrack.Title & " by " & oTrack.Artist)
 4970:
                                 lstErrors.Items.Add(GetTime() & "I cant seem to delete the original artifact -- " & ex.Message)
 4980:
-                                lstErrors.Items.Add(GetTime() & " REM:Error location 2 of 20.  This could mean that we expected this file to be found in the iTunes library, but it was not." & arrTracks.Title & " " & arrTracks.Artist)
+                                lstErrors.Items.Add(GetTime() & " REM:Error location 2 of 20.  This could mean that we expected this file to be found in the iTunes library, but it was not." & oTrack.Title & " " & oTrack.Artist)
 4990:
                             End Try 'delete file if exists
 
 5000:
                         End If
 5010:
-                        If PerformCopy2 Then
+                        If bDoCopy Then
 5020:
                             If _DebugMode Then DebugLog("************File Create   ")
 5030:
@@ -1142,17 +1140,17 @@ compewithit:
                             Dim tfile As String = ""
 5050:
                             ' The temporary name keeps the extension of the source file.
-                            tfile = GetTempFileName() & Path.GetExtension(arrTracks.FilePath)
+                            tfile = GetTempFileName() & Path.GetExtension(oTrack.FilePath)
 5060:
                             If _DebugMode Then DebugLog("Copying song to temp folder to prepare for processing. oFile=" & tfile)
 5080:
-                            If System.IO.File.Exists(arrTracks.FilePath) Then
+                            If System.IO.File.Exists(oTrack.FilePath) Then
 5090:
                                 If _DebugMode Then DebugLog("The song exists it seems from the database, we are now trying to copy it.")
 5100:
                                 If My.Forms.frmStart.cboAudioFormat.Text.Trim.ToUpper = "Unaltered Audio (MP3 if streamed from Store)".ToUpper Then
 5110:
-                                    If _DebugMode Then DebugLog("copying:" & arrTracks.FilePath & "         to        " & CCopy)
+                                    If _DebugMode Then DebugLog("copying:" & oTrack.FilePath & "         to        " & sNewFile)
 
 5120:
                                     Try
@@ -1163,7 +1161,7 @@ compewithit:
 1862:
                                             ' FileCopyBuffer signals failure by returning a
                                             ' non-empty message rather than by throwing.
-                                            Dim sError As String = FileCopyBuffer(arrTracks.FilePath, CCopy)
+                                            Dim sError As String = FileCopyBuffer(oTrack.FilePath, sNewFile)
                                             If sError <> "" Then
 
                                                 lstErrors.Items.Add(GetTime() & " Copy Error: " & sError)
@@ -1174,21 +1172,21 @@ compewithit:
                                         Else
 
 
-                                            ' Throws if CCopy already exists. The delete step
-                                            ' above only runs when PerformCopy is True.
-                                            System.IO.File.Copy(arrTracks.FilePath, CCopy)
+                                            ' Throws if sNewFile already exists. The delete step
+                                            ' above only runs when bDeleteExisting is True.
+                                            System.IO.File.Copy(oTrack.FilePath, sNewFile)
 
                                         End If
 5150:
-                                        ' In this path tfile was never written, so deleting CFile
+                                        ' In this path tfile was never written, so deleting sTempSourceFile
                                         ' afterwards finds nothing.
-                                        CFile = tfile
+                                        sTempSourceFile = tfile
 5160:
-                                        tfile = CCopy
+                                        tfile = sNewFile
 5170:
                                         System.Threading.Thread.Sleep(10)
 5180:
-                                        perFileCopy = True 'file is copied
+                                        bProcessedOK = True 'file is copied
 5190:
                                         If _DebugMode Then DebugLog("FileCopyBuffer(arrTracks.FilePath, CCopy)")
 5200:
@@ -1208,13 +1206,13 @@ compewithit:
 5270:
                                     If _DebugMode Then DebugLog("Copying to temp file before encoding")
 5280:
-                                    If _DebugMode Then DebugLog("copying:" & arrTracks.FilePath & "         to        " & tfile)
+                                    If _DebugMode Then DebugLog("copying:" & oTrack.FilePath & "         to        " & tfile)
 5290:
                                     Try
 5300:
                                         System.Threading.Thread.Sleep(10)
                                         If My.Forms.frmStart.mnuCopyModeBuffer.Checked Then
-                                            Dim sError As String = FileCopyBuffer(arrTracks.FilePath, tfile)
+                                            Dim sError As String = FileCopyBuffer(oTrack.FilePath, tfile)
                                             If sError <> "" Then
 
                                                 lstErrors.Items.Add(GetTime() & " Copy Error: " & sError)
@@ -1222,7 +1220,7 @@ compewithit:
 
                                             End If
                                         Else
-                                            System.IO.File.Copy(arrTracks.FilePath, tfile)
+                                            System.IO.File.Copy(oTrack.FilePath, tfile)
                                         End If
 5320:
                                         System.Threading.Thread.Sleep(10)
@@ -1234,20 +1232,19 @@ compewithit:
 5340:
                                         XPBar0.Value = 0
 5350:
-                                        lblCurrentFile.Text = "Encoding " & Microsoft.VisualBasic.Left(arrTracks.Title, 90).Trim & " ..."
+                                        lblCurrentFile.Text = "Encoding " & Microsoft.VisualBasic.Left(oTrack.Title, 90).Trim & " ..."
 5360:
                                         Application.DoEvents()
-                                        If _DebugMode Then DebugLog("Converting: " & tfile & " to " & CCopy)
+                                        If _DebugMode Then DebugLog("Converting: " & tfile & " to " & sNewFile)
 5370:
                                         ' Going by the log line above, tfile is the source and
-                                        ' CCopy the target. A non-Success return lists the error
+                                        ' sNewFile the target. A non-Success return lists the error
                                         ' and skips the track.
-                                        If audioSoundRecorder1.StartFromFile(CCopy, tfile) <> enumErrorCodes.Success Then
+                                        If audioSoundRecorder1.StartFromFile(sNewFile, tfile) <> enumErrorCodes.Success Then
 5380:
                                             If _DebugMode Then DebugLog("There was an error converting the integrated master to RRS. " & audioSoundRecorder1.LastError.ToString)
 5390:
-                                            sEncodeError = "Error while encoding track: " & audioSoundRecorder1.LastError.ToString
-                                            lstErrors.Items.Add(GetTime() & " " & sEncodeError)
+                                            lstErrors.Items.Add(GetTime() & " " & "Error while encoding track: " & audioSoundRecorder1.LastError.ToString)
 5400:
                                             GoTo NextOne
                                         Else
@@ -1276,13 +1273,11 @@ compewithit:
 5490:
                                         Next
 5500:
-                                        perFileCopy = True
+                                        bProcessedOK = True
                                         Dim szString As String = " 0 Mb "
                                         ' get the file attributes for file or dir
                                         Try
-                                            Dim fileInfo As System.IO.FileInfo = New System.IO.FileInfo(CCopy)
-                                            Dim sz As Long = fileInfo.Length
-                                            szString = PodLib.Parsers.Helpers.GetFileSizeString(sz, 2)
+                                            szString = PodLib.Parsers.Helpers.GetFileSizeString(New System.IO.FileInfo(sNewFile).Length, 2)
                                         Catch ex As Exception
 
                                         End Try
@@ -1300,20 +1295,20 @@ WaitLikeWeDontCare:
 5560:
                                     If audioSoundRecorder1.LastError = -83 Then
 5570:
-                                        lstErrors.Items.Add("file was found to not be a wav file " & CCopy)
+                                        lstErrors.Items.Add("file was found to not be a wav file " & sNewFile)
 5580:
-                                        DebugLog("file was found to not be a wav file " & CCopy)
+                                        DebugLog("file was found to not be a wav file " & sNewFile)
 5590:
                                         GoTo NextOne
                                     End If
 5610:
-                                    ' From here CFile names the temporary source copy, which is
+                                    ' From here sTempSourceFile names the temporary source copy, which is
                                     ' deleted after tagging, and tfile names the finished file.
-                                    CFile = tfile
+                                    sTempSourceFile = tfile
 5620:
-                                    tfile = CCopy
+                                    tfile = sNewFile
 5630:
-                                    perFileCopy = True 'file is copied.. copy 'temp to final copy
+                                    bProcessedOK = True 'file is copied.. copy 'temp to final copy
 5640:
                                 End If ''wav
 5650:
@@ -1334,26 +1329,26 @@ WaitLikeWeDontCare:
                                 ' The cover cache file is named from the cleaned artist and album
                                 ' in the temp folder. For example, Artist "A", Album "B" gives
                                 ' "<temp>\A_B.JPG".
-                                sPicPath = System.IO.Path.GetTempPath & GetCleanFile(sFile, False, False) & "_" & GetCleanFile(sAlbum, False, False) & ".JPG"
+                                sPicPath = System.IO.Path.GetTempPath & GetCleanFile(sArtist, False, False) & "_" & GetCleanFile(sAlbum, False, False) & ".JPG"
 5710:
                                 If Not System.IO.File.Exists(sPicPath) And My.Forms.frmStart.mnuActionArtworkFromAmazon.Checked Then
 
 
 5950:
-                                    lblCurrentFile.Text = "Requesting Album Cover for " & Strings.Left(arrTracks.Title, 90) & "..."
+                                    lblCurrentFile.Text = "Requesting Album Cover for " & Strings.Left(oTrack.Title, 90) & "..."
 5960:
                                     Application.DoEvents()
                                     ' Tracks given the "Unknown Artist" fallback at the top of the
                                     ' loop are never sent to the cover lookup.
-                                    If Not arrTracks.Album = "Unknown Artist" And Not arrTracks.Artist = "Unknown Artist" Then
+                                    If Not oTrack.Album = "Unknown Artist" And Not oTrack.Artist = "Unknown Artist" Then
 5970:
                                         If Not System.IO.File.Exists(sPicPath) And _isNetworkAvailable Then
-                                            sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(arrTracks.Artist, arrTracks.Album, "", AudioDjStudio.enumCdCoverSizes.CoverMedium)
+                                            sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.CoverMedium)
                                         End If
 
                                     End If
 5980:
-                                    Dim nPath As String = GetTempDirectory() & "_" & sFile & "_" & sAlbum & ".JPG"
+                                    Dim nPath As String = GetTempDirectory() & "_" & sArtist & "_" & sAlbum & ".JPG"
 
 5990:
                                     If Trim(sPicPath) <> "" Then
@@ -1404,17 +1399,17 @@ WaitLikeWeDontCare:
 6210:
                                     Application.DoEvents()
 6220:
-                                    If sFile <> "Unknown Artist" Then
+                                    If sArtist <> "Unknown Artist" Then
 6230:
-                                        Dim nPath As String = GetTempDirectory() & "_" & sFile & "_" & sAlbum & ".JPG"
+                                        Dim nPath As String = GetTempDirectory() & "_" & sArtist & "_" & sAlbum & ".JPG"
 
 6240:
-                                        lblCurrentFile.Text = "Requesting Album Cover for " & Strings.Left(arrTracks.Title, 90) & "..."
+                                        lblCurrentFile.Text = "Requesting Album Cover for " & Strings.Left(oTrack.Title, 90) & "..."
 6250:
                                         Application.DoEvents()
 6260:
                                         If sPicPath.Trim = "" And _isNetworkAvailable Then
-                                            sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(arrTracks.Artist, arrTracks.Album, "", AudioDjStudio.enumCdCoverSizes.CoverMedium)
+                                            sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.CoverMedium)
                                         End If
 6270:
                                         If Trim(sPicPath) <> "" Then
@@ -1468,9 +1463,9 @@ WaitLikeWeDontCare:
 6510:
                             Try 'hook tags ' SET TAGS
 6520:
-                                lblCurrentFile.Text = "Writing MetaData (Album Art TODO) " & Microsoft.VisualBasic.Left(arrTracks.Title, 90) & " ..."
+                                lblCurrentFile.Text = "Writing MetaData (Album Art TODO) " & Microsoft.VisualBasic.Left(oTrack.Title, 90) & " ..."
 6530:
-                                If _DebugMode Then DebugLog("Writing MetaData (Album Art TODO) " & Microsoft.VisualBasic.Left(arrTracks.Title, 90))
+                                If _DebugMode Then DebugLog("Writing MetaData (Album Art TODO) " & Microsoft.VisualBasic.Left(oTrack.Title, 90))
 
                                 Application.DoEvents()
 
@@ -1478,7 +1473,7 @@ WaitLikeWeDontCare:
                                 ' TagLib.File.Create chooses its reader from the file type. A type
                                 ' it cannot open throws here, and the outer Catch skips all tag
                                 ' writing for this track.
-                                Dim f As TagLib.File = TagLib.File.Create(CCopy)
+                                Dim tagFile As TagLib.File = TagLib.File.Create(sNewFile)
 6550:
                                 If _DebugMode Then DebugLog("f = TagFile.Create(CCopy)")
 6560:
@@ -1490,7 +1485,7 @@ WaitLikeWeDontCare:
 
 
 6580:
-                                        f.Tag.Title = arrTracks.Title.ToString
+                                        tagFile.Tag.Title = oTrack.Title.ToString
 6590:
                                     Catch ex As Exception
 6600:
@@ -1498,13 +1493,13 @@ WaitLikeWeDontCare:
 6610:
                                     ' Performers, Composers and Genres take string arrays, so each
                                     ' single value is wrapped in a one-element array.
-                                    Dim newp(0) As String
+                                    Dim songPerformers(0) As String
 6620:
-                                    newp(0) = arrTracks.Artist
+                                    songPerformers(0) = oTrack.Artist
 6630:
                                     Try
 6640:
-                                        f.Tag.Performers = newp
+                                        tagFile.Tag.Performers = songPerformers
 6650:
                                     Catch ex As Exception
 6660:
@@ -1512,7 +1507,7 @@ WaitLikeWeDontCare:
 6670:
                                     Try
 6680:
-                                        f.Tag.Album = arrTracks.Album.ToString
+                                        tagFile.Tag.Album = oTrack.Album.ToString
 6690:
                                     Catch ex As Exception
 6700:
@@ -1520,11 +1515,11 @@ WaitLikeWeDontCare:
 6710:
                                     Try
 6720:
-                                        Dim newpr(0) As String
+                                        Dim songComposers(0) As String
 6730:
-                                        newpr(0) = arrTracks.Composer.ToString
+                                        songComposers(0) = oTrack.Composer.ToString
 6740:
-                                        f.Tag.Composers = newpr
+                                        tagFile.Tag.Composers = songComposers
 6750:
                                     Catch ex As Exception
 6760:
@@ -1532,11 +1527,11 @@ WaitLikeWeDontCare:
 6770:
                                     Try
 6780:
-                                        Dim newg(0) As String
+                                        Dim songGenres(0) As String
 6790:
-                                        newg(0) = arrTracks.Genre.ToString
+                                        songGenres(0) = oTrack.Genre.ToString
 6800:
-                                        f.Tag.Genres = newg
+                                        tagFile.Tag.Genres = songGenres
 6810:
                                     Catch ex As Exception
 6820:
@@ -1544,7 +1539,7 @@ WaitLikeWeDontCare:
 6830:
                                     Try
 6840:
-                                        f.Tag.Track = arrTracks.TrackNumber
+                                        tagFile.Tag.Track = oTrack.TrackNumber
 6850:
                                     Catch ex As Exception
 6860:
@@ -1552,7 +1547,7 @@ WaitLikeWeDontCare:
 6870:
                                     Try
 6880:
-                                        f.Tag.Year = arrTracks.Year
+                                        tagFile.Tag.Year = oTrack.Year
 6890:
                                     Catch ex As Exception
 6900:
@@ -1560,7 +1555,7 @@ WaitLikeWeDontCare:
 6910:
                                     Try
 6920:
-                                        f.Tag.Comment = arrTracks.Comments.ToString
+                                        tagFile.Tag.Comment = oTrack.Comments.ToString
 6930:
                                     Catch ex As Exception
 6940:
@@ -1568,7 +1563,7 @@ WaitLikeWeDontCare:
 6950:
                                     Try
 6960:
-                                        f.Tag.Disc = arrTracks.DiscNumber
+                                        tagFile.Tag.Disc = oTrack.DiscNumber
 6970:
                                     Catch ex As Exception
 6980:
@@ -1576,7 +1571,7 @@ WaitLikeWeDontCare:
 6990:
                                     Try
 7000:
-                                        f.Tag.DiscCount = arrTracks.TotalDiscCount
+                                        tagFile.Tag.DiscCount = oTrack.TotalDiscCount
 7010:
                                     Catch ex As Exception
 7020:
@@ -1584,7 +1579,7 @@ WaitLikeWeDontCare:
 7030:
                                     Try
 7040:
-                                        f.Tag.TrackCount = arrTracks.AlbumTrackCount
+                                        tagFile.Tag.TrackCount = oTrack.AlbumTrackCount
 7050:
                                     Catch ex As Exception
 7060:
@@ -1594,7 +1589,7 @@ WaitLikeWeDontCare:
 7080:
                                         ' Text tags are saved before the cover is added. A failure
                                         ' while reading or embedding the picture cannot undo them.
-                                        f.Save()
+                                        tagFile.Save()
 7090:
 7100:
                                     Catch ex As Exception
@@ -1616,14 +1611,14 @@ WaitLikeWeDontCare:
 7180:
                                             ' Replaces every picture already in the file with this
                                             ' single front cover.
-                                            f.Tag.Pictures = New TagLib.IPicture() {newPicture}
+                                            tagFile.Tag.Pictures = New TagLib.IPicture() {newPicture}
 7190:
                                             If _DebugMode Then DebugLog("BURNING ARTWORK!")
 7200:
-                                            f.Save()
+                                            tagFile.Save()
 7210:
 7220:
-                                            lblCurrentFile.Text = "Embedding album cover into MetaData " & Microsoft.VisualBasic.Left(arrTracks.Title, 90) & " ..."
+                                            lblCurrentFile.Text = "Embedding album cover into MetaData " & Microsoft.VisualBasic.Left(oTrack.Title, 90) & " ..."
 7230:
                                             Application.DoEvents()
 7240:
@@ -1670,8 +1665,8 @@ WaitLikeWeDontCare:
 7440:
                         Try
 7450:
-                            If System.IO.File.Exists(CFile) Then
-                                System.IO.File.Delete(CFile)
+                            If System.IO.File.Exists(sTempSourceFile) Then
+                                System.IO.File.Delete(sTempSourceFile)
 
                             End If
 7460:
@@ -1690,7 +1685,7 @@ NextOne:
 7530:
                         End Try 'copy
 7540:
-                        If perFileCopy Or Not PerformCopy2 Then
+                        If bProcessedOK Or Not bDoCopy Then
 
 7550:
 

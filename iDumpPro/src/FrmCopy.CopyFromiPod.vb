@@ -17,7 +17,6 @@ Partial Public Class FrmCopy
         ' Also the one-based position of the current track, used for the label, the progress
         ' bar and the collection interval.
         Dim lngCount As Long '-- Just A Counter.
-        Dim sErrorMsg As String
         Dim sCommonArtist As String
         Dim sCommonAlbum As String
         Dim sCommonTitle As String
@@ -39,9 +38,9 @@ Partial Public Class FrmCopy
         Dim bProcessedOK As Boolean 'Note If We Could Copy It OK.
         Dim booEncode As Boolean
         ' True means the track is copied at contextproc.
-        Dim bUserSaysNoAutosort As Boolean
+        Dim bDoCopy As Boolean
         ' True means an existing destination is deleted before the copy.
-        Dim bUserSaysYesAutosort As Boolean
+        Dim bDeleteExisting As Boolean
         Dim sTargetFolder As String
         Dim xmlWriter As ITunesFileWriter
         Dim lstTrackIds As List(Of Long)
@@ -59,22 +58,20 @@ Partial Public Class FrmCopy
         Dim sBase As DirectoryInfo
         Dim sRoot As String
         Dim sTempFix As String
-        Dim s_Display As FrmCopyError
+        Dim frmError As FrmCopyError
         ' After a successful copy or conversion it points at the destination file instead.
         Dim sFileToCopyBeforeTagWriting As String 'The Original File To Copy, But Before Tag Writing.
-        Dim strFullTempPathFromIPOD As String
+        Dim sDevicePath As String
         Dim xPos As Integer
         Dim SongSize As String
-        Dim FInfo As FileInfo
-        Dim QLen As Long
         Dim lCurPic As Long
         Dim nImageSize As Long
-        Dim oWorking As Long
+        Dim lngArtIndex As Long
         Dim bmp As Bitmap
         Dim sPath As String
         Dim sNAPath As String
         Dim sAmazonPath As String
-        Dim db As TagLib.File
+        Dim tagFile As TagLib.File
         Dim songperformers() As String
         Dim songComposers() As String
         Dim songGenres() As String
@@ -446,8 +443,8 @@ Partial Public Class FrmCopy
 2590:
             End If
 2600:           lstTrackIds = New List(Of Long)
-2610:           bUserSaysYesAutosort = False
-2620:           bUserSaysNoAutosort = False
+2610:           bDeleteExisting = False
+2620:           bDoCopy = False
 2630:
 2640:           bProcessedOK = False
 2650:           lngSecond = Second(Now)
@@ -461,18 +458,18 @@ Partial Public Class FrmCopy
             End If
 2720:           If _DebugMode Then DebugLog("")
 
-2730:           For Each i As iTunesDB.Track In _CopyTracks
+2730:           For Each oTrack As iTunesDB.Track In _CopyTracks
 
                 ' Highlights and scrolls to the current track in the main list. Any failure is
                 ' ignored so the display never stops the copy.
                 Try
 2732:                   frmStart.olvSongs.DeselectAll()
-2734:                   frmStart.olvSongs.EnsureModelVisible(i)
-2736:                   frmStart.olvSongs.SelectObject(i, True)
+2734:                   frmStart.olvSongs.EnsureModelVisible(oTrack)
+2736:                   frmStart.olvSongs.SelectObject(oTrack, True)
                 Catch ex As Exception
                 End Try
 
-2740:               If _DebugMode Then DebugLog("COPYING TRACK: " & i.Title) 'DEBUGMODE
+2740:               If _DebugMode Then DebugLog("COPYING TRACK: " & oTrack.Title) 'DEBUGMODE
 
                 '-- ############ BEGIN THE COPYING PROGRESS ############
 2750:               bProcessedOK = False
@@ -484,23 +481,23 @@ Partial Public Class FrmCopy
 
                 '-- Update Progress Of Files Being Copied Indicator.
 2800:               lblCopying.Text = "Copying Track " & lngCount & " Of " & _CopyTracks.Count
-2810:               lblCurrentFile.Text = i.Artist & " - " & i.Title
+2810:               lblCurrentFile.Text = oTrack.Artist & " - " & oTrack.Title
 2820:               XPBar0.Value = 0
 2830:               System.Windows.Forms.Application.DoEvents()
-2840:               lngLen = Len(i.FilePath)
+2840:               lngLen = Len(oTrack.FilePath)
 2850:               If _DebugMode Then DebugLog("STARTING COPY PERCENT COMPLETE") 'DEBUGMODE
-2860:               If Trim(i.FilePath) = "" Then
+2860:               If Trim(oTrack.FilePath) = "" Then
 2870:                   lstErrors.Items.Add(GetTime() & " Error: Cannot Retrieve iPod Filename.")
-2880:                   lstErrors.Items.Add(GetTime() & " Error: " & i.Title & " By: " & i.Artist)
+2880:                   lstErrors.Items.Add(GetTime() & " Error: " & oTrack.Title & " By: " & oTrack.Artist)
 2890:
                 Else
-2910:                   If InStr(i.FilePath, ".") = 0 Then
+2910:                   If InStr(oTrack.FilePath, ".") = 0 Then
 2920:
                     Else
 2940:                       Do
-2950:                           lngPos = InStr(lngLen, i.FilePath, ".", CompareMethod.Text)
+2950:                           lngPos = InStr(lngLen, oTrack.FilePath, ".", CompareMethod.Text)
 2960:                           If lngPos > 0 Then
-2970:                               sExt = Mid(i.FilePath, lngPos, 10)
+2970:                               sExt = Mid(oTrack.FilePath, lngPos, 10)
 2980:                               Exit Do
                             End If
 3000:                           lngLen -= 1
@@ -522,8 +519,8 @@ Partial Public Class FrmCopy
                         ' during a conversion lets that track finish first.
                         Try
                             '-- Special Handling If No Artist Or Album Is Selected.
-3090:                           If i.Artist = "" And i.Album = "" Then
-3100:                               sNewFile = "" & GetCleanFile(i.Title, False, True)
+3090:                           If oTrack.Artist = "" And oTrack.Album = "" Then
+3100:                               sNewFile = "" & GetCleanFile(oTrack.Title, False, True)
 3110:
                             Else
 3130:                               If InStr(frmStart.txtOutPutFormat.Text.ToUpper(), "", CompareMethod.Text) = 0 Then
@@ -531,19 +528,19 @@ Partial Public Class FrmCopy
 3150:
                                 End If
 3160:                               If _DebugMode Then DebugLog("")
-3170:                               sCleanTitle = i.Title
+3170:                               sCleanTitle = oTrack.Title
 3180:                               ensureValidFileString(sCleanTitle, False)
 3190:
                                 ' Each tag value is cleaned with GetCleanFile before it goes
                                 ' into the path pattern. Track number and year go through CStr
                                 ' first, so a zero becomes "0".
                                 Try
-3200:                                   sCommonArtist = GetCleanFile(Trim(i.Artist), False, True)
-3210:                                   sCommonAlbum = GetCleanFile(Trim(i.Album), False, True)
-3220:                                   sCommonTitle = GetCleanFile(Trim(i.Title), False, True)
-3230:                                   sCommonGenre = GetCleanFile(Trim(i.Genre), False, True)
-3240:                                   sCommonTrackNumber = GetCleanFile(Trim(CStr(i.TrackNumber)), False, True)
-3250:                                   sCommonYear = GetCleanFile(Trim(CStr(i.Year)), False, True)
+3200:                                   sCommonArtist = GetCleanFile(Trim(oTrack.Artist), False, True)
+3210:                                   sCommonAlbum = GetCleanFile(Trim(oTrack.Album), False, True)
+3220:                                   sCommonTitle = GetCleanFile(Trim(oTrack.Title), False, True)
+3230:                                   sCommonGenre = GetCleanFile(Trim(oTrack.Genre), False, True)
+3240:                                   sCommonTrackNumber = GetCleanFile(Trim(CStr(oTrack.TrackNumber)), False, True)
+3250:                                   sCommonYear = GetCleanFile(Trim(CStr(oTrack.Year)), False, True)
 3260:
                                 Catch ex As Exception
 3270:
@@ -599,9 +596,9 @@ Partial Public Class FrmCopy
                             ' and fallback steps below. On failure, only names still Nothing
                             ' get a fallback.
                             Try
-3550:                               sCommonArtist = GetCleanFile(Trim(i.Artist), False, True)
-3560:                               sCommonAlbum = GetCleanFile(Trim(i.Album), False, True)
-3570:                               sCommonTitle = GetCleanFile(Trim(i.Title), False, True)
+3550:                               sCommonArtist = GetCleanFile(Trim(oTrack.Artist), False, True)
+3560:                               sCommonAlbum = GetCleanFile(Trim(oTrack.Album), False, True)
+3570:                               sCommonTitle = GetCleanFile(Trim(oTrack.Title), False, True)
 3580:
                             Catch ex As Exception
 3590:                               If sCommonArtist Is Nothing Then sCommonArtist = "Unknown Artist"
@@ -684,8 +681,8 @@ Partial Public Class FrmCopy
                             If _DebugMode Then DebugLog("DEBUG: Adding Action To End Of Filename Failed, Needed For iPod, AunchPad, Disk, Or Computer Object.") 'DEBUGMODE
                         End Try
 
-' The two flags decided here drive the rest of the track. bUserSaysYesAutosort deletes the
-' existing destination first, and bUserSaysNoAutosort performs the copy. ExistOpts 0 shows the
+' The two flags decided here drive the rest of the track. bDeleteExisting deletes the
+' existing destination first, and bDoCopy performs the copy. ExistOpts 0 shows the
 ' dialog, 1 overwrites from then on, and 2 skips from then on. Once booFileAlreadyParsed is True,
 ' every later track skips the existence check and replays the last _Action.
 NextStep:
@@ -705,18 +702,18 @@ NextStep:
                                         ' Select below.
                                         Case 0 '--THE DEFAULT SHOW THE POPUP BOX.
 4110:
-4120:                                           s_Display = New FrmCopyError
-4130:                                           s_Display.StartPosition = FormStartPosition.CenterParent
-4140:                                           s_Display.txtRename.Text = System.IO.Path.GetFileName(sNewFile)
-4150:                                           s_Display.ShowDialog() '--SHOW 'FILE ALREADY EXISTS' DIALOG.
+4120:                                           frmError = New FrmCopyError
+4130:                                           frmError.StartPosition = FormStartPosition.CenterParent
+4140:                                           frmError.txtRename.Text = System.IO.Path.GetFileName(sNewFile)
+4150:                                           frmError.ShowDialog() '--SHOW 'FILE ALREADY EXISTS' DIALOG.
 4160:                                           System.Windows.Forms.Application.DoEvents()
 4170:
                                         ' Overwrite-all mode sets both flags, so the existing
                                         ' file is deleted and replaced. The Select on _Action
                                         ' below still runs and can change the flags.
                                         Case 1
-4180:                                           bUserSaysYesAutosort = True
-4190:                                           bUserSaysNoAutosort = True : booFileAlreadyParsed = True
+4180:                                           bDeleteExisting = True
+4190:                                           bDoCopy = True : booFileAlreadyParsed = True
 4200:                                           ExistOpts = 1
 4210:
                                         ' Skip-all mode counts the clash in errCount and
@@ -725,15 +722,15 @@ NextStep:
                                         Case 2
                                             booFileAlreadyParsed = True
 4220:                                           errCount += 1
-4230:                                           bUserSaysYesAutosort = False
+4230:                                           bDeleteExisting = False
 4240:                                           ExistOpts = 2
-4250:                                           bUserSaysNoAutosort = False
+4250:                                           bDoCopy = False
 4260:
                                     End Select
 4270:
                                 Else
-4280:                                   bUserSaysYesAutosort = False
-4290:                                   bUserSaysNoAutosort = True
+4280:                                   bDeleteExisting = False
+4290:                                   bDoCopy = True
 4300:                                   GoTo contextproc
                                 End If
 4320:                               Select Case _Action
@@ -741,8 +738,8 @@ NextStep:
                                     ' copying. The dialog appears again for the next clash.
                                     Case "Overwrite File"
 4330:                                       If _DebugMode Then DebugLog("DEBUG: Over Write Existing Selected.")
-4340:                                       bUserSaysYesAutosort = True
-4350:                                       bUserSaysNoAutosort = True
+4340:                                       bDeleteExisting = True
+4350:                                       bDoCopy = True
 4360:
                                     ' Also sets booFileAlreadyParsed and ExistOpts 1, so no
                                     ' dialog is shown for later clashes.
@@ -750,8 +747,8 @@ NextStep:
 4370:                                       If _DebugMode Then DebugLog("DEBUG: Overwrite All Selected.")
                                         booFileAlreadyParsed = True
 4380:                                       ExistOpts = 1
-4390:                                       bUserSaysYesAutosort = True
-4400:                                       bUserSaysNoAutosort = True
+4390:                                       bDeleteExisting = True
+4400:                                       bDoCopy = True
 4410:
                                     ' Keeps the existing file. errCount counts it, and with
                                     ' both flags False the track is neither deleted nor
@@ -759,8 +756,8 @@ NextStep:
                                     Case "Don't Overwrite File"
 4420:                                       If _DebugMode Then DebugLog("DEBUG: Do Not Overwrite Selected.")
 4430:                                       errCount += 1
-4440:                                       bUserSaysYesAutosort = False
-4450:                                       bUserSaysNoAutosort = False
+4440:                                       bDeleteExisting = False
+4450:                                       bDoCopy = False
 4460:
                                     ' Skips this and later clashes, because ExistOpts 2 sends
                                     ' the next clash through the skip-all case.
@@ -768,8 +765,8 @@ NextStep:
 4470:                                       If _DebugMode Then DebugLog("DEBUG: Do Not Overwrite All Selected.")
 4480:                                       errCount += 1
 4490:                                       ExistOpts = 2
-4500:                                       bUserSaysYesAutosort = False
-4510:                                       bUserSaysNoAutosort = False
+4500:                                       bDeleteExisting = False
+4510:                                       bDoCopy = False
 4520:
                                 End Select
 4530:
@@ -780,41 +777,41 @@ NextStep:
                                     ' destination is still copied at contextproc.
                                     Case "Overwrite File"
 4550:                                       If _DebugMode Then DebugLog("DEBUG: Over Write Existing Selected.")
-4560:                                       bUserSaysYesAutosort = True
-4570:                                       bUserSaysNoAutosort = True
+4560:                                       bDeleteExisting = True
+4570:                                       bDoCopy = True
 4580:
                                     Case "Overwrite All"
 4590:                                       If _DebugMode Then DebugLog("DEBUG: Overwrite All Selected.")
                                         booFileAlreadyParsed = True
 4600:                                       ExistOpts = 1
-4610:                                       bUserSaysYesAutosort = True
-4620:                                       bUserSaysNoAutosort = True
+4610:                                       bDeleteExisting = True
+4620:                                       bDoCopy = True
 4630:
                                     Case "Don't Overwrite File"
 4640:                                       If _DebugMode Then DebugLog("DEBUG: Do Not Overwrite Selected.")
 4650:                                       errCount += 1
-4660:                                       bUserSaysYesAutosort = False
-4670:                                       bUserSaysNoAutosort = False
+4660:                                       bDeleteExisting = False
+4670:                                       bDoCopy = False
 4680:
                                     Case "Don't Overwrite All"
 4690:                                       If _DebugMode Then DebugLog("DEBUG: Do Not Overwrite All Selected.")
 4700:                                       errCount += 1
 4710:                                       ExistOpts = 2
-4720:                                       bUserSaysYesAutosort = False
-4730:                                       bUserSaysNoAutosort = False
+4720:                                       bDeleteExisting = False
+4730:                                       bDoCopy = False
 4740:
                                 End Select
                             End If
 4750:
                         Else 'DO THINGS AUTOMATICALLY IN ORDER TO CONTINUE...
 4760:                           If frmStart.unOpt1.Checked = True Then
-4770:                               bUserSaysYesAutosort = True
-4780:                               bUserSaysNoAutosort = True
+4770:                               bDeleteExisting = True
+4780:                               bDoCopy = True
 4790:
                             End If
 4800:                           If frmStart.unOpt2.Checked = True Then
-4810:                               bUserSaysYesAutosort = False
-4820:                               bUserSaysNoAutosort = False
+4810:                               bDeleteExisting = False
+4820:                               bDoCopy = False
 4830:                               If _DebugMode Then DebugLog("DEBUG: The File Already Exists On The Target So We Cannot Overwrite It.") 'DEBUGMODE
 4840:
                             End If
@@ -825,10 +822,10 @@ NextStep:
 ' matter when a file is already there.
 contextproc:
 4860:                       If System.IO.File.Exists(sNewFile) = False Then
-4870:                           bUserSaysNoAutosort = True
+4870:                           bDoCopy = True
 4880:
                         End If
-4890:                       If bUserSaysYesAutosort = True Then
+4890:                       If bDeleteExisting = True Then
 4900:                           If _DebugMode Then DebugLog("DEBUG: Overwriting iPod File") 'DEBUGMODE
                             '-- Delete The Destination File (Only If Overwrite On).
 4910:
@@ -841,33 +838,33 @@ contextproc:
 4940:
                             Catch ex As Exception
 4950:                               If _DebugMode Then DebugLog("DEBUG: ERROR DELETING iPod EXISTING TRACK IT MAYBE FOR SOME REASON IS STILL OPEN BY ANOTHER PROCESS: " & ex.Message) 'DEBUGMODE
-4960:                               If _DebugMode Then DebugLog("DEBUG: UNABLE TO DELETE AND THEREFORE OVERWRITE WITH NEW FILE: " & i.Title & " By: " & i.Artist) 'DEBUGMODE
+4960:                               If _DebugMode Then DebugLog("DEBUG: UNABLE TO DELETE AND THEREFORE OVERWRITE WITH NEW FILE: " & oTrack.Title & " By: " & oTrack.Artist) 'DEBUGMODE
 4970:                               lstErrors.Items.Add(GetTime() & " Error Deleting iPod Track: " & ex.Message)
-4980:                               lstErrors.Items.Add(GetTime() & " Error: " & i.Title & " By: " & i.Artist)
+4980:                               lstErrors.Items.Add(GetTime() & " Error: " & oTrack.Title & " By: " & oTrack.Artist)
 4990:
                             End Try
 5000:
                         End If
-5010:                       If bUserSaysNoAutosort = True Then 'COPY THE FILE
+5010:                       If bDoCopy = True Then 'COPY THE FILE
 5020:                           If _DebugMode Then DebugLog("DEBUG: Starting FileIO Operation Into FileBackup.") 'DEBUGMODE
 5030:                           booCdRequestPictureFailed = False
 5040:                           sFileToCopyBeforeTagWriting = ""
-5050:                           sFileToCopyBeforeTagWriting = GetTempFileName() & System.IO.Path.GetExtension(i.FilePath)
+5050:                           sFileToCopyBeforeTagWriting = GetTempFileName() & System.IO.Path.GetExtension(oTrack.FilePath)
 5060:                           If _DebugMode Then DebugLog("Writing To: " & sFileToCopyBeforeTagWriting)
-5070:                           If _DebugMode Then DebugLog("Reading From: " & _iPod.FileSystem.DriveLetter & i.FilePath)
+5070:                           If _DebugMode Then DebugLog("Reading From: " & _iPod.FileSystem.DriveLetter & oTrack.FilePath)
                             ' The full device path is the drive root joined to the track's
                             ' FilePath. When the root is "/", backslashes become forward
                             ' slashes. This converted form is used only for the FileExists
                             ' check, and the copy calls below join DriveLetter and FilePath
                             ' again.
-                            strFullTempPathFromIPOD = _iPod.FileSystem.DriveLetter & i.FilePath
+                            sDevicePath = _iPod.FileSystem.DriveLetter & oTrack.FilePath
                             If _iPod.FileSystem.DriveLetter = "/" Then
-                                strFullTempPathFromIPOD = Replace(strFullTempPathFromIPOD, "\", "/", , , CompareMethod.Text)
+                                sDevicePath = Replace(sDevicePath, "\", "/", , , CompareMethod.Text)
                             End If
-5080:                           If _iPod.FileSystem.FileExists(strFullTempPathFromIPOD) Then
+5080:                           If _iPod.FileSystem.FileExists(sDevicePath) Then
 5090:                               If _DebugMode Then DebugLog("DEBUG: If audio output is Wav uncompressed...")
 5100:                               If frmStart.cboAudioFormat.Text.Trim().ToUpper() = "WAV" Then
-5110:                                   If _DebugMode Then DebugLog("DEBUG: Copying Device File To Temp File IPOD COPY AUDIO PATH - " & _iPod.FileSystem.DriveLetter & i.FilePath & " +++++ " & sNewFile & "")
+5110:                                   If _DebugMode Then DebugLog("DEBUG: Copying Device File To Temp File IPOD COPY AUDIO PATH - " & _iPod.FileSystem.DriveLetter & oTrack.FilePath & " +++++ " & sNewFile & "")
 5120:
                                     ' WAV output needs no conversion, so the device file is
                                     ' copied straight to the destination. The temp name, not
@@ -877,7 +874,7 @@ contextproc:
                                     ' NextTrack, so no tags are written for it.
                                     Try
 5130:                                       System.Threading.Thread.Sleep(10)
-5140:                                       _iPod.FileSystem.CopyFileFromDevice(_iPod.FileSystem.DriveLetter & i.FilePath, sNewFile)
+5140:                                       _iPod.FileSystem.CopyFileFromDevice(_iPod.FileSystem.DriveLetter & oTrack.FilePath, sNewFile)
 5150:                                       sTempSourceFile = sFileToCopyBeforeTagWriting
 5160:                                       sFileToCopyBeforeTagWriting = sNewFile
 5170:                                       System.Threading.Thread.Sleep(10)
@@ -893,7 +890,7 @@ contextproc:
                                 Else
 5260:                                   If _DebugMode Then DebugLog("")
 5270:                                   If _DebugMode Then DebugLog("")
-5280:                                   If _DebugMode Then DebugLog("DEBUG: Copying Device File To Temp File IPOD COPY AUDIO PATH - " & _iPod.FileSystem.DriveLetter & i.FilePath & " +++++ " & sFileToCopyBeforeTagWriting & "")
+5280:                                   If _DebugMode Then DebugLog("DEBUG: Copying Device File To Temp File IPOD COPY AUDIO PATH - " & _iPod.FileSystem.DriveLetter & oTrack.FilePath & " +++++ " & sFileToCopyBeforeTagWriting & "")
 5290:
                                     ' Non-WAV tracks are first copied off the device into a
                                     ' temp file, named from GetTempFileName plus the source
@@ -906,12 +903,12 @@ contextproc:
                                     ' more second before the output is measured.
                                     Try
 5300:                                       System.Threading.Thread.Sleep(10)
-5310:                                       _iPod.FileSystem.CopyFileFromDevice(_iPod.FileSystem.DriveLetter & i.FilePath, sFileToCopyBeforeTagWriting)
+5310:                                       _iPod.FileSystem.CopyFileFromDevice(_iPod.FileSystem.DriveLetter & oTrack.FilePath, sFileToCopyBeforeTagWriting)
 5320:                                       System.Threading.Thread.Sleep(10)
                                         If _DebugMode Then DebugLog("Copying Device File To Temp File IPOD COMPRESS COPY AUDIO PATH")
 5330:                                       bExportCompleted = False
 5340:                                       XPBar0.Value = 0
-5350:                                       lblCurrentFile.Text = "Converting: " & Strings.Left(i.Title, 90).Trim() & "..."
+5350:                                       lblCurrentFile.Text = "Converting: " & Strings.Left(oTrack.Title, 90).Trim() & "..."
 5360:                                       System.Windows.Forms.Application.DoEvents()
                                         ' StartFromFile takes the output path first and the
                                         ' input path second. A start that fails is listed with
@@ -919,8 +916,7 @@ contextproc:
                                         If _DebugMode Then DebugLog("ATTEMPTING TO CREATE NEW FILE USING COMPRESSION FROM: " & sFileToCopyBeforeTagWriting & " NEW: " & sNewFile)
 5370:                                       If audioSoundRecorder1.StartFromFile(sNewFile, sFileToCopyBeforeTagWriting) <> enumErrorCodes.ERR_NOERROR Then
 5380:                                           If _DebugMode Then DebugLog("ERROR: Compression: " & audioSoundRecorder1.LastError.ToString())
-5390:                                           sErrorMsg = "Error: Compression: " & audioSoundRecorder1.LastError.ToString()
-                                            lstErrors.Items.Add(GetTime() & " " & sErrorMsg)
+5390:                                           lstErrors.Items.Add(GetTime() & " " & "Error: Compression: " & audioSoundRecorder1.LastError.ToString())
 5400:                                           GoTo NextTrack
                                         End If
 5420:                                       While bExportCompleted = False
@@ -938,9 +934,7 @@ contextproc:
                                         ' measured, and it is only written to the debug log.
                                         SongSize = "0000"
                                         Try
-                                            FInfo = New System.IO.FileInfo(sNewFile)
-                                            QLen = FInfo.Length
-                                            SongSize = Helpers.GetFileSizeString(QLen, 2)
+                                            SongSize = Helpers.GetFileSizeString(New System.IO.FileInfo(sNewFile).Length, 2)
                                         Catch exSongSize As Exception
                                         End Try
                                         If _DebugMode Then DebugLog("DEBUG: Song Size: " & SongSize) 'DEBUGMODE
@@ -973,11 +967,11 @@ NextCopy:
                                 frmStart.cboAudioFormat.Text = "WMA" Or frmStart.cboAudioFormat.Text = "OGG" Or _
                                 frmStart.cboAudioFormat.Text = "AAC" Then
 5680:                               If _DebugMode Then DebugLog("DEBUG: ARTWORK ATTACHING CHECK.") 'DEBUGMODE
-5690:                               oWorking = 0 : lCurPic = 0 : nImageSize = 0
+5690:                               lngArtIndex = 0 : lCurPic = 0 : nImageSize = 0
 5700:                               sPicPath = Path.GetTempPath() & GetCleanFile(sCommonArtist, False, False) & "-" & GetCleanFile(sCommonAlbum, False, False) & ".jpg"
 5710:                               If System.IO.File.Exists(sPicPath) = False And frmStart.mnuActionArtworkFromSource.Checked = True Then
-5720:                                   If i.Artwork.Count > 0 Then
-5730:                                       lblCurrentFile.Text = "Converting: " & Strings.Left(i.Title, 90).Trim() & "..."
+5720:                                   If oTrack.Artwork.Count > 0 Then
+5730:                                       lblCurrentFile.Text = "Converting: " & Strings.Left(oTrack.Title, 90).Trim() & "..."
 5740:                                       System.Windows.Forms.Application.DoEvents()
 5750:                                       sPath = ""
 5760:                                       lCurPic = 0
@@ -989,10 +983,10 @@ NextCopy:
                                         ' and only if no cover file for this artist and album
                                         ' is in the temp folder yet.
                                         Try
-5780:                                           For oWorking = 0 To i.Artwork.Count - 1
-5790:                                               If i.Artwork.Item(oWorking).Width > nImageSize Then
-5800:                                                   nImageSize = i.Artwork.Item(oWorking).Width
-5810:                                                   lCurPic = oWorking
+5780:                                           For lngArtIndex = 0 To oTrack.Artwork.Count - 1
+5790:                                               If oTrack.Artwork.Item(lngArtIndex).Width > nImageSize Then
+5800:                                                   nImageSize = oTrack.Artwork.Item(lngArtIndex).Width
+5810:                                                   lCurPic = lngArtIndex
 5820:
                                                 End If
 5830:
@@ -1005,7 +999,7 @@ NextCopy:
                                         ' bmp is reset before each load so a failed load
                                         ' cannot save the previous track's picture.
                                         Try
-5865:                                           bmp = i.Artwork.Item(lCurPic).LoadFromFile()
+5865:                                           bmp = oTrack.Artwork.Item(lCurPic).LoadFromFile()
                                         Catch exFailImg As Exception
                                             If _DebugMode Then DebugLog("ERROR LOADING IMAGE FROM DATA: " & exFailImg.Message)
                                         End Try
@@ -1024,9 +1018,9 @@ NextCopy:
                                             bmp.Dispose()
 5940:
                                         ElseIf frmStart.mnuActionArtworkFromAmazon.Checked = True Then
-5950:                                           lblCurrentFile.Text = "Acquiring Cover From Internet: " & Strings.Left(i.Title, 90) & "..."
+5950:                                           lblCurrentFile.Text = "Acquiring Cover From Internet: " & Strings.Left(oTrack.Title, 90) & "..."
 5960:                                           System.Windows.Forms.Application.DoEvents()
-5970:                                           If System.IO.File.Exists(sPicPath) = False And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(i.Artist, i.Album, "", AudioDjStudio.enumCdCoverSizes.ecsLarge)
+5970:                                           If System.IO.File.Exists(sPicPath) = False And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.ecsLarge)
 5980:                                           sNAPath = GetTempDirectory() & "-" & sCommonArtist & "-" & sCommonAlbum & ".jpg"
 5990:                                           If Trim(sPicPath) <> "" Then
 6000:                                               If System.IO.File.Exists(sPicPath) = True And GetFileLength(sPicPath) > 0 Then
@@ -1066,9 +1060,9 @@ NextCopy:
 6210:                                   System.Windows.Forms.Application.DoEvents()
 6220:                                   If sCommonArtist <> "Unknown Artist" AndAlso frmStart.mnuActionArtworkFromAmazon.Checked = True Then
 6230:                                       sAmazonPath = GetTempDirectory() & "-" & sCommonArtist & "-" & sCommonAlbum & ".jpg"
-6240:                                       lblCurrentFile.Text = "Acquiring Cover From Internet: " & Strings.Left(i.Title, 90) & "..."
+6240:                                       lblCurrentFile.Text = "Acquiring Cover From Internet: " & Strings.Left(oTrack.Title, 90) & "..."
 6250:                                       System.Windows.Forms.Application.DoEvents()
-6260:                                       If System.IO.File.Exists(sPicPath) = False And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(i.Artist, i.Album, "", AudioDjStudio.enumCdCoverSizes.ecsLarge)
+6260:                                       If System.IO.File.Exists(sPicPath) = False And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.ecsLarge)
 6270:                                       If Trim(sPicPath) <> "" Then
 6280:                                           If _DebugMode Then DebugLog("DEBUG: COVER DOWNLOADED") 'DEBUGMODE
 6290:                                           If System.IO.File.Exists(sPicPath) = True And GetFileLength(sPicPath) > 0 Then
@@ -1114,9 +1108,9 @@ NextCopy:
                         ' TagLib.File.Create throws for a format it cannot read, and the outer
                         ' handlers then skip all tags and cover art for the track.
                         Try
-6520:                           lblCurrentFile.Text = "Writing Tags: " & Strings.Left(i.Title, 90) & "..."
+6520:                           lblCurrentFile.Text = "Writing Tags: " & Strings.Left(oTrack.Title, 90) & "..."
 6530:                           System.Windows.Forms.Application.DoEvents()
-6540:                           db = TagLib.File.Create(sNewFile)
+6540:                           tagFile = TagLib.File.Create(sNewFile)
 6550:                           If _DebugMode Then DebugLog("DEBUG: TagLib File Created.")
 6560:
                             Try
@@ -1125,24 +1119,24 @@ NextCopy:
                                 ' on ToString, or a number the tag cannot hold, leaves only
                                 ' that field untouched.
                                 Try
-6580:                                   db.Tag.Title = i.Title.ToString()
+6580:                                   tagFile.Tag.Title = oTrack.Title.ToString()
 6590:
                                 Catch ex As Exception
 6600:
                                 End Try
 6610:                               songperformers = New String(0) {}
-6620:                               songperformers(0) = i.Artist
+6620:                               songperformers(0) = oTrack.Artist
 6630:
                                 ' The single artist becomes a one-element performers list.
                                 Try
-6640:                                   db.Tag.Performers = songperformers
+6640:                                   tagFile.Tag.Performers = songperformers
 6650:
                                 Catch ex As Exception
 6660:
                                 End Try
 6670:
                                 Try
-6680:                                   db.Tag.Album = i.Album.ToString()
+6680:                                   tagFile.Tag.Album = oTrack.Album.ToString()
 6690:
                                 Catch ex As Exception
 6700:
@@ -1150,8 +1144,8 @@ NextCopy:
 6710:
                                 Try
 6720:                                   songComposers = New String(0) {}
-6730:                                   songComposers(0) = i.Composer.ToString()
-6740:                                   db.Tag.Composers = songComposers
+6730:                                   songComposers(0) = oTrack.Composer.ToString()
+6740:                                   tagFile.Tag.Composers = songComposers
 6750:
                                 Catch ex As Exception
 6760:
@@ -1159,50 +1153,50 @@ NextCopy:
 6770:
                                 Try
 6780:                                   songGenres = New String(0) {}
-6790:                                   songGenres(0) = i.Genre.ToString()
-6800:                                   db.Tag.Genres = songGenres
+6790:                                   songGenres(0) = oTrack.Genre.ToString()
+6800:                                   tagFile.Tag.Genres = songGenres
 6810:
                                 Catch ex As Exception
 6820:
                                 End Try
 6830:
                                 Try
-6840:                                   db.Tag.Track = i.TrackNumber
+6840:                                   tagFile.Tag.Track = oTrack.TrackNumber
 6850:
                                 Catch ex As Exception
 6860:
                                 End Try
 6870:
                                 Try
-6880:                                   db.Tag.Year = i.Year
+6880:                                   tagFile.Tag.Year = oTrack.Year
 6890:
                                 Catch ex As Exception
 6900:
                                 End Try
 6910:
                                 Try
-6920:                                   db.Tag.Comment = i.Comment.ToString()
+6920:                                   tagFile.Tag.Comment = oTrack.Comment.ToString()
 6930:
                                 Catch ex As Exception
 6940:
                                 End Try
 6950:
                                 Try
-6960:                                   db.Tag.Disc = i.DiscNumber
+6960:                                   tagFile.Tag.Disc = oTrack.DiscNumber
 6970:
                                 Catch ex As Exception
 6980:
                                 End Try
 6990:
                                 Try
-7000:                                   db.Tag.DiscCount = i.TotalDiscCount
+7000:                                   tagFile.Tag.DiscCount = oTrack.TotalDiscCount
 7010:
                                 Catch ex As Exception
 7020:
                                 End Try
 7030:
                                 Try
-7040:                                   db.Tag.TrackCount = i.AlbumTrackCount
+7040:                                   tagFile.Tag.TrackCount = oTrack.AlbumTrackCount
 7050:
                                 Catch ex As Exception
 7060:
@@ -1212,7 +1206,7 @@ NextCopy:
                                 ' swallowed, and the cover step below still runs and saves
                                 ' again.
                                 Try
-7080:                                   db.Save()
+7080:                                   tagFile.Save()
 7090:
 7100:
                                 Catch ex As Exception
@@ -1230,11 +1224,11 @@ NextCopy:
 7150:                                       PicArtwork = TagLib.Picture.CreateFromPath(sPicPath)
 7160:                                       PicArtwork.Type = TagLib.PictureType.FrontCover
 7170:                                       PicArtwork.Description = "Cover (front)"
-7180:                                       db.Tag.Pictures = New TagLib.IPicture() {PicArtwork}
+7180:                                       tagFile.Tag.Pictures = New TagLib.IPicture() {PicArtwork}
 7190:                                       If _DebugMode Then DebugLog("DEBUG: Saving...")
-7200:                                       db.Save() '-- The Cover Art Has Been Added And Saved.
+7200:                                       tagFile.Save() '-- The Cover Art Has Been Added And Saved.
 7210:
-7220:                                       lblCurrentFile.Text = "Writing Artwork: " & Strings.Left(i.Title, 90) & "..."
+7220:                                       lblCurrentFile.Text = "Writing Artwork: " & Strings.Left(oTrack.Title, 90) & "..."
 7230:                                       System.Windows.Forms.Application.DoEvents()
 7240:
                                     Else
@@ -1305,7 +1299,7 @@ NextTrack:
                 End If
 7610:               xBarLoop.Value = 100
 7620:               If booCreateXml And System.IO.File.Exists(sNewFile) Then
-7630:                   lstTrackIds.Add(xmlWriter.WriteFileEntry(sNewFile, i))
+7630:                   lstTrackIds.Add(xmlWriter.WriteFileEntry(sNewFile, oTrack))
 7640:
                 End If
 7650:               If _DebugMode Then DebugLog("" & lngCount & "/" & _CopyTracks.Count)

@@ -33,7 +33,7 @@ Partial Public Class FrmCopy
 120:
         ModMain._iPod.FileSystem.FailsafeMode = frmStart.mnuCopyModeFull.Checked
 130:
-        AddHandler ModMain._iPod.FileSystem.FileCopyProgress, AddressOf FileCopy
+        AddHandler ModMain._iPod.FileSystem.FileCopyProgress, AddressOf SourceFileCopyProgress
 
         ' The second track list takes precedence; the first is used only when the second is empty.
         If ModMain._CopyTracks2.Count > 0 Then
@@ -66,7 +66,7 @@ errorhandler:
         End If
     End Sub
 
-    Private Sub FileCopy(ByVal fileLength As Long, ByVal bytesTransferred As Long)
+    Private Sub SourceFileCopyProgress(ByVal fileLength As Long, ByVal bytesTransferred As Long)
         ' VB "/" divides as Double, so the ratio is not truncated; for example, 512 of 2048 bytes
         ' gives 25, rounded when stored in the bar.
         Me.XPBar0.Value = (bytesTransferred / fileLength) * 100

@@ -116,11 +116,9 @@ Partial Public Class FrmCopy
 		Dim nToCopy As Long
 		Try
 			nCopied = 0
-			Dim finfo As New IO.FileInfo(sSource)
 			' The length is read once, before the copy starts, and every progress percentage is
 			' measured against it.
-			nToCopy = finfo.Length
-			finfo = Nothing
+			nToCopy = New IO.FileInfo(sSource).Length
 
 			' FileMode.Open throws if the source does not exist. That exception lands in the Catch
 			' below and comes back as the failure message.

@@ -165,11 +165,11 @@ errorHandler:
 1150:       frmStart.txtOutPutFormat.Text = frmStart.txtOutPutFormat.Text.ToUpper
             ' If either device object or its FileSystem is missing, the exception is swallowed and
             ' the start timer below is still enabled. A failure on the first line also leaves
-            ' FileCopy2 unattached.
+            ' DestFileCopyProgress unattached.
             Try
 
-1160:           AddHandler _iPod.FileSystem.FileCopyProgress, AddressOf FileCopy
-1170:           AddHandler _iPodDest.FileSystem.FileCopyProgress, AddressOf FileCopy2
+1160:           AddHandler _iPod.FileSystem.FileCopyProgress, AddressOf SourceFileCopyProgress
+1170:           AddHandler _iPodDest.FileSystem.FileCopyProgress, AddressOf DestFileCopyProgress
             Catch ex As Exception
 
             End Try
@@ -186,7 +186,7 @@ errorHandler:
         End Try
     End Sub
 
-    Private Sub FileCopy(ByVal fileLength As Long, ByVal bytesTransferred As Long)
+    Private Sub SourceFileCopyProgress(ByVal fileLength As Long, ByVal bytesTransferred As Long)
         ' A zero fileLength (an empty file) leaves the bar as it is. bytesTransferred must be no
         ' larger than fileLength, so the result stays within the bar's range. For example, 1,000
         ' of 3,000 bytes gives 33.33, which rounds to 33.
@@ -196,8 +196,8 @@ errorHandler:
         Application.DoEvents()
     End Sub
 
-    Private Sub FileCopy2(ByVal fileLength As Long, ByVal bytesTransferred As Long)
-        ' Same calculation as FileCopy, but it drives XPBar1 for the destination device.
+    Private Sub DestFileCopyProgress(ByVal fileLength As Long, ByVal bytesTransferred As Long)
+        ' Same calculation as SourceFileCopyProgress, but it drives XPBar1 for the destination device.
         If fileLength > 0 Then XPBar1.Value = CInt((bytesTransferred / fileLength) * 100)
 
         Application.DoEvents()

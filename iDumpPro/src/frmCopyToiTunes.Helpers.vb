@@ -206,8 +206,8 @@ L0:
 
 110:    frmStart.txtOutPutFormat.Text = LCase(frmStart.txtOutPutFormat.Text)
 
-120:    AddHandler _iPod.FileSystem.FileCopyProgress, AddressOf FileCopy
-130:    AddHandler _iPodDest.FileSystem.FileCopyProgress, AddressOf FileCopy2
+120:    AddHandler _iPod.FileSystem.FileCopyProgress, AddressOf SourceFileCopyProgress
+130:    AddHandler _iPodDest.FileSystem.FileCopyProgress, AddressOf DestFileCopyProgress
 
         ' A non-empty _CopyTracks2 picks the file-browser start path. Either way the work begins
         ' on a timer tick, after Load has returned and the form can be drawn.
@@ -221,13 +221,13 @@ L0:
         DebugLog(Err.Description & My.Resources.str_ClassMethod40 & Erl())
         Resume Next
     End Sub
-    Private Sub FileCopy(ByVal fileLength As Long, ByVal bytesTransferred As Long)
+    Private Sub SourceFileCopyProgress(ByVal fileLength As Long, ByVal bytesTransferred As Long)
         ' fileLength must be above zero and bytesTransferred no larger than it, so the result
         ' stays in the bar's 0 to 100 range. For example, 512 of 2048 bytes gives 25.
         XPBar0.Value = CInt((bytesTransferred / fileLength) * 100)
         System.Windows.Forms.Application.DoEvents()
     End Sub
-    Private Sub FileCopy2(ByVal fileLength As Long, ByVal bytesTransferred As Long)
+    Private Sub DestFileCopyProgress(ByVal fileLength As Long, ByVal bytesTransferred As Long)
         ' Destination-side progress is not shown. Pumping messages only keeps the window
         ' responsive during that copy.
         System.Windows.Forms.Application.DoEvents()
