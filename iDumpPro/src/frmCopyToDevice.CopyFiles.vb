@@ -27,7 +27,7 @@ Partial Public Class frmCopyToDevice
         Dim strOutEncodeFormat As String
         ' This is False only for "COPY DIRECT". The source file then goes to the device as it is,
         ' with no temporary output, no tags and no artwork embedding.
-        Dim booRequestOk As Boolean
+        Dim booConvert As Boolean
         ' This is cleared for each track, so a conversion failure lists its own error code.
         Dim strCopyError As String
 
@@ -46,7 +46,7 @@ Partial Public Class frmCopyToDevice
         ' The encoder settings below read frmStart.cboQuality. This value from cboDestEncQuality
         ' is only written to the debug log.
         strDestEncodeQuality = ""
-1690:   booRequestOk = True
+1690:   booConvert = True
 
 1700:   strOutEncodeFormat = ""
 
@@ -70,10 +70,10 @@ Partial Public Class frmCopyToDevice
 1830:           If ModMain._DebugMode Then ModMain.DebugLog("Reading output format")
 
 1840:           Select Case strDestConversion
-                    ' Any conversion text not matched below leaves booRequestOk True and
+                    ' Any conversion text not matched below leaves booConvert True and
                     ' strOutEncodeFormat "". The temp output path then has no extension.
                     Case "COPY DIRECT"
-1850:                   booRequestOk = False
+1850:                   booConvert = False
 1860:                   strOutEncodeFormat = ""
 1870:                   If ModMain._DebugMode Then ModMain.DebugLog("COPY DIRECT")
 1880:
@@ -199,8 +199,8 @@ Partial Public Class frmCopyToDevice
 
 2410:           XPBar0.Value = 0
 
-                Dim booFileAlreadyOnDestiantion As Boolean
-2420:           booFileAlreadyOnDestiantion = False
+                Dim booTrackOnDestination As Boolean
+2420:           booTrackOnDestination = False
 
 2430:           Dim strSongGuidFileName As String = ""
 2440:           Dim strPlaylistName As String = ""
@@ -319,7 +319,7 @@ Partial Public Class frmCopyToDevice
 
 3760:           If ModMain._iPodDest.FileSystem.FailsafeMode = True Then XPBar0.Value = 0
 
-3770:           If booRequestOk = False Then
+3770:           If booConvert = False Then
 3920:               XPBar0.Value = 100
                     ' For a direct copy, the source path itself becomes the file handed to the
                     ' device.
@@ -460,7 +460,7 @@ Partial Public Class frmCopyToDevice
                                 End Try
 5000:                           If strLyrics.Trim() <> "" Then
 5010:                               Try
-5020:                                   tagFile.Tag.Lyrics = strLyrics.ToString()
+5020:                                   tagFile.Tag.Lyrics = strLyrics
 5030:
                                     Catch ex As Exception
 5040:
@@ -588,7 +588,7 @@ Partial Public Class frmCopyToDevice
 5630:                   ModMain.DebugLog(" :: " & ourNewTrack)
 5640:                   GoTo NEXT_TRACK
                     End If
-5650:               booFileAlreadyOnDestiantion = True
+5650:               booTrackOnDestination = True
 5660:
                 Catch ex As PodLib.Exceptions.OutOfDiskSpaceException
 5670:               booInterrupted = False
@@ -614,7 +614,7 @@ Partial Public Class frmCopyToDevice
                         GoTo NEXT_TRACK
                     End If
 5860:               tTrack = ex.ExistingTrack
-5870:               booFileAlreadyOnDestiantion = True
+5870:               booTrackOnDestination = True
 5880:
 5890:
                 End Try
@@ -667,7 +667,7 @@ Partial Public Class frmCopyToDevice
 ' halves to even, so 1 of 8 gives 12.5, which becomes 12.
 NEXT_TRACK:
                 ' A converted temporary output is on the device by now, or was not added, so it goes.
-                If booRequestOk Then
+                If booConvert Then
                     Try
                         IO.File.Delete(strOutFile)
                     Catch ex As Exception
@@ -718,10 +718,10 @@ ALL_DONE:
 6530:       lblCurrentFile.Text = "Saving file to iPod ...."
 6540:       Application.DoEvents()
 
-            Dim aPList As PodLib.Parsers.iTunesDB.Playlist
-6550:       aPList = Nothing
+            Dim oMasterPlaylist As PodLib.Parsers.iTunesDB.Playlist
+6550:       oMasterPlaylist = Nothing
 
-6560:       Dim ThisPlayList As String = frmStart.cboDestPlaylists.Text
+6560:       Dim strDestListSelection As String = frmStart.cboDestPlaylists.Text
 
             'RESET OUTPUT PLAYLISTS
             '-------------------
@@ -735,21 +735,21 @@ ALL_DONE:
 6740:               frmStart.cboDestPlaylists.Items.Add(ToPlaylist.Name)
 6750:
                 ElseIf ToPlaylist.IsMaster = True Then
-6760:               aPList = ToPlaylist
+6760:               oMasterPlaylist = ToPlaylist
 6770:
                 End If
 6780:
             Next
 
-6800:       frmStart.cboDestPlaylists.Text = ThisPlayList
+6800:       frmStart.cboDestPlaylists.Text = strDestListSelection
 
-6810:       If ThisPlayList.Trim.ToUpper = "MASTER (LIBRARY)" OrElse ModMain._iPodDest.Playlists.GetPlaylistByName(ThisPlayList) Is Nothing Then
+6810:       If strDestListSelection.Trim.ToUpper = "MASTER (LIBRARY)" OrElse ModMain._iPodDest.Playlists.GetPlaylistByName(strDestListSelection) Is Nothing Then
 6820:           frmStart.olvDestSongs.DataSource = ModMain._iPodDest.Playlists(0)
 6830:
             Else
                 'Reload destination playlist
-6840:           Dim aaPList As PodLib.Parsers.iTunesDB.Playlist = ModMain._iPodDest.Playlists.GetPlaylistByName(ThisPlayList)
-6850:           frmStart.olvDestSongs.DataSource = aaPList.BindingTrackList
+6840:           Dim oSelectedPlaylist As PodLib.Parsers.iTunesDB.Playlist = ModMain._iPodDest.Playlists.GetPlaylistByName(strDestListSelection)
+6850:           frmStart.olvDestSongs.DataSource = oSelectedPlaylist.BindingTrackList
 6860:
             End If
 

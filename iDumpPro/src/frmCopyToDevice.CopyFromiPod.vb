@@ -14,15 +14,15 @@ Partial Public Class frmCopyToDevice
     ''' combos.
     ''' </summary>
     Private Sub tmrStart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrStart.Tick
-        Dim str As String
+        Dim strConvertError As String
         ' Stays True except for "WAV 16 bit Stereo". When False, the online cover lookup
         ' further down is skipped.
-        Dim booWav As Boolean
+        Dim booIncludeArtwork As Boolean
         ' False only for "None", which means a straight file copy. True means converting
-        ' through audioSoundRecorder1. Combo text matching no case leaves s True and
+        ' through audioSoundRecorder1. Combo text matching no case leaves booConvert True and
         ' strFileExtension empty, and the recorder keeps whatever encode settings it already
         ' had.
-        Dim s As Boolean
+        Dim booConvert As Boolean
         Dim strFileExtension As String
         Dim strEncodeQuality As String
         Dim strEncodeFormat As String
@@ -47,7 +47,7 @@ Partial Public Class frmCopyToDevice
         If _DebugMode Then DebugLog("Starting Copy function")
         If _DebugMode Then DebugLog("########################################")
 
-1660:       booWav = True
+1660:       booIncludeArtwork = True
 1670:       If _DebugMode Then DebugLog("Setting Verify copy variable")
 
 1680:       strEncodeFormat = ""
@@ -55,7 +55,7 @@ Partial Public Class frmCopyToDevice
         ' combo.
         strEncodeQuality = ""
 
-1690:       s = True
+1690:       booConvert = True
 1700:       strFileExtension = ""
 1710:       _bInCopyFunction = True
 1720:       tmrTimer1.Enabled = True
@@ -84,12 +84,12 @@ Partial Public Class frmCopyToDevice
                 ' leaves the preset or quality as it was.
                 Case "None"
                     'Its PCM wav file, disable lame
-1850:                   s = False
+1850:                   booConvert = False
 1860:                   strFileExtension = ""
 1870:                   If _DebugMode Then DebugLog("None")
 
 1880:               Case "WAV 16 bit Stereo"
-1890:                   booWav = False
+1890:                   booIncludeArtwork = False
 1900:                   strFileExtension = ".wav"
 
                     'Set format settings
@@ -140,8 +140,8 @@ Partial Public Class frmCopyToDevice
 
             ' Overall percent for XPBar2. An empty _CopyTracks never enters the loop, so the
             ' division by Count never runs with zero.
-            Dim lngffTimeIdx As Long
-            Dim fStart As String
+            Dim lngOverallPerc As Long
+            Dim sStartTime As String
             Dim sSongConversionTime As String
             Dim sSongCopyTime As String
             Dim sSongTotalTime As String
@@ -150,7 +150,7 @@ Partial Public Class frmCopyToDevice
 2220:
 2230:           lngCopyProgress = 0
 2240:           CopyOK = False
-2250:           fStart = ""
+2250:           sStartTime = ""
             sSongCopyTime = ""
             sSongTotalTime = ""
             sThisTrackSourceFile = ""
@@ -161,7 +161,7 @@ Partial Public Class frmCopyToDevice
             ' failure here is swallowed, the loop runs anyway, and EndSync is still called
             ' after it.
             Try
-2260:               fStart = GetTime()
+2260:               sStartTime = GetTime()
 2270:               _iPodDest.FileSystem.StartSync()
             Catch ex As Exception
 
@@ -189,10 +189,10 @@ Partial Public Class frmCopyToDevice
             ' Second(Now) gives 0 to 59. The value is set once per run and used only as a
             ' fallback title suffix, so 7 becomes "-0007". Every track in this run that needs
             ' the fallback gets the same suffix.
-            Dim lngTitleIds As Long
-2380:           lngTitleIds = 0
+            Dim lngSecond As Long
+2380:           lngSecond = 0
             Try
-                lngTitleIds = Second(DateTime.Now)
+                lngSecond = Second(DateTime.Now)
             Catch ex As Exception
             End Try
 
@@ -221,8 +221,8 @@ Partial Public Class frmCopyToDevice
 2410:               XPBar0.Value = 0
                 ' Reset for each track. Set True when Tracks.Add returned a usable track or
                 ' the device already had the track.
-                Dim bWasAlreadyADevice As Boolean
-2420:               bWasAlreadyADevice = False
+                Dim bTrackOnDevice As Boolean
+2420:               bTrackOnDevice = False
 
 2430:               sSongConversionTime = ""
 2440:               strNewPlaylist = ""
@@ -261,7 +261,7 @@ Partial Public Class frmCopyToDevice
 
 2630:
 2640:               sSourceFilePath = ""
-                str = ""
+                strConvertError = ""
 
 2650:               sArtistFromFileName = GetCleanFile(Trim(oThisTrack.Artist), False, True)
 2660:               sAlbumFromFilename = GetCleanFile(Trim(oThisTrack.Album), False, True)
@@ -272,7 +272,7 @@ Partial Public Class frmCopyToDevice
                 Try
 2680:                   If sArtistFromFileName Is Nothing Then sArtistFromFileName = ""
 2690:                   If sAlbumFromFilename Is Nothing Then sAlbumFromFilename = ""
-2700:                   If sTitleFromFileName Is Nothing Then sTitleFromFileName = "-" & Format(lngTitleIds, "0000")
+2700:                   If sTitleFromFileName Is Nothing Then sTitleFromFileName = "-" & Format(lngSecond, "0000")
                 Catch ex As Exception
 
                 End Try
@@ -450,7 +450,7 @@ dest:
 3550:                       sPicPath = ""
 3560:                   End Try
 
-3570:                   If sPicPath.Trim() = "" And booWav Then
+3570:                   If sPicPath.Trim() = "" And booIncludeArtwork Then
 3580:                       lblCurrentFile.Text = "Getting best artwork for " & Strings.Left(oThisTrack.Title, 90) & ". Standby..."
 3590:                       System.Windows.Forms.Application.DoEvents()
 3600:                       If _DebugMode Then DebugLog("Attempting to get art from amazon")
@@ -486,7 +486,7 @@ dest:
 
 3760:                   If _iPod.FileSystem.FailsafeMode Then XPBar0.Value = 0
 
-3770:                   If s = False Then
+3770:                   If booConvert = False Then
                         'Its straight file copy
                         'Source track start, ok. Do normal copy operators now.
 3780:                       If _iPod.FileSystem.DriveLetter = " @ " Then
@@ -578,12 +578,12 @@ dest:
 
 4200:                           Try
 4210:                               If _DebugMode Then DebugLog("Error code: " & audioSoundEditor1.LastError.ToString())
-4220:                               If str = "" Then str = "Conversion Error: " & audioSoundRecorder1.LastError.ToString()
-4230:                               str = str & vbCrLf & "Could not convert the file to the requested format."
-4240:                               lstErrors.Items.Add(str)
+4220:                               If strConvertError = "" Then strConvertError = "Conversion Error: " & audioSoundRecorder1.LastError.ToString()
+4230:                               strConvertError = strConvertError & vbCrLf & "Could not convert the file to the requested format."
+4240:                               lstErrors.Items.Add(strConvertError)
                                 ' A failed start is listed and, with no output to tag or add,
                                 ' the track is skipped.
-                                If _DebugMode Then DebugLog(str)
+                                If _DebugMode Then DebugLog(strConvertError)
 4250:                           Catch ex As Exception
 
 4260:                           End Try
@@ -614,7 +614,7 @@ dest:
                         Dim f As Long
                         Dim thisTs As Long
                         Dim f2 As Long
-                        Dim sTempFile As String
+                        Dim sLyrics As String
 
 4410:                       f = 0
                         thisTs = 0
@@ -625,7 +625,7 @@ dest:
 4420:                       If strEncodeFormat <> "WAV 16 bit Stereo" Then
 
 4430:                           If _DebugMode Then DebugLog("")
-4440:                           sTempFile = ""
+4440:                           sLyrics = ""
 
 4450:                           Try
 4460:                               lblCurrentFile.Text = "Tag editing via " & Strings.Left(oThisTrack.Title, 90) & ". Standby..."
@@ -717,9 +717,9 @@ dest:
 
 4990:                                   End Try
 
-5000:                                   If sTempFile.Trim() <> "" Then
+5000:                                   If sLyrics.Trim() <> "" Then
 5010:                                       Try
-5020:                                           tagFile.Tag.Lyrics = sTempFile.ToString()
+5020:                                           tagFile.Tag.Lyrics = sLyrics
 5030:                                       Catch ex As Exception
 
 5040:                                       End Try
@@ -828,7 +828,7 @@ dest:
 5630:                           DebugLog(" " & sDestPlaylist)
 5640:                           GoTo NextSong
                         Else
-5650:                           bWasAlreadyADevice = True
+5650:                           bTrackOnDevice = True
 5660:                       End If
 
                     Catch ex As PodLib.Exceptions.OutOfDiskSpaceException
@@ -859,7 +859,7 @@ dest:
 5840:                           GoTo NextSong
 5850:                       Else
 5860:                           oDestTrack = ex.ExistingTrack
-5870:                           bWasAlreadyADevice = True
+5870:                           bTrackOnDevice = True
 5880:                       End If
 5890:                   End Try
 
@@ -905,15 +905,15 @@ dest:
 ' is only checked here, so a cancel takes effect after the current track finishes.
 NextSong:
                 ' A converted temporary output is on the device by now, or was not added, so it goes.
-                If s Then
+                If booConvert Then
                     Try
                         File.Delete(sSourceFilePath)
                     Catch ex As Exception
                     End Try
                 End If
                 'Apply copy progress bars before next track is processed
-6190:               lngffTimeIdx = CInt(((lngCopyProgress) / _CopyTracks.Count) * 100)
-6200:               XPBar2.Value = lngffTimeIdx
+6190:               lngOverallPerc = CInt(((lngCopyProgress) / _CopyTracks.Count) * 100)
+6200:               XPBar2.Value = lngOverallPerc
 6210:               System.Windows.Forms.Application.DoEvents()
 
                 'Check if failsafe mode if fff time index bar to 100
@@ -924,7 +924,7 @@ NextSong:
 
                 'Wav file processing and transfer to target device has completed at this point
                 'Now check if the track is newly added or already there.
-6260:               If bWasAlreadyADevice Then
+6260:               If bTrackOnDevice Then
 
 6270:                   Try
 6280:
@@ -1051,7 +1051,7 @@ ExitTrackLoop:
 6900:           lstErrors.Refresh()
 6910:           cmdCancel.Enabled = True
 
-6920:           lblCurrentFile.Text = "Copying started at " & fStart & " and ended at " & GetTime()
+6920:           lblCurrentFile.Text = "Copying started at " & sStartTime & " and ended at " & GetTime()
 6930:           Me.Refresh()
 
 6940:           frmStart.Refresh()

@@ -8,16 +8,16 @@ Partial Public Class frmCopyToDevice
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Each message sits at a fixed index, so inserting or moving an entry changes which text a
-    ''' given index yields.
-    ''' </summary>
-    ''' <summary>
     ''' The error text for a key of the list below; the key itself is the text.
     ''' </summary>
     Private Function es(ByVal key As Object) As String
         Return CStr(key)
     End Function
 
+    ''' <summary>
+    ''' Each message sits at a fixed index, so inserting or moving an entry changes which text a
+    ''' given index yields.
+    ''' </summary>
     Sub MakeErrorList()
         sLastError(0) = es("OperationCanceled")
         sLastError(1) = es("UnableToFindCDROM")
