@@ -50,7 +50,7 @@ Partial Public Class frmCopyToiTunes
             tmrTimer1.Enabled = True
 
             iCurrentError = 210
-            Dim sInputEncoderX As String = ""
+            Dim sInputEncoder As String = ""
             Dim sInputEncoderQuality As String = ""
 
             iCurrentError = 220
@@ -75,7 +75,7 @@ Partial Public Class frmCopyToiTunes
             iCurrentError = 280
             With My.Forms.frmStart
                 iCurrentError = 290
-                sInputEncoderX = .cboDestiTunesConversion.Text()
+                sInputEncoder = .cboDestiTunesConversion.Text()
 
                 iCurrentError = 300
                 sInputEncoderQuality = .cboDestiTunesQuality.Text()
@@ -85,7 +85,7 @@ Partial Public Class frmCopyToiTunes
                 ' "None", or any text not listed, turns conversion off. The quality choice matters
                 ' only for MP3 and AAC, and any quality text other than Best, Normal or Smallest
                 ' leaves the recorder's current preset or quality unchanged.
-                Select Case sInputEncoderX
+                Select Case sInputEncoder
                     Case Is = "None"
                         iCurrentError = 320
                         bConvert = False
@@ -182,20 +182,20 @@ Partial Public Class frmCopyToiTunes
 
 
             iCurrentError = 710
-            If _DebugMode Then DebugLog("Destination encoding: " & sInputEncoderX & " : " & sInputEncoderQuality)
+            If _DebugMode Then DebugLog("Destination encoding: " & sInputEncoder & " : " & sInputEncoderQuality)
 
             iCurrentError = 720
 
             iCurrentError = 730
             ' Counts every track attempted, including skipped ones. It feeds the "n of m" label
             ' and the progress percentage.
-            Dim iCountera As Long = 0
+            Dim iTrackNumber As Long = 0
 
             iCurrentError = 740
             Dim RealsInftTime As Boolean = False
 
             iCurrentError = 750
-            Dim a2 As String = ""
+            Dim sCopyStartTime As String = ""
             Dim a As String = ""
             Dim a3 As String = ""
             Dim a4 As String = ""
@@ -204,7 +204,7 @@ Partial Public Class frmCopyToiTunes
 
             iCurrentError = 760
             ' The start time is kept for the final summary label.
-            a2 = GetTime()
+            sCopyStartTime = GetTime()
 
             iCurrentError = 770
             Dim sNewFileName As String = ""
@@ -247,10 +247,10 @@ Partial Public Class frmCopyToiTunes
                 Dim sListFile2AddOriginal As String = ""
 
                 iCurrentError = 1350
-                iCountera = iCountera + 1
+                iTrackNumber = iTrackNumber + 1
 
                 iCurrentError = 1360
-                lblCopying.Text = "Copying track " & iCountera & " of " & _CopyTracks2.Count
+                lblCopying.Text = "Copying track " & iTrackNumber & " of " & _CopyTracks2.Count
 
                 iCurrentError = 1370
                 lblCurrentFile.Text = oTrack2.Artist & " - " & oTrack2.Title
@@ -323,13 +323,13 @@ Partial Public Class frmCopyToiTunes
                         If _DebugMode Then DebugLog("extOriginal = " & ext)
 
                         iCurrentError = 1650
-                        Dim sTitleX As String
+                        Dim sCleanArtistTitle As String
                         ' The destination name comes from the artist and the title, not from the
                         ' album, followed by the chosen extension.
-                        sTitleX = GetCleanFile(Trim(oTrack2.Artist & " " & oTrack2.Title), False, True)
+                        sCleanArtistTitle = GetCleanFile(Trim(oTrack2.Artist & " " & oTrack2.Title), False, True)
 
                         iCurrentError = 1700
-                        sNewFileName = _iTunesAutomaticallyAddtoiTunesFolder & "\" & sTitleX & ext
+                        sNewFileName = _iTunesAutomaticallyAddtoiTunesFolder & "\" & sCleanArtistTitle & ext
 
                         iCurrentError = 1720
                         sNewFileName = GetDosPath(sNewFileName)
@@ -342,14 +342,14 @@ Partial Public Class frmCopyToiTunes
                         Dim oDirInfo As IO.DirectoryInfo = IO.Directory.GetParent(sNewFileName)
 
                         iCurrentError = 1750
-                        Dim sDirX As String = oDirInfo.FullName
+                        Dim sDestFolder As String = oDirInfo.FullName
 
                         iCurrentError = 1760
-                        If IO.Directory.Exists(sDirX) = False Then
+                        If IO.Directory.Exists(sDestFolder) = False Then
                             iCurrentError = 1770
                             Try
                                 iCurrentError = 1780
-                                IO.Directory.CreateDirectory(sDirX)
+                                IO.Directory.CreateDirectory(sDestFolder)
                                 iCurrentError = 1790
                             Catch xdir As Exception
                                 iCurrentError = 1800
@@ -415,7 +415,7 @@ Partial Public Class frmCopyToiTunes
                             Else
 
                                 iCurrentError = 1960
-                                Dim sTmpFileOriginal As String = GetTempFileGUID() & IO.Path.GetExtension(oTrack2.FilePath)
+                                Dim sConvertSource As String = GetTempFileGUID() & IO.Path.GetExtension(oTrack2.FilePath)
 
 
                                 'end original
@@ -424,7 +424,7 @@ Partial Public Class frmCopyToiTunes
                                 Application.DoEvents()
 
                                 iCurrentError = 2100
-                                sTmpFileOriginal = oTrack2.FilePath
+                                sConvertSource = oTrack2.FilePath
 
                                 iCurrentError = 2120
                                 booCdRequestPictureFailed = False
@@ -450,7 +450,7 @@ Partial Public Class frmCopyToiTunes
                                 ' wait loop is skipped. A failed start still falls through to the
                                 ' artwork and tag steps below, and any exception those steps raise
                                 ' on the output file is swallowed by their Catch blocks.
-                                If audioSoundRecorder1.StartFromFile(sNewFileName, sTmpFileOriginal) <> 0 Then
+                                If audioSoundRecorder1.StartFromFile(sNewFileName, sConvertSource) <> AudioSoundRecorder.enumErrorCodes.ERR_NOERROR Then
                                     iCurrentError = 2190
                                     If _DebugMode Then DebugLog("AudioSoundEditor error = :" & audioSoundRecorder1.LastError.ToString)
 
@@ -540,10 +540,10 @@ Partial Public Class frmCopyToiTunes
                                 'rip artwork here
 
                                 iCurrentError = 2750
-                                Dim album2 As String = oTrack2.Album
+                                Dim sAlbum As String = oTrack2.Album
 
                                 iCurrentError = 2760
-                                Dim artist2 As String = oTrack2.Artist
+                                Dim sArtist As String = oTrack2.Artist
 
                                 iCurrentError = 2770
                                 ' Cleared for each track so that an earlier track's cover is never
@@ -580,7 +580,7 @@ Partial Public Class frmCopyToiTunes
                                 End If
 
                                 iCurrentError = 2900
-                                Dim sNewJpgFileName As String = GetTempDirectory() & "_" & album2 & "_" & artist2 & ".jpg"
+                                Dim sNewJpgFileName As String = GetTempDirectory() & "_" & sAlbum & "_" & sArtist & ".jpg"
 
                                 iCurrentError = 2910
                                 If Trim(sPicPath) <> "" And GetFileLength(sPicPath) > 0 Then
@@ -605,7 +605,7 @@ Partial Public Class frmCopyToiTunes
                                             ' file. If album or artist holds characters not
                                             ' allowed in a path, the copy fails and sPicPath stays
                                             ' the downloaded path.
-                                            sNewJpgFileName = GetTempDirectory() & "\" & album2 & "_" & artist2 & ".jpg"
+                                            sNewJpgFileName = GetTempDirectory() & "\" & sAlbum & "_" & sArtist & ".jpg"
 
                                             iCurrentError = 2980
                                             IO.File.Copy(sPicPath, sNewJpgFileName)
@@ -638,9 +638,9 @@ Partial Public Class frmCopyToiTunes
                             iCurrentError = 3120
                             ' Tags and artwork are written only when the output is not WAV and the
                             ' source is not video.
-                            If sInputEncoderX <> "WAV File" And Not isFileVideo(oTrack2.FilePath) Then
+                            If sInputEncoder <> "WAV File" And Not isFileVideo(oTrack2.FilePath) Then
                                 iCurrentError = 3130
-                                Dim lyrics2 As String = ""
+                                Dim sLyrics As String = ""
 
                                 iCurrentError = 3140
                                 Try
@@ -650,8 +650,8 @@ Partial Public Class frmCopyToiTunes
                                     iCurrentError = 3160
                                     Application.DoEvents()
                                     iCurrentError = 3170
-                                    Dim Fil2 As TagLib.File
-                                    Fil2 = TagLib.File.Create(sNewFileName)
+                                    Dim tagFile As TagLib.File
+                                    tagFile = TagLib.File.Create(sNewFileName)
 
                                     iCurrentError = 3180
                                     Try
@@ -661,22 +661,22 @@ Partial Public Class frmCopyToiTunes
                                         ' Genre or Comments throws and skips only that field.
                                         Try
                                             iCurrentError = 3200
-                                            Fil2.Tag.Title = oTrack2.Title.ToString
+                                            tagFile.Tag.Title = oTrack2.Title.ToString
                                             iCurrentError = 3210
                                         Catch xmp3g As Exception
                                             iCurrentError = 3220
                                         End Try
 
                                         iCurrentError = 3230
-                                        Dim mj2(0) As String
+                                        Dim sAryPerformers(0) As String
 
                                         iCurrentError = 3240
-                                        mj2(0) = oTrack2.Artist
+                                        sAryPerformers(0) = oTrack2.Artist
 
                                         iCurrentError = 3250
                                         Try
                                             iCurrentError = 3260
-                                            Fil2.Tag.Performers = mj2
+                                            tagFile.Tag.Performers = sAryPerformers
                                             iCurrentError = 3270
                                         Catch xmp3h As Exception
                                             iCurrentError = 3280
@@ -685,7 +685,7 @@ Partial Public Class frmCopyToiTunes
                                         iCurrentError = 3290
                                         Try
                                             iCurrentError = 3300
-                                            Fil2.Tag.Album = oTrack2.Album.ToString
+                                            tagFile.Tag.Album = oTrack2.Album.ToString
                                             iCurrentError = 3310
                                         Catch xmp3i As Exception
                                             iCurrentError = 3320
@@ -694,11 +694,11 @@ Partial Public Class frmCopyToiTunes
                                         iCurrentError = 3330
                                         Try
                                             iCurrentError = 3340
-                                            Dim mj5(0) As String
+                                            Dim sAryComposer(0) As String
                                             iCurrentError = 3350
-                                            mj5(0) = oTrack2.Composer.ToString
+                                            sAryComposer(0) = oTrack2.Composer.ToString
                                             iCurrentError = 3360
-                                            Fil2.Tag.Composers = mj5
+                                            tagFile.Tag.Composers = sAryComposer
                                             iCurrentError = 3370
                                         Catch ee As Exception
                                             iCurrentError = 3380
@@ -707,11 +707,11 @@ Partial Public Class frmCopyToiTunes
                                         iCurrentError = 3390
                                         Try
                                             iCurrentError = 3400
-                                            Dim mj6(0) As String
+                                            Dim sAryGenres(0) As String
                                             iCurrentError = 3410
-                                            mj6(0) = oTrack2.Genre.ToString
+                                            sAryGenres(0) = oTrack2.Genre.ToString
                                             iCurrentError = 3420
-                                            Fil2.Tag.Genres = mj6
+                                            tagFile.Tag.Genres = sAryGenres
                                             iCurrentError = 3430
                                         Catch ex2 As Exception
                                             iCurrentError = 3440
@@ -720,7 +720,7 @@ Partial Public Class frmCopyToiTunes
                                         iCurrentError = 3450
                                         Try
                                             iCurrentError = 3460
-                                            Fil2.Tag.Track = oTrack2.TrackNumber
+                                            tagFile.Tag.Track = oTrack2.TrackNumber
                                             iCurrentError = 3470
                                         Catch ex2 As Exception
                                             iCurrentError = 3480
@@ -729,7 +729,7 @@ Partial Public Class frmCopyToiTunes
                                         iCurrentError = 3490
                                         Try
                                             iCurrentError = 3500
-                                            Fil2.Tag.Year = oTrack2.Year
+                                            tagFile.Tag.Year = oTrack2.Year
                                             iCurrentError = 3510
                                         Catch ex2 As Exception
                                             iCurrentError = 3520
@@ -738,7 +738,7 @@ Partial Public Class frmCopyToiTunes
                                         iCurrentError = 3530
                                         Try
                                             iCurrentError = 3540
-                                            Fil2.Tag.Comment = oTrack2.Comments.ToString
+                                            tagFile.Tag.Comment = oTrack2.Comments.ToString
                                             iCurrentError = 3550
                                         Catch ex2 As Exception
                                             iCurrentError = 3560
@@ -747,7 +747,7 @@ Partial Public Class frmCopyToiTunes
                                         iCurrentError = 3570
                                         Try
                                             iCurrentError = 3580
-                                            Fil2.Tag.Disc = oTrack2.DiscNumber
+                                            tagFile.Tag.Disc = oTrack2.DiscNumber
                                             iCurrentError = 3590
                                         Catch ex2 As Exception
                                             iCurrentError = 3600
@@ -756,7 +756,7 @@ Partial Public Class frmCopyToiTunes
                                         iCurrentError = 3610
                                         Try
                                             iCurrentError = 3620
-                                            Fil2.Tag.DiscCount = oTrack2.TotalDiscCount
+                                            tagFile.Tag.DiscCount = oTrack2.TotalDiscCount
                                             iCurrentError = 3630
                                         Catch ex2 As Exception
                                             iCurrentError = 3640
@@ -766,18 +766,18 @@ Partial Public Class frmCopyToiTunes
                                         iCurrentError = 3650
                                         Try
                                             iCurrentError = 3660
-                                            Fil2.Tag.TrackCount = oTrack2.AlbumTrackCount
+                                            tagFile.Tag.TrackCount = oTrack2.AlbumTrackCount
                                             iCurrentError = 3670
                                         Catch ex2 As Exception
                                             iCurrentError = 3680
                                         End Try
 
                                         iCurrentError = 3690
-                                        If lyrics2.Trim <> "" Then
+                                        If sLyrics.Trim <> "" Then
                                             iCurrentError = 3700
                                             Try
                                                 iCurrentError = 3710
-                                                Fil2.Tag.Lyrics = lyrics2.ToString
+                                                tagFile.Tag.Lyrics = sLyrics
                                                 iCurrentError = 3720
                                             Catch oLyric2 As Exception
                                                 iCurrentError = 3730
@@ -792,7 +792,7 @@ Partial Public Class frmCopyToiTunes
                                         ' picture gets a second Save. If loading or embedding the
                                         ' picture throws, the text tags from this Save are already
                                         ' on disk.
-                                        Fil2.Save()
+                                        tagFile.Save()
 
                                         iCurrentError = 3760
                                         XPBar0.Value = 100
@@ -819,10 +819,10 @@ Partial Public Class frmCopyToiTunes
                                                 iCurrentError = 3830
                                                 ' Replaces any pictures already in the file with
                                                 ' this single front cover.
-                                                Fil2.Tag.Pictures = New TagLib.IPicture() {myPicture}
+                                                tagFile.Tag.Pictures = New TagLib.IPicture() {myPicture}
 
                                                 iCurrentError = 3840
-                                                Fil2.Save()
+                                                tagFile.Save()
                                                 iCurrentError = 3850
                                                 If _DebugMode Then DebugLog("Artwork saved")
                                                 iCurrentError = 3860
@@ -866,7 +866,7 @@ Partial Public Class frmCopyToiTunes
                             ' reach this point move the bar. The bar is left alone once it reaches
                             ' 100, and the Try keeps an out-of-range value from stopping the run.
                             If XPBar1.Value < 100 Then
-                                XPBar1.Value = (iCountera / _CopyTracks2.Count) * 100
+                                XPBar1.Value = (iTrackNumber / _CopyTracks2.Count) * 100
                             End If
                             iCurrentError = 4800
                         Catch xProg As Exception
@@ -968,7 +968,7 @@ outofit:
             cmdCancel.Enabled = True
 
             iCurrentError = 5320
-            lblCurrentFile.Text = "User canceled, Start Time: " & a2 & " Finish Time: " & GetTime()
+            lblCurrentFile.Text = "User canceled, Start Time: " & sCopyStartTime & " Finish Time: " & GetTime()
 
             iCurrentError = 5330
             Me.Refresh()

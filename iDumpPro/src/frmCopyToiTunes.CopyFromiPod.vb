@@ -23,7 +23,7 @@ Partial Public Class frmCopyToiTunes
     ''' if chosen. It then writes tags and cover art, adds the track to the library and to the
     ''' chosen playlist, and saves the library once at the end.
     ''' </summary>
-    Private Sub ExportAsXML()
+    Private Sub CopyiPodTracksToLibrary()
         XPBar0.Value = 0
         XPBar1.Value = 0
         XPBar2.Value = 0
@@ -34,11 +34,11 @@ Partial Public Class frmCopyToiTunes
             _iPod.FileSystem.FailsafeMode = False
         End If
 
-        Dim sCompletedCopiedTrack As Boolean = True
+        Dim bConvert As Boolean = True
         Dim sDestiTunesConversion As String = ""
         Dim sDestiTunesQuality As String = ""
         Dim sTrackAdded As Boolean = False
-        Dim sSpedFormat As String = ""
+        Dim sExtension As String = ""
         Dim sNewExtension As String = ""
         Dim sSaveTempFile As Boolean = False
         Dim sCopyTrackNumber As Long = 0
@@ -46,10 +46,10 @@ Partial Public Class frmCopyToiTunes
         Dim sSaveOldFileName As String = ""
         Dim sSaveNewFileName As String = ""
         Dim sSaveDirectory As String = ""
-        Dim sTimeElapsed As String = ""
+        Dim sCopyStartTime As String = ""
         Dim bTrackwasAdded As Boolean = False
         Dim bError As Boolean = False
-        Dim sDestionFilename As String = ""
+        Dim sDestinationFilename As String = ""
         Dim sTimeStarted As String = ""
         Dim iTunesPlayList As iTunesLibraryEditor.Playlist
         Dim iTunesPlayListName As String = ""
@@ -65,7 +65,7 @@ Partial Public Class frmCopyToiTunes
         Dim sPictureNumber As Long
         Dim bm As BindingSource
         Dim sTempExportDirectory As String = ""
-        Dim bUsedNewPlayList As Boolean = False
+        Dim bUseMasterPlayList As Boolean = False
 
         Try
             If _DebugMode = True Then DebugLog("buildplaylist")
@@ -85,8 +85,8 @@ Partial Public Class frmCopyToiTunes
 
             sDestiTunesConversion = ""
             sDestiTunesQuality = ""
-            sCompletedCopiedTrack = True
-            sSpedFormat = ""
+            bConvert = True
+            sExtension = ""
             sNewExtension = ""
             sSaveTempFile = False
 
@@ -104,22 +104,22 @@ Partial Public Class frmCopyToiTunes
                 Case "No Conversion"
                     ' False sends every track through the plain device copy at 280 instead of the
                     ' recorder.
-                    sCompletedCopiedTrack = False
-                    sSpedFormat = ""
+                    bConvert = False
+                    sExtension = ""
                 Case "Wav (16 bit)-(48khz)"
-                    sSpedFormat = ".WAV"
+                    sExtension = ".WAV"
                     audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.WAV
                     audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = AudioSoundRecorder.enumWavEncodeModes.Pcm16bit48khzStereo
                 Case "AIFF (Pcm 16 bit)-(44.1khz)"
-                    sSpedFormat = ".AIFF"
+                    sExtension = ".AIFF"
                     audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.AIFF
                     audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = AudioSoundRecorder.enumAIFFEncodeModes.Pcm16bit441khzStereo
                 Case "CAF (Pcm int 16 bit)-(44.1khz)"
-                    sSpedFormat = ".CAF"
+                    sExtension = ".CAF"
                     audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.CAF
                     audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = AudioSoundRecorder.enumCAFEncodeModes.PcmInt16bit441khzStereo
                 Case "MP3 (Constant 320kbps)"
-                    sSpedFormat = ".MP3"
+                    sExtension = ".MP3"
                     audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.MP3
                     audioSoundRecorder1.EncodeFormats.MP3.EncodeMode = AudioSoundRecorder.enumMp3EncodeModes.Cbr
                     ' Quality text other than these three leaves the recorder's previous preset in
@@ -132,7 +132,7 @@ Partial Public Class frmCopyToiTunes
                         audioSoundRecorder1.EncodeFormats.MP3.Preset = AudioSoundRecorder.enumMp3EncodePresets.Cbr128kbps
                     End If
                 Case "AAC-(Wrap in MP4) - (44Khz)"
-                    sSpedFormat = ".M4A"
+                    sExtension = ".M4A"
                     audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.AAC
                     audioSoundRecorder1.EncodeFormats.AAC.EncodeMode = AudioSoundRecorder.enumAacEncodeModes.Vbr
                     audioSoundRecorder1.EncodeFormats.AAC.WrapInMP4 = True
@@ -144,20 +144,20 @@ Partial Public Class frmCopyToiTunes
                         audioSoundRecorder1.EncodeFormats.AAC.Quality = 200
                     End If
                 Case Else
-                    sCompletedCopiedTrack = False
+                    bConvert = False
             End Select
 
             If _DebugMode = True Then DebugLog("buildplaylist: sDestiTunesConversion:" & sDestiTunesConversion & "/" & sDestiTunesQuality)
             sCopyTrackNumber = 0
             bError = False
             sTrackAdded = False
-            sTimeElapsed = ""
+            sCopyStartTime = ""
             sTimeStarted = ""
             sSaveNewFileName = ""
             sSaveDirectory = ""
             ' This holds the start time from GetTime. It is shown beside the end time at 771.
-            sTimeElapsed = GetTime()
-            sDestionFilename = ""
+            sCopyStartTime = GetTime()
+            sDestinationFilename = ""
 
             ' This is the FailsafeMode the copy loop actually uses. It runs after the assignment
             ' at 31, so the buffer menu item decides the final value.
@@ -171,21 +171,21 @@ Partial Public Class frmCopyToiTunes
             iTunesPlayList = Nothing
 
             ' "No Conversion" is the first item the combo is refilled with at 745. It and "MASTER"
-            ' both select Playlists(0). bUsedNewPlayList True here means the per-playlist add at
+            ' both select Playlists(0). bUseMasterPlayList True here means the per-playlist add at
             ' 653 is skipped.
             If frmStart.cboDestiTunesPlayList.Text = "No Conversion" Or frmStart.cboDestiTunesPlayList.Text.ToUpper = "MASTER" Then
                 iTunesPlayList = _libraryDestiTunes.Playlists(0)
-                bUsedNewPlayList = True
+                bUseMasterPlayList = True
 
             Else
                 iTunesPlayList = _libraryDestiTunes.Playlists.GetPlaylistByName(iTunesPlayListName)
-                bUsedNewPlayList = False
+                bUseMasterPlayList = False
             End If
 
             Dim bAddSuccess As Boolean = False
 
-            If bUsedNewPlayList = False Then
-                Dim iTrack As iTunesLibraryEditor.Playlist = Nothing
+            If bUseMasterPlayList = False Then
+                Dim oTargetPlayList As iTunesLibraryEditor.Playlist = Nothing
 
                 If (Not iTunesPlayList Is Nothing) Then
 
@@ -196,16 +196,16 @@ Partial Public Class frmCopyToiTunes
                         bAddSuccess = True
 
                         Try
-                            iTrack = _libraryDestiTunes.Playlists.Add(iTunesPlayListName)
+                            oTargetPlayList = _libraryDestiTunes.Playlists.Add(iTunesPlayListName)
                         Catch ex As Exception
                             DebugLog("Error:could not create a playlist, playlist may already exist")
                         End Try
                     Else
-                        iTrack = iTunesPlayList
+                        oTargetPlayList = iTunesPlayList
                     End If
                 Else
                     Try
-                        iTrack = _libraryDestiTunes.Playlists.Add(iTunesPlayListName)
+                        oTargetPlayList = _libraryDestiTunes.Playlists.Add(iTunesPlayListName)
                     Catch ex As Exception
                         DebugLog("Error:could not create a playlist, playlist may already exist")
                     End Try
@@ -213,13 +213,13 @@ Partial Public Class frmCopyToiTunes
 
                 ' If no playlist could be found or created, the whole copy is skipped and the
                 ' method goes straight to the closing UI updates.
-                If (iTrack Is Nothing) Then
+                If (oTargetPlayList Is Nothing) Then
                     DebugLog("Error:could not add new playlist: " & iTunesPlayListName)
                     DebugLog("Error:playlist may already exist or invalid playlist name")
                     lstErrors.Items.Add(GetTime() & "|Error|could not add new playlist: " & iTunesPlayListName)
                     GoTo TimeTotempAbort
                 Else
-                    iTunesPlayList = iTrack
+                    iTunesPlayList = oTargetPlayList
                 End If
             End If
 
@@ -236,7 +236,7 @@ Partial Public Class frmCopyToiTunes
 
                 If _DebugMode = True Then DebugLog("buildplaylist: Name: " & iCopy.Title)
                 bTrackwasAdded = False
-                sDestionFilename = ""
+                sDestinationFilename = ""
                 sSaveNewFileName = ""
                 sCopyTrackNumber = sCopyTrackNumber + 1
                 lblCopying.Text = "Copying Track: " & sCopyTrackNumber & " of " & _CopyTracks.Count
@@ -263,15 +263,15 @@ Partial Public Class frmCopyToiTunes
 
                     frmStart.olvSongsiTunesTracks.DataSource = iTunesPlayList.Tracks
                     Application.DoEvents()
-                    sDestionFilename = ""
+                    sDestinationFilename = ""
 
                     ' Without conversion the file keeps the device's extension. Otherwise the
                     ' extension chosen at 100 is used for every track.
-                    If sCompletedCopiedTrack = False Then
-                        sSpedFormat = IO.Path.GetExtension(iCopy.FilePath)
+                    If bConvert = False Then
+                        sExtension = IO.Path.GetExtension(iCopy.FilePath)
                     End If
 
-                    If _DebugMode = True Then DebugLog("Debug is on new extension is: " & sSpedFormat)
+                    If _DebugMode = True Then DebugLog("Debug is on new extension is: " & sExtension)
 
                     Dim sCleanArtist As String = GetCleanFile(Trim(iCopy.Artist), False, True)
                     Dim sCleanAlbum As String = GetCleanFile(Trim(iCopy.Album), False, True)
@@ -286,10 +286,10 @@ Partial Public Class frmCopyToiTunes
 
                     ' Layout is <music folder><artist>\<album>\<title><ext>, for example
                     ' "c:\music\Artist\Album\Title.MP3".
-                    sDestionFilename = sTempExportDirectory & sCleanArtist & "\" & sCleanAlbum & "\" & sCleanTitle & sSpedFormat
-                    sDestionFilename = GetDosPath(sDestionFilename)
+                    sDestinationFilename = sTempExportDirectory & sCleanArtist & "\" & sCleanAlbum & "\" & sCleanTitle & sExtension
+                    sDestinationFilename = GetDosPath(sDestinationFilename)
 
-                    Dim dirInfoSave As System.IO.DirectoryInfo = IO.Directory.GetParent(sDestionFilename)
+                    Dim dirInfoSave As System.IO.DirectoryInfo = IO.Directory.GetParent(sDestinationFilename)
                     Dim sSaveFileDirectory As String = dirInfoSave.FullName
 
                     ' A failure to create the folder is only logged. The copy or conversion that
@@ -306,16 +306,16 @@ Partial Public Class frmCopyToiTunes
                     ' Tags and artwork are still rewritten and the library step still runs. Two
                     ' tracks with the same artist, album and clean title map to one file, so the
                     ' second reuses the first.
-                    If System.IO.File.Exists(sDestionFilename) = True Then
+                    If System.IO.File.Exists(sDestinationFilename) = True Then
                         '***FILE ALREADY AVALAIBLE JUST USE THAT ONE***
                     Else
 
                         ' On a failed copy the track gets no library entry. On success it skips
                         ' conversion and goes on to artwork and tags.
-                        If sCompletedCopiedTrack = False Then
-                            If _DebugMode = True Then DebugLog("buildplaylist: copy from ipod to itunes track: " & _iPod.FileSystem.DriveLetter & iCopy.FilePath & " to " & sDestionFilename)
+                        If bConvert = False Then
+                            If _DebugMode = True Then DebugLog("buildplaylist: copy from ipod to itunes track: " & _iPod.FileSystem.DriveLetter & iCopy.FilePath & " to " & sDestinationFilename)
                             Try
-                                _iPod.FileSystem.CopyFileFromDevice(_iPod.FileSystem.DriveLetter & iCopy.FilePath, sDestionFilename)
+                                _iPod.FileSystem.CopyFileFromDevice(_iPod.FileSystem.DriveLetter & iCopy.FilePath, sDestinationFilename)
 
                                 If _DebugMode = True Then DebugLog("buildplaylist: copied file from ipod to itunes tracks folder")
 
@@ -366,13 +366,10 @@ ContinueWithCopy:
                         lblCurrentFile.Text = "Converting: " & Strings.Left(iCopy.Title, 60).Trim() & "..."
                         Application.DoEvents()
                         If _DebugMode = True Then DebugLog("buildplaylist: 4")
-                        Dim iReturn As Long
-
-                        ' The argument order is destination first, then source. A return of 0
+                        ' The argument order is destination first, then source. A return of ERR_NOERROR
                         ' means the conversion started and the code waits at SkipInitError. Any
                         ' other value is listed and the track is skipped without waiting.
-                        iReturn = audioSoundRecorder1.StartFromFile(sDestionFilename, sHoldFile)
-                        If iReturn = 0 Then GoTo SkipInitError
+                        If audioSoundRecorder1.StartFromFile(sDestinationFilename, sHoldFile) = AudioSoundRecorder.enumErrorCodes.ERR_NOERROR Then GoTo SkipInitError
 
                         If _DebugMode = True Then DebugLog("buildplaylist: INIT ERROR: " & audioSoundRecorder1.LastError.ToString)
                         Try
@@ -531,11 +528,11 @@ NoCopyOrConvert:
                                 ' If the file cannot be opened for tagging, the outer empty Catch
                                 ' skips all tags and artwork, but the track is still added to the
                                 ' library below.
-                                Dim tagFile As TagLib.File = TagLib.File.Create(sDestionFilename)
+                                Dim tagFile As TagLib.File = TagLib.File.Create(sDestinationFilename)
                                 Dim cArtistsArray() As String
                                 Dim cComposerArray() As String
                                 Dim cGenreArray() As String
-                                Dim bExportTagArtWork As TagLib.Picture
+                                Dim picCoverArt As TagLib.Picture
 
                                 ' Each field has its own Try, so a Nothing value on the device
                                 ' track or a value the tag cannot take drops only that field.
@@ -630,11 +627,11 @@ NoCopyOrConvert:
                                     ' existing pictures are replaced by this single front cover.
                                     If (GetFileLength(sPicPath) > 50) Then
 
-                                        bExportTagArtWork = TagLib.Picture.CreateFromPath(sPicPath)
-                                        bExportTagArtWork.Type = TagLib.PictureType.FrontCover
-                                        bExportTagArtWork.Description = "ITunes Photo Import Thumbnail"
+                                        picCoverArt = TagLib.Picture.CreateFromPath(sPicPath)
+                                        picCoverArt.Type = TagLib.PictureType.FrontCover
+                                        picCoverArt.Description = "ITunes Photo Import Thumbnail"
 
-                                        tagFile.Tag.Pictures = New TagLib.IPicture() {bExportTagArtWork}
+                                        tagFile.Tag.Pictures = New TagLib.IPicture() {picCoverArt}
                                         tagFile.Save()
 
                                         If _DebugMode = True Then DebugLog("buildplaylist: DONE UPDATEARTWORK")
@@ -668,13 +665,13 @@ NoCopyOrConvert:
                     Dim iTrackReady As iTunesLibraryEditor.Track
 
                     ' The match is an exact string comparison on FilePath. If the stored path
-                    ' differs in case or form from sDestionFilename, Add is tried instead, and the
+                    ' differs in case or form from sDestinationFilename, Add is tried instead, and the
                     ' "already exists" failure below is tolerated.
-                    iTrackReady = _libraryDestiTunes.Tracks.Find(Function(y) y.FilePath = sDestionFilename)
+                    iTrackReady = _libraryDestiTunes.Tracks.Find(Function(y) y.FilePath = sDestinationFilename)
 
                     If (iTrackReady Is Nothing) Then
                         Try
-                            iTrackReady = _libraryDestiTunes.Tracks.Add(sDestionFilename)
+                            iTrackReady = _libraryDestiTunes.Tracks.Add(sDestinationFilename)
                             bTrackwasAdded = True
                         Catch ex As Exception
 
@@ -737,7 +734,7 @@ NoCopyOrConvert:
                             If iCopy.MediaType = PodLib.Parsers.iTunesDB.MediaType.VideoNoVideo Then iTrackReady.MediaType = iTunesLibraryEditor.MediaType.VideoNoVideo
 
                             '*** GET FILE TO ADD**
-                            If bUsedNewPlayList = False Then
+                            If bUseMasterPlayList = False Then
                                 If _DebugMode = True Then DebugLog("Adding Previous PlayList: " & iTunesPlayList.Name)
 
                                 ' A track already in the playlist is not added twice. It goes
@@ -837,7 +834,7 @@ TimeTotempAbort:
             lblCurrentFile.Text = "Syncronising iTunes XML Track Information. Please Be Patient....."
             Application.DoEvents()
             'build again*
-            If (bUsedNewPlayList = False) Then
+            If (bUseMasterPlayList = False) Then
                 Dim origText As String = frmStart.cboDestiTunesPlayList.Text
                 frmStart.cboDestiTunesPlayList.Items.Clear()
                 Dim nTextField As String = frmStart.cboDestiTunesPlayList.Text
@@ -871,7 +868,7 @@ TimeTotempAbort:
 
             lstErrors.Refresh()
             cmdCancel.Enabled = True
-            Me.lblCurrentFile.Text = "Time Elapsed: " & sTimeElapsed & " Time Ended:" & GetTime()
+            Me.lblCurrentFile.Text = "Time Elapsed: " & sCopyStartTime & " Time Ended:" & GetTime()
             Me.Refresh()
             frmStart.Refresh()
             lblCopying.Text = "Copy Complete!"

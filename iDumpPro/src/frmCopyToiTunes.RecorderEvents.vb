@@ -80,7 +80,7 @@ Partial Public Class frmCopyToiTunes
     Private Sub audioDjStudio1_SoundLyricsAvailable(ByVal sender As Object, ByVal e As AudioDjStudio.SoundLyricsAvailableEventArgs)
 
         ' Only a result of zero counts as lyrics being available.
-        If e.nResult = 0 Then
+        If e.nResult = AudioDjStudio.enumErrorCodes.ERR_NOERROR Then
             booCdLyricsAvailable = True
         Else
             booCdLyricsAvailable = False

@@ -5,7 +5,7 @@ Partial Public Class frmCopyToiTunes
 	Inherits System.Windows.Forms.Form
 
 	''' <summary>
-	''' Runs the whole copy on the UI thread, once per start, through ExportAsXML, which copies
+	''' Runs the whole copy on the UI thread, once per start, through CopyiPodTracksToLibrary, which copies
 	''' each track into the library's music folder and adds it to the library; the older folder
 	''' copy below that call is not reached. The timer is switched off first
 	''' because the loop below calls DoEvents many times, and a live timer could tick again and
@@ -24,8 +24,8 @@ Partial Public Class frmCopyToiTunes
 
 		'Stop the timer.
 		10: tmrStart.Enabled = False
-		' The iPod's tracks go into the iTunes library through ExportAsXML.
-		ExportAsXML()
+		' The iPod's tracks go into the iTunes library through CopyiPodTracksToLibrary.
+		CopyiPodTracksToLibrary()
 		Exit Sub
 
 		20: XPBar0.Value = 0
@@ -56,7 +56,7 @@ Partial Public Class frmCopyToiTunes
 			' Used only in the log line after the Select. The MP3 and AAC branches read
 			' cboDestiTunesQuality directly.
 			Dim sConversionQuality As String = ""
-			220: Dim bExportiTunesPodcast As Boolean = True
+			220: Dim bConvert As Boolean = True
 			230: Dim sExtension As String = ""
 			240: Dim sTargetPath As String = ""
 			250: Dim bPause As Boolean = False
@@ -67,13 +67,13 @@ Partial Public Class frmCopyToiTunes
 				290: sFileType = .cboDestiTunesConversion.Text
 				300: sConversionQuality = .cboDestiTunesQuality.Text
 				310: Select Case sFileType
-					' No encoding here. bExportiTunesPodcast False makes each track a plain
+					' No encoding here. bConvert False makes each track a plain
 					' device copy, and the extension is later taken from each source file. Any
-					' text not listed below leaves bExportiTunesPodcast True and sExtension
+					' text not listed below leaves bConvert True and sExtension
 					' empty, so the track still goes through the recorder and the output name
 					' has no extension.
 					Case "Preserve Format" ' Near Lossless EXCELLENT Quality
-						320: bExportiTunesPodcast = False
+						320: bConvert = False
 						330: sExtension = ""
 						340:
 					' WAV output also skips the tag-writing step later in the loop.
@@ -204,10 +204,10 @@ Partial Public Class frmCopyToiTunes
 						' track with the same artist and title gets the same path, so the
 						' File.Exists check skips it with no entry in the error list. Existing
 						' files are never overwritten.
-						Dim sOrigFileName As String
+						Dim sCleanArtistTitle As String
 
-						1650: sOrigFileName = GetCleanFile(Trim(oTrack.Artist & " " & oTrack.Title), False, True)
-						1700: sNewfileName = _iTunesAutomaticallyAddtoiTunesFolder & "\" & sOrigFileName & sExtension
+						1650: sCleanArtistTitle = GetCleanFile(Trim(oTrack.Artist & " " & oTrack.Title), False, True)
+						1700: sNewfileName = _iTunesAutomaticallyAddtoiTunesFolder & "\" & sCleanArtistTitle & sExtension
 
 						1720: sNewfileName = GetDosPath(sNewfileName)
 
@@ -235,7 +235,7 @@ Partial Public Class frmCopyToiTunes
 
 						1830: If File.Exists(sNewfileName) Then
 						Else
-							1840: If Not bExportiTunesPodcast Then
+							1840: If Not bConvert Then
 								1850: If _DebugMode Then DebugLog("..<<frmStart.copyDevicePathToPCPath>>:  DriveLetter " & _iPod.FileSystem.DriveLetter & oTrack.FilePath & " to " & sNewfileName)
 								1860: Try
 									1870: _iPod.FileSystem.CopyFileFromDevice(_iPod.FileSystem.DriveLetter & oTrack.FilePath, sNewfileName)
@@ -250,11 +250,11 @@ Partial Public Class frmCopyToiTunes
 								1950:
 							Else
 								' FIRST COPY TO TEMP FOLDER
-								1960: Dim sTempLocalCD As String = GetTempFileGUID() & System.IO.Path.GetExtension(oTrack.FilePath)
+								1960: Dim sConvertSource As String = GetTempFileGUID() & System.IO.Path.GetExtension(oTrack.FilePath)
 								1970: If _iPod.FileSystem.DriveLetter = "/" Then
-									1980: If _DebugMode Then DebugLog("..<<frmStart.copyDevicePathToPCPath>>:  DriveLetter " & _iPod.FileSystem.DriveLetter & oTrack.FilePath & " to " & sTempLocalCD)
+									1980: If _DebugMode Then DebugLog("..<<frmStart.copyDevicePathToPCPath>>:  DriveLetter " & _iPod.FileSystem.DriveLetter & oTrack.FilePath & " to " & sConvertSource)
 									1990: Try
-										2000: _iPod.FileSystem.CopyFileFromDevice(_iPod.FileSystem.DriveLetter & oTrack.FilePath, sTempLocalCD)
+										2000: _iPod.FileSystem.CopyFileFromDevice(_iPod.FileSystem.DriveLetter & oTrack.FilePath, sConvertSource)
 										2010: If _DebugMode Then DebugLog(("..Transfer successful."))
 										2020:
 									Catch ex As Exception
@@ -270,7 +270,7 @@ Partial Public Class frmCopyToiTunes
 									' branch the recorder reads straight from the device path,
 									' with no temporary copy.
 									Application.DoEvents()
-									2100: sTempLocalCD = _iPod.FileSystem.DriveLetter & oTrack.FilePath
+									2100: sConvertSource = _iPod.FileSystem.DriveLetter & oTrack.FilePath
 									2110:
 								End If
 
@@ -280,7 +280,7 @@ Partial Public Class frmCopyToiTunes
 								2150: lblCurrentFile.Text = "Convert: " & Strings.Left(oTrack.Title, 60).Trim & "..."
 								2160: Application.DoEvents()
 								2170: If _DebugMode Then DebugLog(("..Set iTunes_ConvertCopyAllFiles to True and invoke the iTunes export from file method"))
-								2180: If audioSoundRecorder1.StartFromFile(sNewfileName, sTempLocalCD) <> AudioSoundRecorder.enumErrorCodes.NoError Then
+								2180: If audioSoundRecorder1.StartFromFile(sNewfileName, sConvertSource) <> AudioSoundRecorder.enumErrorCodes.NoError Then
 									2190: If _DebugMode Then DebugLog(("..AudioSoundRecorder1.StartFromFile returns an error so start over" & audioSoundRecorder1.LastError.ToString))
 									' *** Error returned ***
 									2200: Try
@@ -330,11 +330,11 @@ Partial Public Class frmCopyToiTunes
 
 							2430: Dim sCount As Long = 0
 							' Holds the index of the widest artwork.
-							Dim ipicType As Long = 0
+							Dim iLargestPicture As Long = 0
 							' Holds the largest artwork width seen so far, not a file length.
 							' The test is strictly greater, so on a tie the earlier picture is
 							' kept. If every width is 0, index 0 is used.
-							Dim iFileLength As Long = 0
+							Dim iLargestWidth As Long = 0
 							2440: sPicPath = GetTempDirectory() & "\" & sAlbumGUID & "." & sCoverGUID & ".jpg"
 							'jpg file type in artwork likely represent different artwork sizes
 							2450: Try
@@ -342,12 +342,12 @@ Partial Public Class frmCopyToiTunes
 									2470: lblCurrentFile.Text = "Reading artwork for " & Strings.Left(oTrack.Title, 90).Trim & "..."
 									2480: Application.DoEvents()
 									2490: Dim sArtworkFile As String = ""
-									2500: ipicType = 0
+									2500: iLargestPicture = 0
 									2510: Try
 										2520: For sCount = 0 To oTrack.Artwork.Count - 1
-											2530: If oTrack.Artwork(sCount).Width > iFileLength Then
-												2540: iFileLength = oTrack.Artwork(sCount).Width
-												2550: ipicType = sCount
+											2530: If oTrack.Artwork(sCount).Width > iLargestWidth Then
+												2540: iLargestWidth = oTrack.Artwork(sCount).Width
+												2550: iLargestPicture = sCount
 												2560:
 											End If
 											2570:
@@ -362,7 +362,7 @@ Partial Public Class frmCopyToiTunes
 									' cover online with CdAlbumCoverFileGetSync.
 									Dim bmTemp As Bitmap
 									2600: Try
-										2610: bmTemp = oTrack.Artwork(ipicType).LoadFromFile()
+										2610: bmTemp = oTrack.Artwork(iLargestPicture).LoadFromFile()
 										2620: bmTemp.Save(sPicPath)
 										bmTemp.Dispose()
 										2630:
@@ -391,7 +391,7 @@ Partial Public Class frmCopyToiTunes
 								2800: Try
 									2810: lblCurrentFile.Text = "Getting Internet CD Cover picture for " & Strings.Left(oTrack.Title, 90) & "..."
 									2820: Application.DoEvents()
-									2830: sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", 1)
+									2830: sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.COVER_SIZE_MEDIUM)
 									2840:
 								Catch ex As Exception
 									2850: If _DebugMode Then DebugLog("..Error Getting picture - Error: " & ex.Message)
@@ -428,7 +428,7 @@ Partial Public Class frmCopyToiTunes
 									End If
 									3090:
 								End If
-								3100: ipicType = 0
+								3100: iLargestPicture = 0
 								3110:
 							End If
 							3120: If sFileType <> "WAV" Then

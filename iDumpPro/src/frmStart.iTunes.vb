@@ -29,7 +29,7 @@ Partial Public Class frmStart
         OlvColumn23.AspectGetter = Function(row) CType(row, iTunesLibraryEditor.Track).Year
         olvSongsiTunesTracks.DataSource = _libraryDestiTunes.Tracks
         ' Files copied from the explorer go into the library's music folder, read as
-        ' frmCopyToiTunes.ExportAsXML reads it.
+        ' frmCopyToiTunes.CopyiPodTracksToLibrary reads it.
         _iTunesAutomaticallyAddtoiTunesFolder = Replace(Replace(Replace(LCase(_libraryDestiTunes.MusicFolderLocation), "file://localhost/", ""), "/", "\"), "%20", " ")
 
         cboDestiTunesPlayList.Items.Clear()
