@@ -6,7 +6,7 @@ Partial Public Class FrmCopy
 
     ''' <summary>
     ''' Runs the whole export inside one timer tick. It reads the settings from frmStart, then
-    ''' copies or re-encodes every track in _CopyTracks2, writes tags and cover art, and resets the
+    ''' copies or re-encodes every track in _CopyFileTracks, writes tags and cover art, and resets the
     ''' progress UI at the end. The numeric labels are what Erl() reports in the final Catch, so
     ''' removing or renumbering them changes which step the crash log points to.
     ''' </summary>
@@ -613,7 +613,7 @@ Partial Public Class FrmCopy
             If _DebugMode Then DebugLog("About to iterate through _CopyTracks2")
 
 2730:
-            For Each oTrack As PodLib.NewTrack In _CopyTracks2
+            For Each oTrack As PodLib.NewTrack In _CopyFileTracks
 
 2740:
                 If _DebugMode Then DebugLog("Export track: " & oTrack.Title)
@@ -629,7 +629,7 @@ Partial Public Class FrmCopy
 2790:
                 oPos = 0
 2800:
-                lblCopying.Text = "Copying file " & CurrentCount & " of " & _CopyTracks2.Count()
+                lblCopying.Text = "Copying file " & CurrentCount & " of " & _CopyFileTracks.Count()
 2810:
                 lblCurrentFile.Text = oTrack.Artist & " - " & oTrack.Title
 2820:
@@ -1679,7 +1679,7 @@ NextOne:
 7510:
                             ' For track 3 of 12, this is CInt(25) = 25. Once the bar reaches 100
                             ' it is not set again.
-                            If XPBar1.Value < 100 Then XPBar1.Value = CInt(CurrentCount / _CopyTracks2.Count * 100)
+                            If XPBar1.Value < 100 Then XPBar1.Value = CInt(CurrentCount / _CopyFileTracks.Count * 100)
 7520:
                         Catch ex As Exception
 7530:
@@ -1706,7 +1706,7 @@ NextOne:
                 xBarLoop.Value = 100
 
 7650:
-                If _DebugMode Then DebugLog("Current Count: " & CurrentCount & "   strlen sTracks2: " & _CopyTracks2.Count)
+                If _DebugMode Then DebugLog("Current Count: " & CurrentCount & "   strlen sTracks2: " & _CopyFileTracks.Count)
 
 7660:
                 Try

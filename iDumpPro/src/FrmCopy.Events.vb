@@ -36,7 +36,7 @@ Partial Public Class FrmCopy
         AddHandler ModMain._iPod.FileSystem.FileCopyProgress, AddressOf SourceFileCopyProgress
 
         ' The second track list takes precedence; the first is used only when the second is empty.
-        If ModMain._CopyTracks2.Count > 0 Then
+        If ModMain._CopyFileTracks.Count > 0 Then
 135:
             tmrCopyFiles.Enabled = True
         Else

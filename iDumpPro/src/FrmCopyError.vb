@@ -6,10 +6,10 @@ Public Class FrmCopyError
     Inherits System.Windows.Forms.Form
 
     ' The answers that the copy forms read back from _Action.
-    Private Const wordAction1 As String = "Overwrite File"
-    Private Const wordActionAll1 As String = "Overwrite All"
-    Private Const wordAction3 As String = "Don't Overwrite File"
-    Private Const wordActionAll2 As String = "Don't Overwrite All"
+    Private Const ActionOverwriteFile As String = "Overwrite File"
+    Private Const ActionOverwriteAll As String = "Overwrite All"
+    Private Const ActionDontOverwriteFile As String = "Don't Overwrite File"
+    Private Const ActionDontOverwriteAll As String = "Don't Overwrite All"
 
     ''' <summary>
     ''' Disabled on its first tick, so the timer fires once, about a second after the form is
@@ -20,7 +20,7 @@ Public Class FrmCopyError
     End Sub
     Private Sub XPYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XPYes.Click
         On Error GoTo ErrorHandler
-100:    _Action = wordAction1 'Rename and copy
+100:    _Action = ActionOverwriteFile 'Rename and copy
 102:    Me.Close()
         Exit Sub
 ' Erl gives the failing line's numbered label (100 or 102). Resume Next then carries on with the
@@ -31,7 +31,7 @@ ErrorHandler:
     End Sub
     Private Sub XPYesAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XPYesAll.Click
         On Error GoTo ErrorHandler
-100:    _Action = wordActionAll1 'Rename and copy all
+100:    _Action = ActionOverwriteAll 'Rename and copy all
 102:    Me.Close()
         Exit Sub
 ErrorHandler:
@@ -40,7 +40,7 @@ ErrorHandler:
     End Sub
     Private Sub XPNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XPNo.Click
         On Error GoTo ErrorHandler
-100:    _Action = wordAction3 'Skip this song/file
+100:    _Action = ActionDontOverwriteFile 'Skip this song/file
 102:    Me.Close()
         Exit Sub
 ErrorHandler:
@@ -49,7 +49,7 @@ ErrorHandler:
     End Sub
     Private Sub XPNoAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XPNoAll.Click
         On Error GoTo ErrorHandler
-100:    _Action = wordActionAll2 'Skip everything
+100:    _Action = ActionDontOverwriteAll 'Skip everything
 102:    Me.Close()
         Exit Sub
 ErrorHandler:

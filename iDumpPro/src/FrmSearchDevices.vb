@@ -1,5 +1,5 @@
 Public Class FrmSearchDevices
-    Private ccx As Long = 0
+    Private nProgress As Long = 0
 
     Public Property DoClose As Boolean = False
 
@@ -10,10 +10,10 @@ Public Class FrmSearchDevices
             Me.Close()
             Exit Sub
         End If
-        Me.ProgressBar1.Value = CInt(ccx)
-        ccx = ccx + 1
+        Me.ProgressBar1.Value = CInt(nProgress)
+        nProgress = nProgress + 1
         ' Keeps the value within 0 to 100.
-        If ccx > 100 Then ccx = 0
+        If nProgress > 100 Then nProgress = 0
 
         Application.DoEvents()
 

@@ -31,11 +31,11 @@ Module ModMain
     Public giTunesSrcXMLPath As String = ""
     Public gShellSrcExplorerPath As String = "iPod"
     Public booiTunesNotInstalledError As Boolean = False
-    Public booShowNoiTunesMobileDeviceDLLEerror As Boolean = False
-    Public booCheckBox As Boolean = False
+    Public booShowNoiTunesMobileDeviceDLLError As Boolean = False
+    Public booDoNotShowAgain As Boolean = False
     Public booShowBadITLEerror As Boolean = False
     Public booShowInvalidITLEpatherror = False
-    Public booUserDirectiTunesUpdate As Boolean = False
+    Public booUserAskedForUpdate As Boolean = False
     Public booShowITLXMLWorkAround As Boolean = False
     Public _CloseApp As Boolean = False
     Public _AppCrashed As Boolean = False
@@ -50,15 +50,15 @@ Module ModMain
     Public _iPods As New List(Of IPod)
     Public _iPodsDestCBO As New List(Of clsCBODestiPods)
     Public _CopyTracks As New List(Of PodLib.Parsers.iTunesDB.Track)
-    Public _CopyTracks2 As New List(Of PodLib.NewTrack)
-    Public _iPodGuid As New List(Of String)
+    Public _CopyFileTracks As New List(Of PodLib.NewTrack)
+    Public _iPodDriveLetters As New List(Of String)
     Public _Action As String
     Public _rLanguage As String
     Public _iPodDrive As String
     Public _DebugOn As Boolean = False
     Public _iPodRetry As Boolean = False
     Public _bInFindiPods As Boolean = False
-    Public _gNotifyUserStats As String = ""
+    Public _gNotifyUserStatus As String = ""
     Public _bFirstRun As Boolean = False
     Public _bInCopyFunction As Boolean = False
     Public _libraryDestiTunes As iTunesLibraryEditor.iTunesLibrary = Nothing
@@ -71,7 +71,7 @@ Module ModMain
     Public _IPODScanOnStartUp As Boolean = True
     Public _IPODIgnoreMissingError As Boolean = False
     Public _ListenForiPodConnectDisconnect As Boolean = False
-    Public _DeviceErrorCoount As Long = 0
+    Public _DeviceErrorCount As Long = 0
     Public _isNetworkAvailable As Boolean = True
     Public _AllowUsageData As Boolean = True
 
@@ -196,13 +196,11 @@ Module ModMain
     ''' </summary>
     Public Function PictureToImage(ByVal pic As IPicture) As System.Drawing.Image
         Try
-            Dim newPicture As System.Drawing.Image = Nothing
             ' The stream stays open: the image reads from it for as long as the image lives.
             Dim ms As New MemoryStream(pic.Data.Data.Length)
             ms.Write(pic.Data.Data, 0, pic.Data.Data.Length)
             ms.Flush()
-            newPicture = System.Drawing.Image.FromStream(ms)
-            Return newPicture
+            Return System.Drawing.Image.FromStream(ms)
         Catch ex As Exception
         End Try
     End Function
@@ -292,9 +290,7 @@ Module ModMain
     ''' </summary>
     Public Function GetFileLength(ByVal sFile As String) As Long
         Try
-            Dim fileInfo As New IO.FileInfo(sFile)
-            Dim iLength As Long = fileInfo.Length()
-            Return iLength
+            Return New IO.FileInfo(sFile).Length
         Catch ex As Exception
             Return 0
         End Try
@@ -392,7 +388,7 @@ Err_Handler:
         Try
 100:        sReturn = Trim(sFile)
 
-            'Honker File System (HFS+) doesn't allow colons in name
+            'Hierarchical File System (HFS+) doesn't allow colons in name
 102:        sReturn = Replace$(sReturn, ":", " ", , , CompareMethod.Text)
 
             'These characters being used in filenames will cause Windows and HFS+ to pick the closest match character to save the file

@@ -3,15 +3,15 @@ Public Class MyMsgBox
     Private Sub MyMsgBox_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         ' Cleared on each load; earlier choices never carry over.
-        booCheckBox   =   False
-        chkDoNot.Checked   =   booCheckBox
+        booDoNotShowAgain   =   False
+        chkDoNot.Checked   =   booDoNotShowAgain
 
     End Sub
 
     Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
 
         ' Stored before Close so the caller can read the choice afterwards.
-        booCheckBox   =   chkDoNot.Checked
+        booDoNotShowAgain   =   chkDoNot.Checked
         Close()
 
     End Sub

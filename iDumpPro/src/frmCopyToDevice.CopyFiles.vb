@@ -185,7 +185,7 @@ Partial Public Class frmCopyToDevice
             Catch ex As Exception
             End Try
 
-2390:       For Each TrackX As NewTrack In ModMain._CopyTracks2
+2390:       For Each TrackX As NewTrack In ModMain._CopyFileTracks
                 ' Highlighting is cosmetic, so any failure here is swallowed. That includes the
                 ' DirectCast throwing when olvSongs is not a VirtualObjectListView.
                 Try
@@ -207,7 +207,7 @@ Partial Public Class frmCopyToDevice
 
 2450:           iTrackCount = iTrackCount + 1
 
-2460:           lblCopying.Text = "Copying: " & iTrackCount & " of " & ModMain._CopyTracks2.Count
+2460:           lblCopying.Text = "Copying: " & iTrackCount & " of " & ModMain._CopyFileTracks.Count
 2470:           lblCurrentFile.Text = TrackX.Artist & " - " & TrackX.Title
 
 2480:           Application.DoEvents()
@@ -675,7 +675,7 @@ NEXT_TRACK:
                 End If
                 'UPDATE OVERALL TRACK LIST (COPYTRACKS2) PROGRESS
                 Dim iPerc As Long
-6190:           iPerc = CInt((iTrackCount / ModMain._CopyTracks2.Count) * 100)
+6190:           iPerc = CInt((iTrackCount / ModMain._CopyFileTracks.Count) * 100)
 
 6200:           XPBar2.Value = iPerc
 6210:           Application.DoEvents()

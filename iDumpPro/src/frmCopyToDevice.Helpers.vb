@@ -173,9 +173,9 @@ errorHandler:
             Catch ex As Exception
 
             End Try
-            ' Exactly one of the two start timers is enabled, chosen by whether _CopyTracks2 holds
+            ' Exactly one of the two start timers is enabled, chosen by whether _CopyFileTracks holds
             ' any tracks.
-            If _CopyTracks2.Count > 0 Then
+            If _CopyFileTracks.Count > 0 Then
                 tmrStartCopyFromExplorer.Enabled = True
             Else
                 tmrStart.Enabled = True

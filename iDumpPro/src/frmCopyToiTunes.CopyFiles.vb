@@ -213,8 +213,8 @@ Partial Public Class frmCopyToiTunes
             Dim iLastSecond As Long = Second(Date.Now)
 
             iCurrentError = 1290
-            ' Tracks are processed in the order of _CopyTracks2.
-            For Each oTrack2 As NewTrack In _CopyTracks2
+            ' Tracks are processed in the order of _CopyFileTracks.
+            For Each oTrack2 As NewTrack In _CopyFileTracks
 
                 ' Keeping the song list in step only affects the display, so any error it raises
                 ' is ignored.
@@ -250,7 +250,7 @@ Partial Public Class frmCopyToiTunes
                 iTrackNumber = iTrackNumber + 1
 
                 iCurrentError = 1360
-                lblCopying.Text = "Copying track " & iTrackNumber & " of " & _CopyTracks2.Count
+                lblCopying.Text = "Copying track " & iTrackNumber & " of " & _CopyFileTracks.Count
 
                 iCurrentError = 1370
                 lblCurrentFile.Text = oTrack2.Artist & " - " & oTrack2.Title
@@ -866,7 +866,7 @@ Partial Public Class frmCopyToiTunes
                             ' reach this point move the bar. The bar is left alone once it reaches
                             ' 100, and the Try keeps an out-of-range value from stopping the run.
                             If XPBar1.Value < 100 Then
-                                XPBar1.Value = (iTrackNumber / _CopyTracks2.Count) * 100
+                                XPBar1.Value = (iTrackNumber / _CopyFileTracks.Count) * 100
                             End If
                             iCurrentError = 4800
                         Catch xProg As Exception

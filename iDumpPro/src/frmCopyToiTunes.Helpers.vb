@@ -209,9 +209,9 @@ L0:
 120:    AddHandler _iPod.FileSystem.FileCopyProgress, AddressOf SourceFileCopyProgress
 130:    AddHandler _iPodDest.FileSystem.FileCopyProgress, AddressOf DestFileCopyProgress
 
-        ' A non-empty _CopyTracks2 picks the file-browser start path. Either way the work begins
+        ' A non-empty _CopyFileTracks picks the file-browser start path. Either way the work begins
         ' on a timer tick, after Load has returned and the form can be drawn.
-        If _CopyTracks2.Count > 0 Then
+        If _CopyFileTracks.Count > 0 Then
             tmrStartFromExplorer.Enabled = True
         Else
 140:        tmrStart.Enabled = True

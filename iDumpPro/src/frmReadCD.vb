@@ -69,7 +69,7 @@ Public Class frmReadCD
 
 
         audioSoundRecorder1RipCD.CddbRequestServersList()
-        audioSoundRecorder1RipCD.CddbRequestAlbumInfo(Fix(frmStart.cboRipCDdrives.SelectedIndex), 0)
+        audioSoundRecorder1RipCD.CddbRequestAlbumInfo(frmStart.cboRipCDdrives.SelectedIndex, 0)
 
         audioSoundRecorder1RipCD.EnableCdMonitor(True)
 
@@ -90,7 +90,7 @@ Public Class frmReadCD
         Me.Refresh()
         frmStart.picSrcRipCd.Tag = ""
         frmStart.olvSrcRipCD.Items.Clear()
-        nTracksCount = audioSoundRecorder1RipCD.GetCdNumTracks(Fix(frmStart.cboRipCDdrives.SelectedIndex))
+        nTracksCount = audioSoundRecorder1RipCD.GetCdNumTracks(frmStart.cboRipCDdrives.SelectedIndex)
         ' Zero, or a negative error code; every case hides the form and leaves the list unchanged.
         If nTracksCount <= 0 Then
             If nTracksCount = AudioSoundRecorder.enumErrorCodes.ERR_RDCD_NoMedia Then
@@ -114,11 +114,11 @@ Public Class frmReadCD
             sTrackNumber = CStr(TrackNo)
             ' The duration is multiplied by 1000 before formatting, so a returned 245 is passed as
             ' 245000.
-            nTrackDuration = audioSoundRecorder1RipCD.GetCdTrackDuration(Fix(frmStart.cboRipCDdrives.SelectedIndex), TrackNo) * 1000
+            nTrackDuration = audioSoundRecorder1RipCD.GetCdTrackDuration(frmStart.cboRipCDdrives.SelectedIndex, TrackNo) * 1000
 
             sDuration = audioSoundRecorder1RipCD.GetFormattedTime(nTrackDuration, False, False)
 
-            sFile = audioSoundRecorder1RipCD.GetCdTrackPathname(Fix(frmStart.cboRipCDdrives.SelectedIndex), TrackNo)
+            sFile = audioSoundRecorder1RipCD.GetCdTrackPathname(frmStart.cboRipCDdrives.SelectedIndex, TrackNo)
             ' Pathnames containing this marker get a plain title instead, for example "Track3".
             If InStr(sFile, "S:A:0:1-Unknown", CompareMethod.Text) > 0 Then
                 sFile = "Track" & CStr(nTrackIndex)
@@ -237,17 +237,17 @@ Public Class frmReadCD
         Try
             ' Only the md cover size is handled; other sizes fall through with no change.
             If e.nSize = AudioSoundRecorder.enumCdCoverSizes.md Then
-                Dim strCoverFleName As String = audioSoundRecorder1RipCD.GetCdCoverPictureFile(e.nCdDriveIndex, AudioSoundRecorder.enumCdCoverSizes.md)
+                Dim strCoverFileName As String = audioSoundRecorder1RipCD.GetCdCoverPictureFile(e.nCdDriveIndex, AudioSoundRecorder.enumCdCoverSizes.md)
 
                 ' An empty path from the recorder falls back to a lookup by artist and album.
-                If strCoverFleName.Trim = "" Then
-                    strCoverFleName = audioDjStudio1.CdAlbumCoverFileGetSync(Trim(frmStart.txtRipCDArtist.Text.Trim), frmStart.txtRipCDAlbum.Text.Trim, "", AudioDjStudio.enumCdCoverSizes.md)
+                If strCoverFileName.Trim = "" Then
+                    strCoverFileName = audioDjStudio1.CdAlbumCoverFileGetSync(frmStart.txtRipCDArtist.Text.Trim, frmStart.txtRipCDAlbum.Text.Trim, "", AudioDjStudio.enumCdCoverSizes.md)
                 End If
-                If System.IO.File.Exists(strCoverFleName) Then
+                If System.IO.File.Exists(strCoverFileName) Then
 
                     ' Built from the file's bytes in memory, so the image holds no handle on the
                     ' cover file while it is in use.
-                    Dim bmp As Bitmap = New Bitmap(New MemoryStream(File.ReadAllBytes(strCoverFleName)))
+                    Dim bmp As Bitmap = New Bitmap(New MemoryStream(File.ReadAllBytes(strCoverFileName)))
 
                     frmStart.picSrcRipCd.Image = bmp
                     bHasCover = True
@@ -293,8 +293,7 @@ Public Class frmReadCD
         frmStart.txtRipCDArtist.Text = audioSoundRecorder1RipCD.CddbGetAlbumInfo(e.nCdDriveIndex, enumCddbAlbumInfo.Artist)
         frmStart.txtRipCDAlbum.Text = audioSoundRecorder1RipCD.CddbGetAlbumInfo(e.nCdDriveIndex, enumCddbAlbumInfo.Album)
         frmStart.txtRipCDGenre.Text = audioSoundRecorder1RipCD.CddbGetAlbumInfo(e.nCdDriveIndex, enumCddbAlbumInfo.Genre)
-        Dim strYear As String = audioSoundRecorder1RipCD.CddbGetAlbumInfo(e.nCdDriveIndex, enumCddbAlbumInfo.Year)
-        frmStart.txtRipCDYear.Text = strYear
+        frmStart.txtRipCDYear.Text = audioSoundRecorder1RipCD.CddbGetAlbumInfo(e.nCdDriveIndex, enumCddbAlbumInfo.Year)
         ' The text boxes must be filled before FillNamedTracksList, because each item copies
         ' album, artist, genre and year from them.
         m_bCddbInfoAvailable = True
@@ -324,7 +323,7 @@ Public Class frmReadCD
             ' A new disc triggers a fresh album lookup; an unknown status clears every field and
             ' disables Start.
             If e.nStatus = AudioSoundRecorder.enumCdStatus.CD_MEDIA_CHANGED Then
-                audioSoundRecorder1RipCD.CddbRequestAlbumInfo(Fix(frmStart.cboRipCDdrives.SelectedIndex), 0)
+                audioSoundRecorder1RipCD.CddbRequestAlbumInfo(frmStart.cboRipCDdrives.SelectedIndex, 0)
             ElseIf e.nStatus = AudioSoundRecorder.enumCdStatus.UNKNOWN Then
                 frmStart.cmdSrcRipCDStart.Enabled = False
 
@@ -395,7 +394,7 @@ Public Class frmReadCD
     ''' </summary>
     Private Sub audioSoundRecorder1RipCD_CdRippingAutomationTotalPerc(ByVal sender As Object, ByVal e As AudioSoundRecorder.CdRippingAutomationTotalPercEventArgs) Handles audioSoundRecorder1RipCD.CdRippingAutomationTotalPerc
         Try
-            frmStart.sBarProgress2.Value = e.nPercentage.ToString
+            frmStart.sBarProgress2.Value = e.nPercentage
             XPBar1.Value = e.nPercentage
         Catch ex As Exception
 
@@ -419,7 +418,7 @@ Public Class frmReadCD
         tmrFinalise.Enabled = False
         Me.Top = -1000
         System.Windows.Forms.Application.DoEvents()
-        audioSoundRecorder1RipCD.CddbRequestAlbumInfo(Fix(frmStart.cboRipCDdrives.SelectedIndex), 0)
+        audioSoundRecorder1RipCD.CddbRequestAlbumInfo(frmStart.cboRipCDdrives.SelectedIndex, 0)
     End Sub
 
     Private Sub frmReadCD_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown

@@ -3,7 +3,7 @@ Option Strict On
 Public Class frmSplash
     Private _loadStartTime As DateTime
 
-    Private ccx As Long = 0
+    Private nProgress As Long = 0
 
     Public Property DoClose As Boolean = False
 
@@ -15,9 +15,9 @@ Public Class frmSplash
         ' also ends once the timer has closed the form.
         Do While Not CanClose() AndAlso Not Me.IsDisposed
             Threading.Thread.Sleep(20)
-            Me.ProgressBar1.Value = CInt(ccx)
-            ccx = ccx + 1
-            If ccx > 100 Then ccx = 0
+            Me.ProgressBar1.Value = CInt(nProgress)
+            nProgress = nProgress + 1
+            If nProgress > 100 Then nProgress = 0
 
             Application.DoEvents()
 
@@ -69,9 +69,9 @@ Public Class frmSplash
             Me.Close()
             Exit Sub
         End If
-        Me.ProgressBar1.Value = CInt(ccx)
-        ccx = ccx + 1
-        If ccx > 100 Then ccx = 0
+        Me.ProgressBar1.Value = CInt(nProgress)
+        nProgress = nProgress + 1
+        If nProgress > 100 Then nProgress = 0
         lblStatus.Text = GetSetting("iFUNBOX", "Preferences", "CurrentStep", "Extending Functionality...")
         Application.DoEvents()
 

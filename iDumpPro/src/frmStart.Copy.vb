@@ -67,24 +67,24 @@ Partial Public Class frmStart
     ''' </summary>
     Public Sub StartCopyFromSource(ByVal bRipped As Boolean)
         _CopyTracks.Clear()
-        _CopyTracks2.Clear()
+        _CopyFileTracks.Clear()
         If bRipped Then
-            _CopyTracks2.AddRange(RippedTracks())
+            _CopyFileTracks.AddRange(RippedTracks())
         Else
             Select Case TabSrcSelected
                 Case "iPod"
                     _CopyTracks.AddRange(olvSongs.CheckedObjects.Cast(Of PodLib.Parsers.iTunesDB.Track))
                 Case "iTunes"
                     For Each t As iTunesExport.Parser.Track In olvSrciTunes.CheckedObjects
-                        _CopyTracks2.Add(MakeNewTrack(t.FilePath))
+                        _CopyFileTracks.Add(MakeNewTrack(t.FilePath))
                     Next
                 Case "Explorer"
                     For Each item As ListViewItem In shellSrcExplorerFiles.CheckedItems
-                        _CopyTracks2.Add(MakeNewTrack(Path.Combine(shellSrcExplorerFiles.Path, item.Text)))
+                        _CopyFileTracks.Add(MakeNewTrack(Path.Combine(shellSrcExplorerFiles.Path, item.Text)))
                     Next
             End Select
         End If
-        If _CopyTracks.Count = 0 AndAlso _CopyTracks2.Count = 0 Then Exit Sub
+        If _CopyTracks.Count = 0 AndAlso _CopyFileTracks.Count = 0 Then Exit Sub
 
         Dim f As Form
         Select Case TabDestSelected

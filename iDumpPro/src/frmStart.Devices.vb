@@ -48,20 +48,20 @@ Partial Public Class frmStart
     End Sub
 
     ''' <summary>
-    ''' Lists the iPods found as sources and as destinations, and keeps their folders in _iPodGuid
+    ''' Lists the iPods found as sources and as destinations, and keeps their folders in _iPodDriveLetters
     ''' so a later attach or detach can be told apart.
     ''' </summary>
     Private Sub ShowiPods(ByVal found As List(Of PodLib.IPod))
         _iPods.Clear()
         _iPodDests.Clear()
         _iPodsDestCBO.Clear()
-        _iPodGuid.Clear()
+        _iPodDriveLetters.Clear()
         cboiDevices.Items.Clear()
         cboDestiDevices.Items.Clear()
         For Each pod As PodLib.IPod In found
             _iPods.Add(pod)
             _iPodDests.Add(pod)
-            _iPodGuid.Add(pod.FileSystem.DriveLetter)
+            _iPodDriveLetters.Add(pod.FileSystem.DriveLetter)
             cboiDevices.Items.Add(pod.Name)
             Dim item As New clsCBODestiPods With {.iPod = pod, .Name = pod.Name}
             _iPodsDestCBO.Add(item)
@@ -99,8 +99,8 @@ Partial Public Class frmStart
         If Not _ListenForiPodConnectDisconnect OrElse _bInFindiPods OrElse _bInCopyFunction Then Exit Sub
 
         Dim found As List(Of PodLib.IPod) = PodLib.IPod.GetConnectedIPods()
-        If found.Select(Function(p) p.FileSystem.DriveLetter).SequenceEqual(_iPodGuid) Then Exit Sub
-        _gNotifyUserStats = If(found.Count > _iPodGuid.Count, "ATTACHED", "DETACHED")
+        If found.Select(Function(p) p.FileSystem.DriveLetter).SequenceEqual(_iPodDriveLetters) Then Exit Sub
+        _gNotifyUserStatus = If(found.Count > _iPodDriveLetters.Count, "ATTACHED", "DETACHED")
         ShowiPods(found)
         tmrListenForDevices.Enabled = False
         Dim f As New frmAttachDetach

@@ -99,12 +99,12 @@ Partial Public Class frmStart
                     myf.StartPosition = FormStartPosition.CenterParent
                     myf.lblInfo.Text = _iTunesInstalledMSG
                     ' Cleared before ShowDialog so only a value set during this dialog counts.
-                    booCheckBox = False
+                    booDoNotShowAgain = False
                     myf.ShowDialog(Me)
                     ' A form shown with ShowDialog is not disposed when it closes, so it is
                     ' disposed here explicitly.
                     myf.Dispose()
-                    If booCheckBox Then SaveSetting(Strings.Left("10013.txt", 5), LTrim$(Strings.Left("36.!121VO76G253Y228", 17)), LTrim$(Strings.Left("36.!1253LOO1890QOPW82T215", 25)), False)
+                    If booDoNotShowAgain Then SaveSetting(Strings.Left("10013.txt", 5), LTrim$(Strings.Left("36.!121VO76G253Y228", 17)), LTrim$(Strings.Left("36.!1253LOO1890QOPW82T215", 25)), False)
                 End If
             End If
         End If
@@ -229,13 +229,13 @@ INITCONTROLS:
         olvSongsiTunesTracks.OwnerDraw = True
 
         ' An empty message means an empty list draws nothing over its client area.
-        CType(olvSongs, ObjectListView).EmptyListMsg = ""
-        CType(olvSrciTunes, ObjectListView).EmptyListMsg = ""
-        CType(olvSrcRipCD, ObjectListView).EmptyListMsg = ""
-        CType(olvSongsiTunesTracks, ObjectListView).EmptyListMsg = ""
-        CType(olvDestSongs, ObjectListView).EmptyListMsg = ""
+        olvSongs.EmptyListMsg = ""
+        olvSrciTunes.EmptyListMsg = ""
+        olvSrcRipCD.EmptyListMsg = ""
+        olvSongsiTunesTracks.EmptyListMsg = ""
+        olvDestSongs.EmptyListMsg = ""
 
-        _gNotifyUserStats = LTrim$(Strings.Left("55.9WPAVT410T43UNP11(165HITP392=VM23)8(4164R=XF=MFM=PL1XTMFMXN=OC=FG=MFM=IT13=F9F=4FBK=SCHX=MFMXDE86R6PZ=MFM=JOM=IVX=MFMXDE86R6PZ=MFM=JOM=IT34X", 57))
+        _gNotifyUserStatus = LTrim$(Strings.Left("55.9WPAVT410T43UNP11(165HITP392=VM23)8(4164R=XF=MFM=PL1XTMFMXN=OC=FG=MFM=IT13=F9F=4FBK=SCHX=MFMXDE86R6PZ=MFM=JOM=IVX=MFMXDE86R6PZ=MFM=JOM=IT34X", 57))
         If _DebugMode Then DebugLog(LTrim$(Strings.Left("41.(//=WB!!!2QGS0VO5553VUQ133HS334WPLXX239(36(8", 42)))
         ' If LoadPodLibTemp fails, the failure is ignored and the load carries on.
         Try

@@ -97,13 +97,13 @@ Partial Public Class frmStart
     End Function
 
     Private Sub mnuCheckForUpdate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCheckForUpdate.Click
-        booUserDirectiTunesUpdate = True
+        booUserAskedForUpdate = True
         CheckNewVersion()
     End Sub
 
     Private Sub tmrCheckNewVersion_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrCheckNewVersion.Tick
         tmrCheckNewVersion.Enabled = False
-        booUserDirectiTunesUpdate = False
+        booUserAskedForUpdate = False
         CheckNewVersion()
     End Sub
 
@@ -121,12 +121,12 @@ Partial Public Class frmStart
                 If MsgBox("Version " & sLatest & " of iDumpPro is available. Download it now?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     OpenAddress(ServerAddress() & "download")
                 End If
-            ElseIf booUserDirectiTunesUpdate Then
+            ElseIf booUserAskedForUpdate Then
                 MsgBox("You have the latest version of iDumpPro.", MsgBoxStyle.OkOnly)
             End If
         Catch ex As Exception
             DebugLog("CheckNewVersion: " & ex.Message)
-            If booUserDirectiTunesUpdate Then MsgBox("Unable to check for updates: " & ex.Message, MsgBoxStyle.OkOnly)
+            If booUserAskedForUpdate Then MsgBox("Unable to check for updates: " & ex.Message, MsgBoxStyle.OkOnly)
         End Try
     End Sub
 
