@@ -141,17 +141,17 @@ Partial Public Class FrmCopy
 450:
                         sExtension = ".wav"
 460:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncWAV
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_WAV
 470:
                         ' sEncodeMode is compared exactly. A value not listed keeps whatever
                         ' EncodeMode the recorder already had.
                         If sEncodeMode = "16bit" Then
 480:
-                            audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAV16bit
+                            audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAV_ENCODE_PCM_S16
 490:
                         ElseIf sEncodeMode = "32bit" Then
 500:
-                            audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAV32bit
+                            audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.WAV_ENCODE_PCM_S32
 510:
                         ElseIf sEncodeMode = "ADPCM" Then
 520:
@@ -171,7 +171,7 @@ Partial Public Class FrmCopy
 580:
                         sExtension = ".mp3"
 590:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncMP3
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_MP3
 600:
                         audioSoundRecorder1.EncodeFormats.MP3.EncodeMode = enumMp3EncodeModes.MP3Presets
 610:
@@ -200,7 +200,7 @@ Partial Public Class FrmCopy
 700:
                         sExtension = ".wma"
 710:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncWMA
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_WMA
 720:
                         audioSoundRecorder1.EncodeFormats.WMA.EncodeMode = enumWmaEncodeModes.WMA2Pass
 730:
@@ -223,7 +223,7 @@ Partial Public Class FrmCopy
 810:
                         sExtension = ".ogg"
 820:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncOGG
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_OGG
 830:
                         audioSoundRecorder1.EncodeFormats.OGG.EncodeMode = enumOggEncodeModes.OGGvbr
 840:
@@ -249,7 +249,7 @@ Partial Public Class FrmCopy
 930:
                         sExtension = ".aac"
 940:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncAAC
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_AAC
 950:
                         audioSoundRecorder1.EncodeFormats.AAC.EncodeMode = enumAacEncodeModes.AACDefault
 960:
@@ -276,15 +276,15 @@ Partial Public Class FrmCopy
 1060:
                         sExtension = ".aiff"
 1070:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncAIFF
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_AIFF
 1080:
                         If sEncodeMode = "16bit" Then
 1090:
-                            audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFFPCM16
+                            audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFF_ENCODE_PCM_S16
 1100:
                         ElseIf sEncodeMode = "32bit" Then
 1110:
-                            audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFFPCM32
+                            audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFF_ENCODE_PCM_S32
 1120:
                         ElseIf sEncodeMode = "ADPCM" Then
 1130:
@@ -303,15 +303,15 @@ Partial Public Class FrmCopy
 1190:
                         sExtension = ".au"
 1200:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncAU
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_AU
 1210:
                         If sEncodeMode = "16bit" Then
 1220:
-                            audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AUPCM16
+                            audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AU_ENCODE_PCM_S16
 1230:
                         ElseIf sEncodeMode = "32bit" Then
 1240:
-                            audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AUPCM32
+                            audioSoundRecorder1.EncodeFormats.AU.EncodeMode = enumAUEncodeModes.AU_ENCODE_PCM_S32
 1250:
                         ElseIf sEncodeMode = "ADPCM" Then
 1260:
@@ -330,15 +330,15 @@ Partial Public Class FrmCopy
 1320:
                         sExtension = ".paf"
 1330:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncPAF
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_PAF
 1340:
                         If sEncodeMode = "16bit" Then
 1350:
-                            audioSoundRecorder1.EncodeFormats.PAF.EncodeMode = enumPAFEncodeModes.PAFPCM16Int
+                            audioSoundRecorder1.EncodeFormats.PAF.EncodeMode = enumPAFEncodeModes.PAF_ENCODE_PCM_S16
 1360:
                         ElseIf sEncodeMode = "32bit" Then
 1370:
-                            audioSoundRecorder1.EncodeFormats.PAF.EncodeMode = enumPAFEncodeModes.PAFPCM24Int
+                            audioSoundRecorder1.EncodeFormats.PAF.EncodeMode = enumPAFEncodeModes.PAF_ENCODE_PCM_S24
 1380:
                         ElseIf sEncodeMode = "ADPCM" Then
 1390:
@@ -357,11 +357,11 @@ Partial Public Class FrmCopy
 1440:
                         sExtension = ".svx"
 1450:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncSVX
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_SVX
 1460:
                         If sEncodeMode = "16bit" Then
 1470:
-                            audioSoundRecorder1.EncodeFormats.SVX.EncodeMode = enumSVXEncodeModes.VX8Bit
+                            audioSoundRecorder1.EncodeFormats.SVX.EncodeMode = enumSVXEncodeModes.SVX_ENCODE_PCM_S8
 1480:
                         ElseIf sEncodeMode = "32bit" Then
 1490:
@@ -383,19 +383,19 @@ Partial Public Class FrmCopy
 1550:
                         sExtension = ".nist"
 1560:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncNIST
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_NIST
 1570:
                         If sEncodeMode = "16bit" Then
 1580:
-                            audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST16Bit
+                            audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST_ENCODE_PCM_S16
 1590:
                         ElseIf sEncodeMode = "32bit" Then
 1600:
-                            audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST24Bit
+                            audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST_ENCODE_PCM_S24
 1610:
                         ElseIf sEncodeMode = "ADPCM" Then
 1620:
-                            audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST32Bit
+                            audioSoundRecorder1.EncodeFormats.NIST.EncodeMode = enumNISTEncodeModes.NIST_ENCODE_PCM_S32
 1630:
                         ElseIf sEncodeMode = "MU-LAW" Then
 1640:
@@ -410,7 +410,7 @@ Partial Public Class FrmCopy
 1680:
                         sExtension = ".ircam"
 1690:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncIRCAM
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_IRCAM
 1700:
                         If sEncodeMode = "16bit" Then
 1710:
@@ -436,15 +436,15 @@ Partial Public Class FrmCopy
 1800:
                         sExtension = ".voc"
 1810:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncVOC
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_VOC
 1820:
                         If sEncodeMode = "16bit" Then
 1830:
-                            audioSoundRecorder1.EncodeFormats.VOC.EncodeMode = enumVOCEncodeModes.VOC16Bit
+                            audioSoundRecorder1.EncodeFormats.VOC.EncodeMode = enumVOCEncodeModes.VOC_ENCODE_PCM_S16
 1840:
                         ElseIf sEncodeMode = "32bit" Then
 1850:
-                            audioSoundRecorder1.EncodeFormats.VOC.EncodeMode = enumVOCEncodeModes.VOC8Bit
+                            audioSoundRecorder1.EncodeFormats.VOC.EncodeMode = enumVOCEncodeModes.VOC_ENCODE_PCM_U8
 
 1860:
                         ElseIf sEncodeMode = "ADPCM" Then
@@ -462,15 +462,15 @@ Partial Public Class FrmCopy
 1910:
                         sExtension = ".pvf"
 1920:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncPVF
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_PVF
 1930:
                         If sEncodeMode = "16bit" Then
 1940:
-                            audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVFPCM16
+                            audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVF_ENCODE_PCM_S16
 1950:
                         ElseIf sEncodeMode = "32bit" Then
 1960:
-                            audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVFPCM8
+                            audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVF_ENCODE_PCM_S8
 
 1970:
                         ElseIf sEncodeMode = "ADPCM" Then
@@ -478,7 +478,7 @@ Partial Public Class FrmCopy
 
                         ElseIf sEncodeMode = "MU-LAW" Then
 1990:
-                            audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVFPCM32
+                            audioSoundRecorder1.EncodeFormats.PVF.EncodeMode = enumPVFEncodeModes.PVF_ENCODE_PCM_S32
 2000:
                         End If
 2010:
@@ -489,19 +489,19 @@ Partial Public Class FrmCopy
 2030:
                         sExtension = ".caf"
 2040:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncCAF
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_CAF
 2050:
                         If sEncodeMode = "16bit" Then
 2060:
-                            audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAFPCM16
+                            audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAF_ENCODE_PCM_S16
 2070:
                         ElseIf sEncodeMode = "32bit" Then
 2080:
-                            audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAFPCM24
+                            audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAF_ENCODE_PCM_S24
 2090:
                         ElseIf sEncodeMode = "ADPCM" Then
 2100:
-                            audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAFPCM32
+                            audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.CAF_ENCODE_PCM_S32
 2110:
                         ElseIf sEncodeMode = "MU-LAW" Then
 2120:
@@ -516,23 +516,23 @@ Partial Public Class FrmCopy
 2160:
                         sExtension = ".raw"
 2170:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncRAW
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_RAW
 2180:
                         If sEncodeMode = "16bit" Then
 2190:
-                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM16
+                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAW_ENCODE_PCM_S16
 2200:
                         ElseIf sEncodeMode = "32bit" Then
 2210:
-                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM8
+                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAW_ENCODE_PCM_S8
 2220:
                         ElseIf sEncodeMode = "ADPCM" Then
 2230:
-                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM24
+                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAW_ENCODE_PCM_S24
 2240:
                         ElseIf sEncodeMode = "MU-LAW" Then
 2250:
-                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAWPCM32
+                            audioSoundRecorder1.EncodeFormats.RAW.EncodeMode = enumRAWEncodeModes.RAW_ENCODE_PCM_S32
 2260:
                         End If
 2270:
@@ -543,19 +543,19 @@ Partial Public Class FrmCopy
 2290:
                         sExtension = ".flac"
 2300:
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.EncFLAC
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_FLAC
 2310:
                         If sEncodeMode = "16bit" Then
 2320:
-                            audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLACInt8
+                            audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLAC_ENCODE_PCM_S8
 2330:
                         ElseIf sEncodeMode = "32bit" Then
 2340:
-                            audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLACInt16
+                            audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLAC_ENCODE_PCM_S16
 2350:
                         ElseIf sEncodeMode = "ADPCM" Then
 2360:
-                            audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLACInt24
+                            audioSoundRecorder1.EncodeFormats.FLAC.EncodeMode = enumFLACEncodeModes.FLAC_ENCODE_PCM_S24
 2370:
                         ElseIf sEncodeMode = "MU-LAW" Then
 2380:
@@ -1240,7 +1240,7 @@ compewithit:
                                         ' Going by the log line above, tfile is the source and
                                         ' sNewFile the target. A non-Success return lists the error
                                         ' and skips the track.
-                                        If audioSoundRecorder1.StartFromFile(sNewFile, tfile) <> enumErrorCodes.Success Then
+                                        If audioSoundRecorder1.StartFromFile(sNewFile, tfile) <> enumErrorCodes.ERR_NOERROR Then
 5380:
                                             If _DebugMode Then DebugLog("There was an error converting the integrated master to RRS. " & audioSoundRecorder1.LastError.ToString)
 5390:
@@ -1343,7 +1343,7 @@ WaitLikeWeDontCare:
                                     If Not oTrack.Album = "Unknown Artist" And Not oTrack.Artist = "Unknown Artist" Then
 5970:
                                         If Not System.IO.File.Exists(sPicPath) And _isNetworkAvailable Then
-                                            sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.CoverMedium)
+                                            sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.COVER_SIZE_MEDIUM)
                                         End If
 
                                     End If
@@ -1409,7 +1409,7 @@ WaitLikeWeDontCare:
                                         Application.DoEvents()
 6260:
                                         If sPicPath.Trim = "" And _isNetworkAvailable Then
-                                            sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.CoverMedium)
+                                            sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.COVER_SIZE_MEDIUM)
                                         End If
 6270:
                                         If Trim(sPicPath) <> "" Then

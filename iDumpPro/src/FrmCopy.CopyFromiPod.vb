@@ -1020,7 +1020,7 @@ NextCopy:
                                         ElseIf frmStart.mnuActionArtworkFromAmazon.Checked = True Then
 5950:                                           lblCurrentFile.Text = "Acquiring Cover From Internet: " & Strings.Left(oTrack.Title, 90) & "..."
 5960:                                           System.Windows.Forms.Application.DoEvents()
-5970:                                           If System.IO.File.Exists(sPicPath) = False And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.ecsLarge)
+5970:                                           If System.IO.File.Exists(sPicPath) = False And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.COVER_SIZE_LARGE)
 5980:                                           sNAPath = GetTempDirectory() & "-" & sCommonArtist & "-" & sCommonAlbum & ".jpg"
 5990:                                           If Trim(sPicPath) <> "" Then
 6000:                                               If System.IO.File.Exists(sPicPath) = True And GetFileLength(sPicPath) > 0 Then
@@ -1062,7 +1062,7 @@ NextCopy:
 6230:                                       sAmazonPath = GetTempDirectory() & "-" & sCommonArtist & "-" & sCommonAlbum & ".jpg"
 6240:                                       lblCurrentFile.Text = "Acquiring Cover From Internet: " & Strings.Left(oTrack.Title, 90) & "..."
 6250:                                       System.Windows.Forms.Application.DoEvents()
-6260:                                       If System.IO.File.Exists(sPicPath) = False And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.ecsLarge)
+6260:                                       If System.IO.File.Exists(sPicPath) = False And _isNetworkAvailable = True Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack.Artist, oTrack.Album, "", AudioDjStudio.enumCdCoverSizes.COVER_SIZE_LARGE)
 6270:                                       If Trim(sPicPath) <> "" Then
 6280:                                           If _DebugMode Then DebugLog("DEBUG: COVER DOWNLOADED") 'DEBUGMODE
 6290:                                           If System.IO.File.Exists(sPicPath) = True And GetFileLength(sPicPath) > 0 Then

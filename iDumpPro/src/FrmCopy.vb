@@ -155,9 +155,9 @@ Partial Public Class FrmCopy
         Me.audioSoundRecorder1.EncodeAacMode = AudioSoundRecorder.enumAacEncodeModes.LC_CBR
         Me.audioSoundRecorder1.EncodeAacQuality = 0.0!
         Me.audioSoundRecorder1.EncodeAacWrapInMP4 = False
-        Me.audioSoundRecorder1.EncodeFormatForCdRipping = AudioSoundRecorder.enumEncodingFormats.MP3
-        Me.audioSoundRecorder1.EncodeFormatForExporting = AudioSoundRecorder.enumEncodingFormats.MP3
-        Me.audioSoundRecorder1.EncodeFormatForRecording = AudioSoundRecorder.enumEncodingFormats.MP3
+        Me.audioSoundRecorder1.EncodeFormatForCdRipping = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_MP3
+        Me.audioSoundRecorder1.EncodeFormatForExporting = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_MP3
+        Me.audioSoundRecorder1.EncodeFormatForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_MP3
         Me.audioSoundRecorder1.EncodeMp3ABR = 0
         Me.audioSoundRecorder1.EncodeMp3CBR = 0
         Me.audioSoundRecorder1.EncodeMp3CustomString = Nothing
@@ -191,7 +191,7 @@ Partial Public Class FrmCopy
         'audioDjStudio1
         '
         Me.audioDjStudio1.Fader = CType(resources.GetObject("audioDjStudio1.Fader"), AudioDjStudio.FaderObject)
-        Me.audioDjStudio1.LastError = AudioDjStudio.enumErrorCodes.None
+        Me.audioDjStudio1.LastError = AudioDjStudio.enumErrorCodes.ERR_NOERROR
         Me.audioDjStudio1.Location = New System.Drawing.Point(18, 396)
         Me.audioDjStudio1.Name = "audioDjStudio1"
         Me.audioDjStudio1.Size = New System.Drawing.Size(48, 48)

@@ -81,7 +81,7 @@ Partial Public Class frmCopyToDevice
                     Case "WAV ENCODE"
 1890:                   bolIncludeArtwork = False
 1900:                   strOutEncodeFormat = ".wav"
-1910:                   audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.WAV
+1910:                   audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_WAV
 1920:                   audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = AudioSoundRecorder.enumWavEncodeModes.PCM
 1930:                   If ModMain._DebugMode Then ModMain.DebugLog("Output Format: WAV")
 1940:
@@ -89,7 +89,7 @@ Partial Public Class frmCopyToDevice
                     ' quality text leaves the recorder's current preset unchanged.
                     Case "MP3 ENCODE"
 1950:                   strOutEncodeFormat = ".mp3"
-1960:                   audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.MP3
+1960:                   audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_MP3
 1970:                   audioSoundRecorder1.EncodeFormats.MP3.EncodeMode = AudioSoundRecorder.enumMp3EncodeModes.ABR
 1980:                   If frmStart.cboQuality.Text = "LOW" Then
 1990:                       audioSoundRecorder1.EncodeFormats.MP3.Preset = AudioSoundRecorder.enumMp3EncodePresets.Abr128
@@ -107,7 +107,7 @@ Partial Public Class frmCopyToDevice
                     ' LOW/MEDIUM/HIGH are passed to the recorder as they are.
                     Case "AAC ENCODE"
 2070:                   strOutEncodeFormat = ".m4a"
-2080:                   audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.AAC
+2080:                   audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_AAC
 2090:                   audioSoundRecorder1.EncodeFormats.AAC.EncodeMode = 0
 2100:                   audioSoundRecorder1.EncodeFormats.AAC.WrapInMP4 = True
 2110:                   If frmStart.cboQuality.Text = "LOW" Then

@@ -462,7 +462,7 @@ dest:
                         ' the copy. If the copy fails, sPicPath keeps the downloaded path.
                         If frmStart.mnuActionArtworkFromAmazon.Checked Then
 3610:                           Try
-3620:                               If _isNetworkAvailable Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oThisTrack.Artist, oThisTrack.Album, "", AudioDjStudio.enumCdCoverSizes.enumcdcoverBESTQUALITY)
+3620:                               If _isNetworkAvailable Then sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oThisTrack.Artist, oThisTrack.Album, "", AudioDjStudio.enumCdCoverSizes.COVER_SIZE_LARGE)
 
 3630:                               If sPicPath.Trim() <> "" And GetFileLength(sPicPath) > 0 Then
 3640:                                   Try

@@ -170,9 +170,9 @@ Partial Public Class frmCopyToDevice
     Me.audioSoundRecorder1.EncodeAacMode = AudioSoundRecorder.enumAacEncodeModes.eAAC_DEFAULT
     Me.audioSoundRecorder1.EncodeAacQuality = 0!
     Me.audioSoundRecorder1.EncodeAacWrapInMP4 = False
-    Me.audioSoundRecorder1.EncodeFormatForCdRipping = AudioSoundRecorder.enumEncodingFormats.RIFF_Wav
-    Me.audioSoundRecorder1.EncodeFormatForExporting = AudioSoundRecorder.enumEncodingFormats.RIFF_Wav
-    Me.audioSoundRecorder1.EncodeFormatForRecording = AudioSoundRecorder.enumEncodingFormats.RIFF_Wav
+    Me.audioSoundRecorder1.EncodeFormatForCdRipping = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_WAV
+    Me.audioSoundRecorder1.EncodeFormatForExporting = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_WAV
+    Me.audioSoundRecorder1.EncodeFormatForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_WAV
     Me.audioSoundRecorder1.EncodeMp3ABR = 0
     Me.audioSoundRecorder1.EncodeMp3CBR = 0
     Me.audioSoundRecorder1.EncodeMp3CustomString = Nothing
@@ -211,7 +211,7 @@ Partial Public Class frmCopyToDevice
     'audioDjStudio1
     '
     Me.audioDjStudio1.Fader = CType(resources.GetObject("audioDjStudio1.Fader"), AudioDjStudio.FaderObject)
-    Me.audioDjStudio1.LastError = AudioDjStudio.enumErrorCodes.NO_ERROR
+    Me.audioDjStudio1.LastError = AudioDjStudio.enumErrorCodes.ERR_NOERROR
     Me.audioDjStudio1.Location = New System.Drawing.Point(387, 452)
     Me.audioDjStudio1.Name = "audioDjStudio1"
     Me.audioDjStudio1.Size = New System.Drawing.Size(48, 48)

@@ -97,7 +97,7 @@ Partial Public Class frmCopyToiTunes
                         iCurrentError = 350
                         ext = ".wav"
                         iCurrentError = 360
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.Wav
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_WAV
                         iCurrentError = 370
                         audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = enumWavEncodeModes.Lossless
                         iCurrentError = 380
@@ -106,7 +106,7 @@ Partial Public Class frmCopyToiTunes
                         iCurrentError = 390
                         ext = ".aif"
                         iCurrentError = 400
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.Aiff
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_AIFF
                         iCurrentError = 410
                         audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = enumAIFFEncodeModes.AIFFMode
                         iCurrentError = 420
@@ -115,7 +115,7 @@ Partial Public Class frmCopyToiTunes
                         iCurrentError = 430
                         ext = ".caf"
                         iCurrentError = 440
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.CoreAudioFormat
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_CAF
                         iCurrentError = 450
                         audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = enumCAFEncodeModes.LPCM
                         iCurrentError = 460
@@ -124,7 +124,7 @@ Partial Public Class frmCopyToiTunes
                         iCurrentError = 470
                         ext = ".mp3"
                         iCurrentError = 480
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.Mp3
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_MP3
                         iCurrentError = 490
                         audioSoundRecorder1.EncodeFormats.MP3.EncodeMode = enumMp3EncodeModes.VBR
                         iCurrentError = 500
@@ -147,7 +147,7 @@ Partial Public Class frmCopyToiTunes
                         iCurrentError = 580
                         ext = ".m4a"
                         iCurrentError = 590
-                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.Aac
+                        audioSoundRecorder1.EncodeFormats.ForRecording = enumEncodingFormats.ENCODING_FORMAT_AAC
                         iCurrentError = 600
                         audioSoundRecorder1.EncodeFormats.AAC.EncodeMode = enumAacEncodeModes.ABR
                         iCurrentError = 610
@@ -565,7 +565,7 @@ Partial Public Class frmCopyToiTunes
                                     ' An exception here is only logged. The returned path is
                                     ' checked below for an empty name or a zero-length file before
                                     ' it is used, and such a track gets no picture.
-                                    sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack2.Artist, oTrack2.Album, "", enumCdCoverSizes.CdCoverMedium)
+                                    sPicPath = audioDjStudio1.CdAlbumCoverFileGetSync(oTrack2.Artist, oTrack2.Album, "", enumCdCoverSizes.COVER_SIZE_MEDIUM)
                                     iCurrentError = 2840
                                 Catch ex As Exception
                                     iCurrentError = 2850

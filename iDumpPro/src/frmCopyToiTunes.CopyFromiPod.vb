@@ -108,19 +108,19 @@ Partial Public Class frmCopyToiTunes
                     sExtension = ""
                 Case "Wav (16 bit)-(48khz)"
                     sExtension = ".WAV"
-                    audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.WAV
+                    audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_WAV
                     audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = AudioSoundRecorder.enumWavEncodeModes.Pcm16bit48khzStereo
                 Case "AIFF (Pcm 16 bit)-(44.1khz)"
                     sExtension = ".AIFF"
-                    audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.AIFF
+                    audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_AIFF
                     audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = AudioSoundRecorder.enumAIFFEncodeModes.Pcm16bit441khzStereo
                 Case "CAF (Pcm int 16 bit)-(44.1khz)"
                     sExtension = ".CAF"
-                    audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.CAF
+                    audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_CAF
                     audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = AudioSoundRecorder.enumCAFEncodeModes.PcmInt16bit441khzStereo
                 Case "MP3 (Constant 320kbps)"
                     sExtension = ".MP3"
-                    audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.MP3
+                    audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_MP3
                     audioSoundRecorder1.EncodeFormats.MP3.EncodeMode = AudioSoundRecorder.enumMp3EncodeModes.Cbr
                     ' Quality text other than these three leaves the recorder's previous preset in
                     ' place. The same holds for the AAC quality below.
@@ -133,7 +133,7 @@ Partial Public Class frmCopyToiTunes
                     End If
                 Case "AAC-(Wrap in MP4) - (44Khz)"
                     sExtension = ".M4A"
-                    audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.AAC
+                    audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_AAC
                     audioSoundRecorder1.EncodeFormats.AAC.EncodeMode = AudioSoundRecorder.enumAacEncodeModes.Vbr
                     audioSoundRecorder1.EncodeFormats.AAC.WrapInMP4 = True
                     If frmStart.cboDestiTunesQuality.Text = "Excellent" Then

@@ -5,7 +5,7 @@ Partial Public Class frmCopyToiTunes
 
 
     Private Sub audioSoundRecorder1_CdCoverPictureFileAvailableEx(ByVal sender As Object, ByVal e As AudioSoundRecorder.CdCoverPictureFileAvailableExEventArgs) Handles audioSoundRecorder1.CdCoverPictureFileAvailableEx
-        If e.nSize = AudioSoundRecorder.enumCdCoverSizes.cdFrontThumb Or e.nSize = AudioSoundRecorder.enumCdCoverSizes.cdFrontNormal Then
+        If e.nSize = AudioSoundRecorder.enumCdCoverSizes.COVER_SIZE_MEDIUM Or e.nSize = AudioSoundRecorder.enumCdCoverSizes.COVER_SIZE_LARGE Then
             ' Only the first front cover, thumb or normal, is shown. Later ones are ignored once
             ' this flag is set.
             If booCdRequestAlbumInfo Then Exit Sub

@@ -79,17 +79,17 @@ Partial Public Class frmCopyToiTunes
 					' WAV output also skips the tag-writing step later in the loop.
 					Case "WAV"
 						350: sExtension = ".wav"
-						360: audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.WAV
+						360: audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_WAV
 						370: audioSoundRecorder1.EncodeFormats.WAV.EncodeMode = AudioSoundRecorder.enumWavEncodeModes.OneStep
 						380:
 					Case "AIFF"
 						390: sExtension = ".aiff"
-						400: audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.AIFF
+						400: audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_AIFF
 						410: audioSoundRecorder1.EncodeFormats.AIFF.EncodeMode = AudioSoundRecorder.enumAIFFEncodeModes.OneStepForceNoLibrary
 						420:
 					Case "CAF"
 						430: sExtension = ".caf"
-						440: audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.CAF
+						440: audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_CAF
 						450: audioSoundRecorder1.EncodeFormats.CAF.EncodeMode = AudioSoundRecorder.enumCAFEncodeModes.OneStep
 						460:
 					' Constant bit rate. Going by the labels, a lower preset number means
@@ -97,7 +97,7 @@ Partial Public Class frmCopyToiTunes
 					' three leaves the preset as it was.
 					Case "MP3"
 						470: sExtension = ".mp3"
-						480: audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.MP3
+						480: audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_MP3
 						490: audioSoundRecorder1.EncodeFormats.MP3.EncodeMode = AudioSoundRecorder.enumMp3EncodeModes.UseCbr
 						500: If frmStart.cboDestiTunesQuality.Text = "GOOD" Then
 							510: audioSoundRecorder1.EncodeFormats.MP3.Preset = 3 ' GOOD Quality
@@ -115,7 +115,7 @@ Partial Public Class frmCopyToiTunes
 					' 300, BEST 200.
 					Case "AAC"
 						580: sExtension = ".m4a"
-						590: audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.AAC
+						590: audioSoundRecorder1.EncodeFormats.ForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_AAC
 						600: audioSoundRecorder1.EncodeFormats.AAC.EncodeMode = AudioSoundRecorder.enumAacEncodeModes.OneStep
 						610: audioSoundRecorder1.EncodeFormats.AAC.WrapInMP4 = True
 						620: If frmStart.cboDestiTunesQuality.Text = "GOOD" Then
@@ -280,7 +280,7 @@ Partial Public Class frmCopyToiTunes
 								2150: lblCurrentFile.Text = "Convert: " & Strings.Left(oTrack.Title, 60).Trim & "..."
 								2160: Application.DoEvents()
 								2170: If _DebugMode Then DebugLog(("..Set iTunes_ConvertCopyAllFiles to True and invoke the iTunes export from file method"))
-								2180: If audioSoundRecorder1.StartFromFile(sNewfileName, sConvertSource) <> AudioSoundRecorder.enumErrorCodes.NoError Then
+								2180: If audioSoundRecorder1.StartFromFile(sNewfileName, sConvertSource) <> AudioSoundRecorder.enumErrorCodes.ERR_NOERROR Then
 									2190: If _DebugMode Then DebugLog(("..AudioSoundRecorder1.StartFromFile returns an error so start over" & audioSoundRecorder1.LastError.ToString))
 									' *** Error returned ***
 									2200: Try

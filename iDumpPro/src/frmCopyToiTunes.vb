@@ -169,9 +169,9 @@ Partial Public Class frmCopyToiTunes
     Me.audioSoundRecorder1.EncodeAacMode = AudioSoundRecorder.enumAacEncodeModes.Automatic
     Me.audioSoundRecorder1.EncodeAacQuality = 0!
     Me.audioSoundRecorder1.EncodeAacWrapInMP4 = False
-    Me.audioSoundRecorder1.EncodeFormatForCdRipping = AudioSoundRecorder.enumEncodingFormats.mp3
-    Me.audioSoundRecorder1.EncodeFormatForExporting = AudioSoundRecorder.enumEncodingFormats.mp3
-    Me.audioSoundRecorder1.EncodeFormatForRecording = AudioSoundRecorder.enumEncodingFormats.mp3
+    Me.audioSoundRecorder1.EncodeFormatForCdRipping = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_MP3
+    Me.audioSoundRecorder1.EncodeFormatForExporting = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_MP3
+    Me.audioSoundRecorder1.EncodeFormatForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_MP3
     Me.audioSoundRecorder1.EncodeMp3ABR = 0
     Me.audioSoundRecorder1.EncodeMp3CBR = 0
     Me.audioSoundRecorder1.EncodeMp3CustomString = Nothing
@@ -203,7 +203,7 @@ Partial Public Class frmCopyToiTunes
     'audioDjStudio1
     '
     Me.audioDjStudio1.Fader = CType(resources.GetObject("audioDjStudio1.Fader"), AudioDjStudio.FaderObject)
-    Me.audioDjStudio1.LastError = AudioDjStudio.enumErrorCodes.None
+    Me.audioDjStudio1.LastError = AudioDjStudio.enumErrorCodes.ERR_NOERROR
     Me.audioDjStudio1.Location = New System.Drawing.Point(94, 476)
     Me.audioDjStudio1.Name = "audioDjStudio1"
     Me.audioDjStudio1.Size = New System.Drawing.Size(48, 48)

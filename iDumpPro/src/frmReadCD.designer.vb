@@ -45,9 +45,9 @@ Partial Class frmReadCD
         Me.audioSoundRecorder1RipCD.EncodeAacMode = AudioSoundRecorder.enumAacEncodeModes.[Default]
         Me.audioSoundRecorder1RipCD.EncodeAacQuality = 0!
         Me.audioSoundRecorder1RipCD.EncodeAacWrapInMP4 = False
-        Me.audioSoundRecorder1RipCD.EncodeFormatForCdRipping = AudioSoundRecorder.enumEncodingFormats.com_wav
-        Me.audioSoundRecorder1RipCD.EncodeFormatForExporting = AudioSoundRecorder.enumEncodingFormats.com_wav
-        Me.audioSoundRecorder1RipCD.EncodeFormatForRecording = AudioSoundRecorder.enumEncodingFormats.com_wav
+        Me.audioSoundRecorder1RipCD.EncodeFormatForCdRipping = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_WAV
+        Me.audioSoundRecorder1RipCD.EncodeFormatForExporting = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_WAV
+        Me.audioSoundRecorder1RipCD.EncodeFormatForRecording = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_WAV
         Me.audioSoundRecorder1RipCD.EncodeMp3ABR = 0
         Me.audioSoundRecorder1RipCD.EncodeMp3CBR = 0
         Me.audioSoundRecorder1RipCD.EncodeMp3CustomString = Nothing

@@ -45,7 +45,7 @@ Public Class frmReadCD
         ' not overwrite the real position.
         If OrgY = -1 Then OrgY = Me.Top
         Dim nRet As AudioSoundRecorder.enumErrorCodes = audioSoundRecorder1RipCD.InitRecordingSystem
-        If nRet <> AudioSoundRecorder.enumErrorCodes.OK Then
+        If nRet <> AudioSoundRecorder.enumErrorCodes.ERR_NOERROR Then
             Exit Sub
         End If
         Dim nCdDriveCount As Short
@@ -236,12 +236,12 @@ Public Class frmReadCD
         End If
         Try
             ' Only the md cover size is handled; other sizes fall through with no change.
-            If e.nSize = AudioSoundRecorder.enumCdCoverSizes.md Then
-                Dim strCoverFileName As String = audioSoundRecorder1RipCD.GetCdCoverPictureFile(e.nCdDriveIndex, AudioSoundRecorder.enumCdCoverSizes.md)
+            If e.nSize = AudioSoundRecorder.enumCdCoverSizes.COVER_SIZE_MEDIUM Then
+                Dim strCoverFileName As String = audioSoundRecorder1RipCD.GetCdCoverPictureFile(e.nCdDriveIndex, AudioSoundRecorder.enumCdCoverSizes.COVER_SIZE_MEDIUM)
 
                 ' An empty path from the recorder falls back to a lookup by artist and album.
                 If strCoverFileName.Trim = "" Then
-                    strCoverFileName = audioDjStudio1.CdAlbumCoverFileGetSync(frmStart.txtRipCDArtist.Text.Trim, frmStart.txtRipCDAlbum.Text.Trim, "", AudioDjStudio.enumCdCoverSizes.md)
+                    strCoverFileName = audioDjStudio1.CdAlbumCoverFileGetSync(frmStart.txtRipCDArtist.Text.Trim, frmStart.txtRipCDAlbum.Text.Trim, "", AudioDjStudio.enumCdCoverSizes.COVER_SIZE_MEDIUM)
                 End If
                 If System.IO.File.Exists(strCoverFileName) Then
 

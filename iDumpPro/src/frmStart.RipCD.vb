@@ -50,7 +50,7 @@ Partial Public Class frmStart
         If mRipFiles.Count = 0 Then Exit Sub
         With frmReadCD.audioSoundRecorder1RipCD
             ' MP3, the format the copy encodes to, so that each file keeps a name that fits it.
-            .EncodeFormatForCdRipping = AudioSoundRecorder.enumEncodingFormats.MP3
+            .EncodeFormatForCdRipping = AudioSoundRecorder.enumEncodingFormats.ENCODING_FORMAT_MP3
             .CdRippingAutomationStart(CShort(cboRipCDdrives.SelectedIndex), mRipFiles.Select(Function(r) CShort(r.Key.Index)).ToArray, mRipFiles.Select(Function(r) r.Value).ToArray)
         End With
     End Sub

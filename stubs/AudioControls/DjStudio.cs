@@ -6,8 +6,8 @@ using System.Windows.Forms;
 
 namespace AudioDjStudio
 {
-    public enum enumErrorCodes { ERR_NOERROR = 0, NO_ERROR = 0, None = 0 }
-    public enum enumCdCoverSizes { UseSmallestAvailable = 0, COVER_SIZE_MEDIUM = 1, CoverMedium = 1, CdCoverMedium = 1, md = 1, ecsLarge = 2, enumcdcoverBESTQUALITY = 2 }
+    public enum enumErrorCodes { ERR_NOERROR = 0 }
+    public enum enumCdCoverSizes { UseSmallestAvailable = 0, COVER_SIZE_MEDIUM = 1, COVER_SIZE_LARGE = 2 }
 
     [Serializable]
     public class FaderObject { }

@@ -299,17 +299,17 @@ namespace AudioSoundRecorder
             string c;
             switch (format)
             {
-                case enumEncodingFormats.MP3: return "-c:a libmp3lame " + Mp3Rate() + (EncodeMp3Downmix ? " -ac 1" : "") + " -f mp3";
+                case enumEncodingFormats.ENCODING_FORMAT_MP3: return "-c:a libmp3lame " + Mp3Rate() + (EncodeMp3Downmix ? " -ac 1" : "") + " -f mp3";
                 case enumEncodingFormats.ENCODING_FORMAT_OGG:
                     return "-c:a libvorbis " + (EncodeOggBitrate > 0 ? $"-b:a {EncodeOggBitrate}k" : "-q:a " + Math.Max(0, e.OGG.Quality).ToString(CultureInfo.InvariantCulture))
                         + (EncodeOggDownmix ? " -ac 1" : "") + (EncodeOggResampleFreq > 0 ? " -ar " + EncodeOggResampleFreq : "") + " -f ogg";
                 case enumEncodingFormats.ENCODING_FORMAT_WMA: return $"-c:a wmav2 -b:a {(EncodeWmaCBR > 0 ? EncodeWmaCBR : (int)Math.Max(10, e.WMA.Quality) * 16 / 5)}k -f asf";
-                case enumEncodingFormats.AAC: return "-c:a aac" + (e.AAC.Quality > 0 ? $" -b:a {(int)e.AAC.Quality * 16 / 25}k" : "") + (e.AAC.WrapInMP4 ? " -f ipod" : " -f adts");
+                case enumEncodingFormats.ENCODING_FORMAT_AAC: return "-c:a aac" + (e.AAC.Quality > 0 ? $" -b:a {(int)e.AAC.Quality * 16 / 25}k" : "") + (e.AAC.WrapInMP4 ? " -f ipod" : " -f adts");
                 case enumEncodingFormats.ENCODING_FORMAT_FLAC: return "-c:a flac -sample_fmt " + (Kind(e.FLAC) > K.Bit16 ? "s32" : "s16") + " -f flac";
-                case enumEncodingFormats.WAV: return $"-c:a {Pcm(Kind(e.WAV), "le", "adpcm_ima_wav", true)} -f wav";
-                case enumEncodingFormats.AIFF: return $"-c:a {Pcm(Kind(e.AIFF), "be", "adpcm_ima_qt", false)} -f aiff";
+                case enumEncodingFormats.ENCODING_FORMAT_WAV: return $"-c:a {Pcm(Kind(e.WAV), "le", "adpcm_ima_wav", true)} -f wav";
+                case enumEncodingFormats.ENCODING_FORMAT_AIFF: return $"-c:a {Pcm(Kind(e.AIFF), "be", "adpcm_ima_qt", false)} -f aiff";
                 case enumEncodingFormats.ENCODING_FORMAT_AU: return $"-c:a {Pcm(Kind(e.AU), "be", "adpcm_g722", false)} -f au";
-                case enumEncodingFormats.CAF: return $"-c:a {Pcm(Kind(e.CAF), "be", "adpcm_ima_qt", false)} -f caf";
+                case enumEncodingFormats.ENCODING_FORMAT_CAF: return $"-c:a {Pcm(Kind(e.CAF), "be", "adpcm_ima_qt", false)} -f caf";
                 case enumEncodingFormats.ENCODING_FORMAT_IRCAM: return $"-c:a {Pcm(Kind(e.IRCAM), "le", null, false)} -f ircam";
                 case enumEncodingFormats.ENCODING_FORMAT_VOC: return $"-c:a {Pcm(Kind(e.VOC), "le", null, true)} -f voc";
                 case enumEncodingFormats.ENCODING_FORMAT_RAW: c = Pcm(Kind(e.RAW), "le", null, false); return $"-c:a {c} -f {c.Substring(4)}";

@@ -8,7 +8,7 @@ namespace AudioSoundRecorder
 {
     public enum enumErrorCodes
     {
-        ERR_NOERROR = 0, NoError = 0, OK = 0, Success = 0,
+        ERR_NOERROR = 0,
         ERR_INVALID_PARAMETER = -1,
         ERR_BUSY = -2,
         ERR_UNSUPPORTED_FORMAT = -3,
@@ -21,22 +21,10 @@ namespace AudioSoundRecorder
 
     public enum enumEncodingFormats
     {
-        WAV = 0, ENCODING_FORMAT_WAV = 0, EncWAV = 0, RIFF_Wav = 0, com_wav = 0,
-        MP3 = 1, ENCODING_FORMAT_MP3 = 1, EncMP3 = 1,
-        ENCODING_FORMAT_OGG = 2, EncOGG = 2,
-        ENCODING_FORMAT_WMA = 3, EncWMA = 3,
-        AAC = 4, ENCODING_FORMAT_AAC = 4, EncAAC = 4,
-        ENCODING_FORMAT_FLAC = 5, EncFLAC = 5,
-        AIFF = 6, ENCODING_FORMAT_AIFF = 6, EncAIFF = 6,
-        ENCODING_FORMAT_AU = 7, EncAU = 7,
-        CAF = 8, CoreAudioFormat = 8, ENCODING_FORMAT_CAF = 8, EncCAF = 8,
-        ENCODING_FORMAT_IRCAM = 9, EncIRCAM = 9,
-        ENCODING_FORMAT_NIST = 10, EncNIST = 10,
-        ENCODING_FORMAT_PAF = 11, EncPAF = 11,
-        ENCODING_FORMAT_PVF = 12, EncPVF = 12,
-        ENCODING_FORMAT_RAW = 13, EncRAW = 13,
-        ENCODING_FORMAT_SVX = 14, EncSVX = 14,
-        ENCODING_FORMAT_VOC = 15, EncVOC = 15,
+        ENCODING_FORMAT_WAV = 0, ENCODING_FORMAT_MP3 = 1, ENCODING_FORMAT_OGG = 2, ENCODING_FORMAT_WMA = 3,
+        ENCODING_FORMAT_AAC = 4, ENCODING_FORMAT_FLAC = 5, ENCODING_FORMAT_AIFF = 6, ENCODING_FORMAT_AU = 7,
+        ENCODING_FORMAT_CAF = 8, ENCODING_FORMAT_IRCAM = 9, ENCODING_FORMAT_NIST = 10, ENCODING_FORMAT_PAF = 11,
+        ENCODING_FORMAT_PVF = 12, ENCODING_FORMAT_RAW = 13, ENCODING_FORMAT_SVX = 14, ENCODING_FORMAT_VOC = 15,
     }
 
     public enum enumMp3EncodeModes { Default = 0, Auto = 0, Vbr = 1, eMP3_MODE_VBR = 1, Cbr = 2, UseCbr = 2, ABR = 3, MP3_ENCODE_PRESETS = 4, MP3Presets = 4 }
@@ -61,28 +49,28 @@ namespace AudioSoundRecorder
     public enum enumWavEncodeModes
     {
         OneStep = K.Default, PCM = K.Bit16, Pcm16bit48khzStereo = K.Bit16, WAV_ENCODE_PCM = K.Bit16, Lossless = K.Bit16,
-        WAV16bit = K.Bit16, WAV_ENCODE_PCM_S16 = K.Bit16, WAV_ENCODE_PCM_S24 = K.Bit24, WAV32bit = K.Bit32, WAV_ENCODE_PCM_S32 = K.Bit32,
+        WAV_ENCODE_PCM_S16 = K.Bit16, WAV_ENCODE_PCM_S24 = K.Bit24, WAV_ENCODE_PCM_S32 = K.Bit32,
         WAV_ENCODE_PCM_U8 = K.Bit8, WAVADPCM = K.Adpcm, WAVMULAW = K.Ulaw,
     }
     public enum enumAIFFEncodeModes
     {
-        OneStepForceNoLibrary = K.Default, AIFFMode = K.Default, Pcm16bit441khzStereo = K.Bit16, AIFFPCM16 = K.Bit16, AIFF_ENCODE_PCM_S16 = K.Bit16,
-        AIFF_ENCODE_PCM_S24 = K.Bit24, AIFFPCM32 = K.Bit32, AIFF_ENCODE_PCM_S32 = K.Bit32, AIFF_ENCODE_PCM_U8 = K.Bit8, AIFFADPCM = K.Adpcm, AIFFULAW = K.Ulaw,
+        OneStepForceNoLibrary = K.Default, AIFFMode = K.Default, Pcm16bit441khzStereo = K.Bit16, AIFF_ENCODE_PCM_S16 = K.Bit16,
+        AIFF_ENCODE_PCM_S24 = K.Bit24, AIFF_ENCODE_PCM_S32 = K.Bit32, AIFF_ENCODE_PCM_U8 = K.Bit8, AIFFADPCM = K.Adpcm, AIFFULAW = K.Ulaw,
     }
-    public enum enumAUEncodeModes { AUPCM16 = K.Bit16, AU_ENCODE_PCM_S16 = K.Bit16, AU_ENCODE_PCM_S24 = K.Bit24, AUPCM32 = K.Bit32, AU_ENCODE_PCM_S32 = K.Bit32, AU_ENCODE_PCM_S8 = K.Bit8, AUADPCM = K.Adpcm, AUULAW = K.Ulaw }
+    public enum enumAUEncodeModes { AU_ENCODE_PCM_S16 = K.Bit16, AU_ENCODE_PCM_S24 = K.Bit24, AU_ENCODE_PCM_S32 = K.Bit32, AU_ENCODE_PCM_S8 = K.Bit8, AUADPCM = K.Adpcm, AUULAW = K.Ulaw }
     public enum enumCAFEncodeModes
     {
-        OneStep = K.Default, LPCM = K.Bit16, PcmInt16bit441khzStereo = K.Bit16, CAFPCM16 = K.Bit16, CAF_ENCODE_PCM_S16 = K.Bit16, CAFPCM24 = K.Bit24,
-        CAF_ENCODE_PCM_S24 = K.Bit24, CAFPCM32 = K.Bit32, CAF_ENCODE_PCM_S32 = K.Bit32, CAF_ENCODE_PCM_S8 = K.Bit8, CAFFLOAT = K.Float32,
+        OneStep = K.Default, LPCM = K.Bit16, PcmInt16bit441khzStereo = K.Bit16, CAF_ENCODE_PCM_S16 = K.Bit16,
+        CAF_ENCODE_PCM_S24 = K.Bit24, CAF_ENCODE_PCM_S32 = K.Bit32, CAF_ENCODE_PCM_S8 = K.Bit8, CAFFLOAT = K.Float32,
     }
-    public enum enumFLACEncodeModes { FLACInt8 = K.Bit8, FLAC_ENCODE_PCM_S8 = K.Bit8, FLACInt16 = K.Bit16, FLAC_ENCODE_PCM_S16 = K.Bit16, FLACInt24 = K.Bit24, FLAC_ENCODE_PCM_S24 = K.Bit24 }
+    public enum enumFLACEncodeModes { FLAC_ENCODE_PCM_S8 = K.Bit8, FLAC_ENCODE_PCM_S16 = K.Bit16, FLAC_ENCODE_PCM_S24 = K.Bit24 }
     public enum enumIRCAMEncodeModes { IRCAMSunInt16 = K.Bit16, IRCAMVAXInt16 = K.Bit16, IRCAM_ENCODE_PCM_S16 = K.Bit16, IRCAM_ENCODE_PCM_S24 = K.Bit24, IRCAM_ENCODE_PCM_S32 = K.Bit32, IRCAMVAXFloat32 = K.Float32 }
-    public enum enumNISTEncodeModes { NIST16Bit = K.Bit16, NIST_ENCODE_PCM_S16 = K.Bit16, NIST24Bit = K.Bit24, NIST_ENCODE_PCM_S24 = K.Bit24, NIST32Bit = K.Bit32, NIST_ENCODE_PCM_S32 = K.Bit32, NIST_ENCODE_PCM_S8 = K.Bit8, NISTULaw = K.Ulaw }
-    public enum enumPAFEncodeModes { PAFPCM16Int = K.Bit16, PAF_ENCODE_PCM_S16 = K.Bit16, PAFPCM24Int = K.Bit24, PAF_ENCODE_PCM_S24 = K.Bit24, PAFPCM32Int = K.Bit32, PAF_ENCODE_PCM_S8 = K.Bit8 }
-    public enum enumPVFEncodeModes { PVFPCM8 = K.Bit8, PVF_ENCODE_PCM_S8 = K.Bit8, PVFPCM16 = K.Bit16, PVF_ENCODE_PCM_S16 = K.Bit16, PVFPCM32 = K.Bit32, PVF_ENCODE_PCM_S32 = K.Bit32 }
-    public enum enumRAWEncodeModes { RAWPCM8 = K.Bit8, RAW_ENCODE_PCM_S8 = K.Bit8, RAWPCM16 = K.Bit16, RAW_ENCODE_PCM_S16 = K.Bit16, RAWPCM24 = K.Bit24, RAW_ENCODE_PCM_S24 = K.Bit24, RAWPCM32 = K.Bit32, RAW_ENCODE_PCM_S32 = K.Bit32 }
-    public enum enumSVXEncodeModes { VX8Bit = K.Bit8, SVX_ENCODE_PCM_S8 = K.Bit8, VX8BitFibonacci = K.Adpcm, SVX_ENCODE_PCM_S16 = K.Bit16 }
-    public enum enumVOCEncodeModes { VOC8Bit = K.Bit8, VOC_ENCODE_PCM_U8 = K.Bit8, VOC16Bit = K.Bit16, VOC_ENCODE_PCM_S16 = K.Bit16 }
+    public enum enumNISTEncodeModes { NIST_ENCODE_PCM_S16 = K.Bit16, NIST_ENCODE_PCM_S24 = K.Bit24, NIST_ENCODE_PCM_S32 = K.Bit32, NIST_ENCODE_PCM_S8 = K.Bit8, NISTULaw = K.Ulaw }
+    public enum enumPAFEncodeModes { PAF_ENCODE_PCM_S16 = K.Bit16, PAF_ENCODE_PCM_S24 = K.Bit24, PAFPCM32Int = K.Bit32, PAF_ENCODE_PCM_S8 = K.Bit8 }
+    public enum enumPVFEncodeModes { PVF_ENCODE_PCM_S8 = K.Bit8, PVF_ENCODE_PCM_S16 = K.Bit16, PVF_ENCODE_PCM_S32 = K.Bit32 }
+    public enum enumRAWEncodeModes { RAW_ENCODE_PCM_S8 = K.Bit8, RAW_ENCODE_PCM_S16 = K.Bit16, RAW_ENCODE_PCM_S24 = K.Bit24, RAW_ENCODE_PCM_S32 = K.Bit32 }
+    public enum enumSVXEncodeModes { SVX_ENCODE_PCM_S8 = K.Bit8, VX8BitFibonacci = K.Adpcm, SVX_ENCODE_PCM_S16 = K.Bit16 }
+    public enum enumVOCEncodeModes { VOC_ENCODE_PCM_U8 = K.Bit8, VOC_ENCODE_PCM_S16 = K.Bit16 }
 
     public enum enumCdStatus { UNKNOWN = 0, CD_MEDIA_CHANGED = 1 }
     public enum enumCddbAlbumInfo { Artist, Album, Genre, Year }
@@ -93,7 +81,7 @@ namespace AudioSoundRecorder
     [StandardModule]
     public static class CdCovers
     {
-        public enum enumCdCoverSizes { cdFrontThumb = 1, COVER_SIZE_MEDIUM = 1, md = 1, cdFrontNormal = 2, COVER_SIZE_LARGE = 2 }
+        public enum enumCdCoverSizes { COVER_SIZE_MEDIUM = 1, COVER_SIZE_LARGE = 2 }
     }
 
     public class ModeSettings<T> where T : struct { public T EncodeMode { get; set; } }
@@ -103,7 +91,7 @@ namespace AudioSoundRecorder
 
     public class EncodeFormatSettings
     {
-        public enumEncodingFormats ForRecording { get; set; } = enumEncodingFormats.MP3;
+        public enumEncodingFormats ForRecording { get; set; } = enumEncodingFormats.ENCODING_FORMAT_MP3;
         public Mp3Settings MP3 { get; } = new Mp3Settings();
         public AacSettings AAC { get; } = new AacSettings();
         public QualitySettings<enumOggEncodeModes> OGG { get; } = new QualitySettings<enumOggEncodeModes> { Quality = 3 };
