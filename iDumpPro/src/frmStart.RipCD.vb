@@ -2,7 +2,9 @@ Partial Public Class frmStart
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The tracks of the last rip, each with the temporary file it is ripped into.
+    ''' The tracks of the last rip, each with the temporary file it is ripped into. The files carry
+    ''' the "iDumpPro~" prefix, which CleanTemp removes and the copies' per-track cleanup of their
+    ''' own "iDump~" files leaves for the tracks still to come.
     ''' </summary>
     Private mRipFiles As New List(Of KeyValuePair(Of clsRipCDItem, String))
 
@@ -45,7 +47,7 @@ Partial Public Class frmStart
     Private Sub cmdSrcRipCDStart_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdSrcRipCDStart.Click, ToolStripMenuItem14.Click, ToolStripMenuItem15.Click
         mRipFiles.Clear()
         For Each item As clsRipCDItem In olvSrcRipCD.CheckedObjects
-            mRipFiles.Add(New KeyValuePair(Of clsRipCDItem, String)(item, GetTempFileGUID() & ".mp3"))
+            mRipFiles.Add(New KeyValuePair(Of clsRipCDItem, String)(item, IO.Path.GetTempPath & "iDumpPro~" & Guid.NewGuid.ToString & ".mp3"))
         Next
         If mRipFiles.Count = 0 Then Exit Sub
         With frmReadCD.audioSoundRecorder1RipCD

@@ -140,7 +140,7 @@ Public Class CopyToiTunesTests
     ''' Loads the library file as the user does from the menu, answering the library's splash; the
     ''' file is the one the iPodDestPath setting named at the start.
     ''' </summary>
-    Private Function LoadLibrary(ByVal sItl As String) As frmStart
+    Friend Function LoadLibrary(ByVal sItl As String) As frmStart
         Dim f As frmStart = StartProgram()
         _iTunesDestPathITLE = sItl
         Answering(Of SplashScreen)(Sub(s) s.AcceptButton.PerformClick(), Sub() f.mnuLoadiTunesDB.PerformClick())
@@ -153,7 +153,7 @@ Public Class CopyToiTunesTests
     ''' the tracks of these titles, the master playlist of them all, a playlist "Mix" of the first,
     ''' and the music folder as iTunes writes it (file://localhost/ and the folder, here a Unix one).
     ''' </summary>
-    Private Function MakeItl(ByVal sFile As String, ByVal sMusicFolder As String, ParamArray titles() As String) As String
+    Friend Function MakeItl(ByVal sFile As String, ByVal sMusicFolder As String, ParamArray titles() As String) As String
         Dim ids As Integer() = Enumerable.Range(100, titles.Length).ToArray
         Dim tracks As Byte()() = titles.Select(Function(s, i) Item("htim", 156, ids(i), {Hohm(2, s), Hohm(&HD, "/none/" & s & ".mp3")}, New Byte(135) {})).ToArray
         Dim sections As Byte() = B(Section(1, "htlm", tracks),
