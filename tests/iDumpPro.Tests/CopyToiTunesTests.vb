@@ -107,7 +107,7 @@ Public Class CopyToiTunesTests
         MakeAudio(Path.Combine(sFiles, "c.mp3"), "title=Tune", "artist=Cy")
         Dim sMusic As String = Path.Combine(root, "music")
         Dim sItl As String = MakeItl(Path.Combine(root, "iTunes Library.itl"), sMusic, "Song One")
-        Dim errors As New List(Of String)
+        Dim errors As List(Of String) = Nothing
         ' A player that plays c.mp3 lets others only read it, as read-only media do.
         Using player As New FileStream(Path.Combine(sFiles, "c.mp3"), FileMode.Open, FileAccess.Read, FileShare.Read)
             OnUi(Sub()
@@ -118,14 +118,10 @@ Public Class CopyToiTunesTests
                      f.ContextSrcFileSelAll.PerformClick()
                      f.TabDest.SelectedTab = f.TabDestPC
                      f.TabDest.SelectedTab = f.TabDestiTunes
-                     Answering(Of frmCopyToiTunes)(Sub(c)
-                                                       If _bInCopyFunction OrElse c.cmdCancel.Text <> "Close" Then Exit Sub
-                                                       errors.AddRange(c.lstErrors.Items.Cast(Of Object).Select(Function(o) o.ToString))
-                                                       c.cmdCancel.PerformClick()
-                                                   End Sub, Sub()
-                                                                WaitFor(Function() f.cmdSrcExplorerStart.Enabled)
-                                                                f.cmdSrcExplorerStart.PerformClick()
-                                                            End Sub)
+                     errors = ClosingFinishediTunesCopiesByClick(Sub()
+                                                                     WaitFor(Function() f.cmdSrcExplorerStart.Enabled)
+                                                                     f.cmdSrcExplorerStart.PerformClick()
+                                                                 End Sub)
                  End Sub)
         End Using
         Assert.Empty(errors)

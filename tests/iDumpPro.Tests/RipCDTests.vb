@@ -75,21 +75,17 @@ Public Class RipCDTests
         Dim root As String = Path.Combine(Work, "ripcd-itunes-" & Guid.NewGuid.ToString("N"))
         Dim sMusic As String = Path.Combine(root, "music")
         Dim sItl As String = itunes.MakeItl(Path.Combine(root, "iTunes Library.itl"), sMusic, "Song One")
-        Dim errors As New List(Of String)
+        Dim errors As List(Of String) = Nothing
         OnUi(Sub()
                  Dim f As frmStart = itunes.LoadLibrary(sItl)
                  InsertDisc(f, "ripcd-disc")
                  f.olvSrcRipCD.Items(2).Checked = False
                  f.TabDest.SelectedTab = f.TabDestPC
                  f.TabDest.SelectedTab = f.TabDestiTunes
-                 Answering(Of frmCopyToiTunes)(Sub(c)
-                                                   If _bInCopyFunction OrElse c.cmdCancel.Text <> "Close" Then Exit Sub
-                                                   errors.AddRange(c.lstErrors.Items.Cast(Of Object).Select(Function(o) o.ToString))
-                                                   c.cmdCancel.PerformClick()
-                                               End Sub, Sub()
-                                                            f.cmdSrcRipCDStart.PerformClick()
-                                                            WaitFor(Function() Directory.Exists(sMusic) AndAlso Not booRipCD AndAlso Not Application.OpenForms.OfType(Of frmCopyToiTunes).Any, 120)
-                                                        End Sub)
+                 errors = ClosingFinishediTunesCopiesByClick(Sub()
+                                                                 f.cmdSrcRipCDStart.PerformClick()
+                                                                 WaitFor(Function() Directory.Exists(sMusic) AndAlso Not booRipCD AndAlso Not Application.OpenForms.OfType(Of frmCopyToiTunes).Any, 120)
+                                                             End Sub)
              End Sub)
         Assert.Empty(errors)
         Assert.Equal({"Disc Artist First.mp3", "Disc Artist Second.mp3"}, Directory.GetFiles(sMusic).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s))

@@ -89,6 +89,20 @@ Module TestSupport
     End Function
 
     ''' <summary>
+    ''' While the action runs, a copy into iTunes whose file copy has ended is closed by a click
+    ''' on its Close button. Returns what its error list held.
+    ''' </summary>
+    Function ClosingFinishediTunesCopiesByClick(ByVal action As Action) As List(Of String)
+        Dim errors As New List(Of String)
+        Answering(Of frmCopyToiTunes)(Sub(c)
+                                          If _bInCopyFunction OrElse c.cmdCancel.Text <> "Close" Then Exit Sub
+                                          errors.AddRange(c.lstErrors.Items.Cast(Of Object).Select(Function(o) o.ToString))
+                                          c.cmdCancel.PerformClick()
+                                      End Sub, action)
+        Return errors
+    End Function
+
+    ''' <summary>
     ''' The main window, started as the program starts it: the registration dialog comes first
     ''' and the user continues the trial.
     ''' </summary>
